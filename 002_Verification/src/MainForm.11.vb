@@ -17,7 +17,7 @@ Partial Friend Class MainForm
         DVScanChanges.Table = DsQbData.TxnLineTotal
         DVScanErrors.Table = DsQbData.ScanErrors
         TxtScanCode.Focus()
-        Me(ComScannerDetail) = True
+        ScannerOn(ComScannerDetail) = True
 
         If ItemRow IsNot Nothing Then
             Try
@@ -53,7 +53,7 @@ Partial Friend Class MainForm
         DVScanErrors.Table = Nothing
         ' Both pages use the scanner, so it stays on when switching to the line items page.
         If Not Tabs.SelectedTab Is TabPageLineItems Then
-            Me(ComScannerDetail) = False
+            ScannerOn(ComScannerDetail) = False
         End If
     End Sub
 
@@ -278,7 +278,7 @@ Partial Friend Class MainForm
         DVScanErrors.Table = Nothing
         ' The scanner stays on when switching to the detail page.
         If Not Tabs.SelectedTab Is TabPageDetail Then
-            Me(ComScannerDetail) = False
+            ScannerOn(ComScannerDetail) = False
         End If
     End Sub
     Private Sub TabPageLineItems_PageShow(ByVal sender As Object, ByVal e As System.EventArgs) Handles TabPageLineItems.PageShow
@@ -289,7 +289,7 @@ Partial Friend Class MainForm
         NUDLIQty.Value = 1
         TxtLIScan.Text = String.Empty
         SetLIFocus()
-        Me(ComScannerDetail) = True
+        ScannerOn(ComScannerDetail) = True
 
     End Sub
 

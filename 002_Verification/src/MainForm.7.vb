@@ -13,7 +13,6 @@ Imports System.Runtime.InteropServices
 Partial Friend Class MainForm
     Inherits System.Windows.Forms.Form
 
-    Private Property File() As String
 
 #Region "Programatically Modify GUI"
     ''' <summary>

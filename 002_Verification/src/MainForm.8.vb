@@ -451,7 +451,7 @@ Partial Class MainForm
     Try
       RegKey = CType(Microsoft.Win32.Registry.LocalMachine, Microsoft.Win32.RegistryKey)
       RegKey = CType(RegKey.OpenSubKey("SOFTWARE\Microsoft\Windows CE Services", False), Microsoft.Win32.RegistryKey)
-      Return File.Exists(RegKey.GetValue("InstalledDir") & "\wcescomm.exe")
+      Return IO.File.Exists(RegKey.GetValue("InstalledDir") & "\wcescomm.exe")
     Catch ex As Exception
       Return False
     Finally
@@ -474,7 +474,7 @@ Partial Class MainForm
       'HKEY_LOCAL_MACHINE\SOFTWARE\Microsoft\Windows CE Services\InstalledDir
       RegKey = CType(Microsoft.Win32.Registry.LocalMachine, Microsoft.Win32.RegistryKey)
       RegKey = CType(RegKey.OpenSubKey("SOFTWARE\Microsoft\Windows CE Services", False), Microsoft.Win32.RegistryKey)
-      Return File.Exists(RegKey.GetValue("InstalledDir") & "\wmdc.exe")
+      Return IO.File.Exists(RegKey.GetValue("InstalledDir") & "\wmdc.exe")
     Catch ex As Exception
       Return False
     Finally
@@ -527,7 +527,7 @@ Partial Class MainForm
     ' The search menu shows only when line-item mode is enabled and LookUpLink names an existing
     ' file ending in .exe, in any letter case.
     MuSearch.Visible = (Not Base.LIMode.IsDisabled) AndAlso _
-                        File.Exists(LookUpLink) AndAlso LookUpLink.ToLower.EndsWith(".exe")
+                        IO.File.Exists(LookUpLink) AndAlso LookUpLink.ToLower.EndsWith(".exe")
     ShowTabs()
   End Sub
 
