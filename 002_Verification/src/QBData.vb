@@ -209,9 +209,13 @@ Partial Public Class QBData
             End Get
         End Property
 
-        ''' <summary>The lines of the item on the transaction, in line order.</summary>
+        ''' <summary>The lines of the item on the transaction, in line order (Select may sort them).</summary>
         Public Function FindRows(ByVal txnId As String, ByVal name As String) As TxnLineRow()
-            Return CType(Me.Select(ItemFilter(txnId, "Name", name)), TxnLineRow())
+            Dim found As New List(Of TxnLineRow)
+            For Each row As TxnLineRow In Me.Rows
+                If row.RowState <> DataRowState.Deleted AndAlso txnId.Equals(row("TxnID")) AndAlso name.Equals(row("Name")) Then found.Add(row)
+            Next
+            Return found.ToArray()
         End Function
 
         ''' <summary>The item's line at the site; an empty site finds the line with no site.</summary>
