@@ -1,6 +1,7 @@
 -- The program's local database, empty, every table at its current shape (what UpdateDBTables in
 -- MainForm.8 upgrades older databases to). Key names as Access gives them: PrimaryKey, or the
--- names UpdateDBTables uses. The build makes bin/Verification.mdb from this file when it is absent.
+-- names UpdateDBTables uses. Jet's BYTE is written TINYINT, the name SQLite's driver reads as Byte.
+-- The build makes bin/Verification.mdb from this file when it is absent.
 
 CREATE TABLE CustomFields ([Index] SMALLINT, Name TEXT(31),
   CONSTRAINT PrimaryKey PRIMARY KEY ([Index]));
@@ -16,7 +17,7 @@ CREATE TABLE [Update] (ID INTEGER CONSTRAINT PrimaryKey PRIMARY KEY AUTOINCREMEN
   Entity TEXT(209), Item TEXT(159), Qty DOUBLE, RefN TEXT(15), tStamp DATETIME, TxnID TEXT(50),
   Who TEXT(50), Unit TEXT(31), Conversion FLOAT, Site TEXT(50), OrgSite TEXT(50), ItemType TEXT(50));
 
-CREATE TABLE UpdateLI (ID INTEGER NOT NULL, [Value] TEXT(40) NOT NULL, Qty FLOAT, SLType BYTE,
+CREATE TABLE UpdateLI (ID INTEGER NOT NULL, [Value] TEXT(40) NOT NULL, Qty FLOAT, SLType TINYINT,
   CONSTRAINT UPDATELI_PK PRIMARY KEY (ID, [Value]));
 
 CREATE TABLE LineDetailData (Item TEXT(159), Qty DOUBLE, TStamp DATETIME, TxnID TEXT(50),
@@ -39,7 +40,7 @@ CREATE TABLE DeviceList (ID TEXT(255), Name TEXT(25),
   CONSTRAINT PrimaryKey PRIMARY KEY (ID));
 
 CREATE TABLE CheckedOut (TxnID TEXT(50), RefN TEXT(25), DeviceID TEXT(255), Entity TEXT(209),
-  OldStatus BYTE, Class TEXT(159),
+  OldStatus TINYINT, Class TEXT(159),
   Addr1Line1 TEXT(41), Addr1Line2 TEXT(41), Addr1Line3 TEXT(41), Addr1Line4 TEXT(41),
   Addr1City TEXT(31), Addr1State TEXT(21), Addr1Zip TEXT(13),
   Addr2Line1 TEXT(41), Addr2Line2 TEXT(41), Addr2Line3 TEXT(41), Addr2Line4 TEXT(41),

@@ -62,8 +62,8 @@ Namespace Global.System.Data.OleDb
                 End If
                 Cmd.Parameters.Add(New SqliteParameter)
                 Cmd.Parameters(0).Value = restrictions(2)
-                Using Reader As IDataReader = Cmd.ExecuteReader
-                    Result.Load(Reader)
+                Using Adapter As New SqliteDataAdapter(Cmd)
+                    Adapter.Fill(Result)
                 End Using
             End Using
             Return Result
