@@ -7,5 +7,5 @@ dotnet build Verification.slnx -nologo -v:q
 if [ "${1:-}" = "test" ]; then
   runner=$(ls ~/.nuget/packages/xunit.runner.console/2.9.3/tools/net48/xunit.console.exe)
   cd tests/bin
-  MONO_IOMAP=all xvfb-run -a mono "$runner" Tests.dll -xml ../results.xml -parallel none
+  MONO_IOMAP=all xvfb-run -a mono "$runner" Tests.dll -xml ../results.xml -parallel none -noshadow
 fi
