@@ -1,5 +1,5 @@
 Imports System.IO
-Imports BausRapiLib
+Imports IxrorelRapiLib
 Imports System.Text
 Imports System.Threading
 Imports BausInterProcessCommunication

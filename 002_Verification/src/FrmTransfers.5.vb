@@ -1,6 +1,6 @@
 Imports System.IO
 Imports System.Threading
-Imports BausRapiLib
+Imports IxrorelRapiLib
 
 Partial Friend Class FrmTransfers
     Inherits System.Windows.Forms.Form

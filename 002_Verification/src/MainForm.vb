@@ -71,7 +71,7 @@ Partial Friend Class MainForm
     Friend WithEvents GridDetail As System.Windows.Forms.DataGridView
     Friend WithEvents GridErrors As System.Windows.Forms.DataGridView
     Friend WithEvents DGCDetailErrorsItem As System.Windows.Forms.DataGridViewTextBoxColumn
-    Friend WithEvents DGCDetailErrorsStatus As IxrorelRapiLib.DataGridViewStatusTextColumn
+    Friend WithEvents DGCDetailErrorsStatus As Verification.DataGridViewStatusTextColumn
     Friend WithEvents DGCDetailErrorsDesc As System.Windows.Forms.DataGridViewTextBoxColumn
     Friend WithEvents GridLIErrors As System.Windows.Forms.DataGridView
     Friend WithEvents GridSelectedMessages As System.Windows.Forms.DataGridView
@@ -100,7 +100,7 @@ Partial Friend Class MainForm
     Friend WithEvents MenuItem3 As System.Windows.Forms.ToolStripSeparator
     Friend WithEvents MenuItem5 As System.Windows.Forms.ToolStripSeparator
     Friend WithEvents MenuItem7 As System.Windows.Forms.ToolStripSeparator
-    Friend WithEvents DGCLIErrorsStatus As IxrorelRapiLib.DataGridViewStatusTextColumn
+    Friend WithEvents DGCLIErrorsStatus As Verification.DataGridViewStatusTextColumn
     Friend WithEvents DGCLIErrorsValue As System.Windows.Forms.DataGridViewTextBoxColumn
     Friend WithEvents DGCLIErrorsDesc As System.Windows.Forms.DataGridViewTextBoxColumn
     Friend WithEvents NUDDetail As System.Windows.Forms.NumericUpDown
@@ -116,7 +116,7 @@ Partial Friend Class MainForm
     Friend WithEvents DGCDetailType As System.Windows.Forms.DataGridViewTextBoxColumn
     Friend WithEvents DGCDetailOther1 As System.Windows.Forms.DataGridViewTextBoxColumn
     Friend WithEvents DGCDetailOther2 As System.Windows.Forms.DataGridViewTextBoxColumn
-    Friend WithEvents DGCDetailStatus As IxrorelRapiLib.DataGridViewCStatusTextColumn
+    Friend WithEvents DGCDetailStatus As Verification.DataGridViewCStatusTextColumn
     Friend WithEvents DGCDetailLoc As System.Windows.Forms.DataGridViewTextBoxColumn
     Friend WithEvents DGCDetailBarcode As System.Windows.Forms.DataGridViewTextBoxColumn
     Friend WithEvents DGCDetailLineQty As System.Windows.Forms.DataGridViewTextBoxColumn
@@ -167,7 +167,7 @@ Partial Friend Class MainForm
     Friend WithEvents DGCListMsg As System.Windows.Forms.DataGridViewTextBoxColumn
     Friend WithEvents DGCListItemCount As System.Windows.Forms.DataGridViewTextBoxColumn
     Friend WithEvents DGCListTotalAmount As System.Windows.Forms.DataGridViewTextBoxColumn
-    Friend WithEvents DGCListStatus As IxrorelRapiLib.DataGridViewStatusTextColumn
+    Friend WithEvents DGCListStatus As Verification.DataGridViewStatusTextColumn
     Friend WithEvents DGCListOther As System.Windows.Forms.DataGridViewTextBoxColumn
     ''' <summary>
     ''' A Process object keeps an operating-system handle open until it is disposed or closed, even
