@@ -612,7 +612,7 @@ Partial Class MainForm
             End Try
             ' OK marks the error as ignored; Cancel leaves it unchanged.
             If MsgBox(row.Desc, MsgBoxStyle.OkCancel, s) = MsgBoxResult.Ok Then
-                row.Status = CByte(Status.Ignore)
+                row.Status = CByte(ScanErrorStatus.Cleared)
             End If
             row = Nothing
         Catch ex As Exception
