@@ -384,8 +384,12 @@ Public MustInherit Class AccountBaseClass
         Return Globals.Status.Short
     End Function
 
-    ''' <summary>Only items in the item list (the item types switched on) can be scanned.</summary>
+    ''' <summary>
+    ''' Only items in the item list (the item types switched on) can be scanned, and not on a line
+    ''' that the accounting system marks as not scannable.
+    ''' </summary>
     Private Shared Function IsScannable(ByVal row As DataRow, ByVal QBD As QBData) As Boolean
+        If row.Table.Columns.Contains("Scanable") AndAlso row("Scanable").Equals(False) Then Return False
         Return Not IsDBNull(row("Name")) AndAlso QBD.ItemList.FindByName(CStr(row("Name"))) IsNot Nothing
     End Function
 
@@ -394,14 +398,17 @@ Public MustInherit Class AccountBaseClass
         row.Status = LineStatus(row.IsClosed, IsScannable(row, QBD), row.LineQty, row.PrevQty, row.ScanQty, row.RemQty)
     End Sub
 
-    ''' <summary>An item's total line is closed when all of its lines are.</summary>
+    ''' <summary>An item's total line is closed when all of its lines are, and scannable when one of them is.</summary>
     Public Sub SetLineStatus(ByVal row As QBData.TxnLineTotalRow)
         Dim QBD As QBData = CType(row.Table.DataSet, QBData)
-        Dim closed As Boolean = True
-        For Each line As QBData.TxnLineRow In QBD.TxnLine.FindRows(row.TxnID, row.Name)
+        Dim lines() As QBData.TxnLineRow = QBD.TxnLine.FindRows(row.TxnID, row.Name)
+        Dim closed As Boolean = lines.Length > 0
+        Dim scannable As Boolean = lines.Length = 0
+        For Each line As QBData.TxnLineRow In lines
             If Not line.IsClosed Then closed = False
+            If IsScannable(line, QBD) Then scannable = True
         Next
-        row.Status = LineStatus(closed, IsScannable(row, QBD), row.LineQty, row.PrevQty, row.ScanQty, row.RemQty)
+        row.Status = LineStatus(closed, scannable AndAlso IsScannable(row, QBD), row.LineQty, row.PrevQty, row.ScanQty, row.RemQty)
     End Sub
 
     ''' <summary>
@@ -464,7 +471,7 @@ Public MustInherit Class AccountBaseClass
         If lines.Length > 0 Then
             Dim lq, pq, sq, rq As Double
             For Each line As QBData.TxnLineRow In lines
-                If TestSite(line.Site) Then
+                If TestSite(Field(line, "Site")) Then
                     Dim c As Double = line.Conversion / total.Conversion
                     lq += line.LineQty * c
                     pq += line.PrevQty * c
@@ -489,31 +496,31 @@ Public MustInherit Class AccountBaseClass
     ''' transactions are out on a handheld.
     ''' </summary>
     Public Sub LoadScanData(ByVal QBD As QBData)
+        Dim scans As New DataTable
+        Dim co As New DataTable
         DbConn.Open()
         Try
-            Using cmd As OleDbCommand = DbConn.CreateCommand
-                cmd.CommandText = "SELECT TxnID, Item, Site, Qty, Conversion FROM ScanData"
-                Using r As OleDbDataReader = cmd.ExecuteReader
-                    While r.Read
-                        Dim line As QBData.TxnLineRow = QBD.TxnLine.FindRow(r.GetString(0), r.GetString(1), r.GetString(2))
-                        If line IsNot Nothing Then
-                            Dim q As Double = CDbl(r("Qty")) * If(IsDBNull(r("Conversion")), 1, CDbl(r("Conversion"))) / line.Conversion
-                            line.PrevQty = FixFloat(line.PrevQty + q)
-                            line.RemQty = FixFloat(line.RemQty - q)
-                        End If
-                    End While
-                End Using
-                m_CheckedOut.Clear()
-                cmd.CommandText = "SELECT TxnID FROM CheckedOut"
-                Using r As OleDbDataReader = cmd.ExecuteReader
-                    While r.Read
-                        m_CheckedOut.Add(r.GetString(0))
-                    End While
-                End Using
-            End Using
+            Dim da As New OleDbDataAdapter
+            da.SelectCommand = DbConn.CreateCommand
+            da.SelectCommand.CommandText = "SELECT TxnID, Item, Site, Qty, Conversion FROM ScanData"
+            da.Fill(scans)
+            da.SelectCommand.CommandText = "SELECT TxnID FROM CheckedOut"
+            da.Fill(co)
         Finally
             DbConn.Close()
         End Try
+        For Each r As DataRow In scans.Rows
+            Dim line As QBData.TxnLineRow = QBD.TxnLine.FindRow(CStr(r("TxnID")), CStr(r("Item")), CStr(r("Site")))
+            If line IsNot Nothing Then
+                Dim q As Double = CDbl(r("Qty")) * If(IsDBNull(r("Conversion")), 1, CDbl(r("Conversion"))) / line.Conversion
+                line.PrevQty = FixFloat(line.PrevQty + q)
+                line.RemQty = FixFloat(line.RemQty - q)
+            End If
+        Next
+        m_CheckedOut.Clear()
+        For Each r As DataRow In co.Rows
+            m_CheckedOut.Add(CStr(r("TxnID")))
+        Next
     End Sub
 
     ''' <summary>
@@ -524,7 +531,7 @@ Public MustInherit Class AccountBaseClass
         DbConn.Open()
         Try
             For Each line As QBData.TxnLineRow In lines.Select("TxnID = '" & txn.Replace("'", "''") & "' AND ScanQty <> 0 AND Name IS NOT NULL")
-                WriteScanData(txn, line.Name, line.ScanQty, line.Conversion, line.Site)
+                WriteScanData(txn, line.Name, line.ScanQty, line.Conversion, Field(line, "Site"))
                 line.PrevQty = FixFloat(line.PrevQty + line.ScanQty)
                 line.RemQty = FixFloat(line.RemQty - line.ScanQty)
                 line.ScanQty = 0
@@ -559,44 +566,46 @@ Public MustInherit Class AccountBaseClass
 
     ''' <summary>Adds to the scan data row of the line (in that row's unit), making or removing it.</summary>
     Private Sub WriteScanData(ByVal txn As String, ByVal item As String, ByVal qty As Double, ByVal conversion As Double, ByVal site As String)
-        Using cmd As OleDbCommand = DbConn.CreateCommand
-            cmd.CommandText = "SELECT Qty, Conversion FROM ScanData WHERE TxnID = ? AND Item = ? AND Site = ?"
-            AddKey(cmd, txn, item, site)
-            Dim old As Double = 0
-            Dim conv As Double = conversion
-            Dim found As Boolean
-            Using r As OleDbDataReader = cmd.ExecuteReader
-                If r.Read Then
-                    found = True
-                    old = CDbl(r("Qty"))
-                    If Not IsDBNull(r("Conversion")) Then conv = CDbl(r("Conversion"))
-                End If
-            End Using
-            Dim total As Double = FixFloat(old + qty * conversion / conv)
-            cmd.Parameters.Clear()
-            If found AndAlso total = 0 Then
-                cmd.CommandText = "DELETE FROM ScanData WHERE TxnID = ? AND Item = ? AND Site = ?"
-            ElseIf found Then
-                cmd.CommandText = "UPDATE ScanData SET Qty = ?, Conversion = ?, TStamp = ? WHERE TxnID = ? AND Item = ? AND Site = ?"
-                cmd.Parameters.AddWithValue("Qty", total)
-                cmd.Parameters.AddWithValue("Conversion", conv)
-                cmd.Parameters.AddWithValue("TStamp", Now)
-            Else
-                cmd.CommandText = "INSERT INTO ScanData (Qty, Conversion, TStamp, TxnID, Item, Site) VALUES (?, ?, ?, ?, ?, ?)"
-                cmd.Parameters.AddWithValue("Qty", total)
-                cmd.Parameters.AddWithValue("Conversion", conv)
-                cmd.Parameters.AddWithValue("TStamp", Now)
+        Dim old As New DataTable
+        Dim da As New OleDbDataAdapter
+        da.SelectCommand = KeyCommand("SELECT Qty, Conversion FROM ScanData", txn, item, site)
+        da.Fill(old)
+        Dim conv As Double = conversion
+        Dim total As Double = qty
+        Dim cmd As OleDbCommand
+        If old.Rows.Count = 0 Then
+            cmd = KeyCommand("INSERT INTO ScanData (Qty, Conversion, TStamp, TxnID, Item, Site) VALUES (?, ?, ?, ?, ?, ?)", txn, item, site)
+        Else
+            If Not IsDBNull(old.Rows(0)("Conversion")) Then conv = CDbl(old.Rows(0)("Conversion"))
+            total = FixFloat(CDbl(old.Rows(0)("Qty")) + qty * conversion / conv)
+            If total = 0 Then
+                KeyCommand("DELETE FROM ScanData", txn, item, site).ExecuteNonQuery()
+                Return
             End If
-            AddKey(cmd, txn, item, site)
-            cmd.ExecuteNonQuery()
-        End Using
+            cmd = KeyCommand("UPDATE ScanData SET Qty = ?, Conversion = ?, TStamp = ?", txn, item, site)
+        End If
+        cmd.Parameters.Insert(0, Param("TStamp", OleDbType.Date, Now))
+        cmd.Parameters.Insert(0, Param("Conversion", OleDbType.Double, conv))
+        cmd.Parameters.Insert(0, Param("Qty", OleDbType.Double, total))
+        cmd.ExecuteNonQuery()
     End Sub
 
-    Private Shared Sub AddKey(ByVal cmd As OleDbCommand, ByVal txn As String, ByVal item As String, ByVal site As String)
-        cmd.Parameters.AddWithValue("TxnID", txn)
-        cmd.Parameters.AddWithValue("Item", item)
-        cmd.Parameters.AddWithValue("Site", site)
-    End Sub
+    ''' <summary>A command on one scan data row: the key is the WHERE clause, or the last three values of an INSERT.</summary>
+    Private Shared Function KeyCommand(ByVal sql As String, ByVal txn As String, ByVal item As String, ByVal site As String) As OleDbCommand
+        Dim cmd As OleDbCommand = DbConn.CreateCommand
+        cmd.CommandText = sql
+        If Not sql.StartsWith("INSERT") Then cmd.CommandText &= " WHERE TxnID = ? AND Item = ? AND Site = ?"
+        cmd.Parameters.Add(Param("TxnID", OleDbType.VarWChar, txn))
+        cmd.Parameters.Add(Param("Item", OleDbType.VarWChar, item))
+        cmd.Parameters.Add(Param("Site", OleDbType.VarWChar, site))
+        Return cmd
+    End Function
+
+    Private Shared Function Param(ByVal name As String, ByVal type As OleDbType, ByVal value As Object) As OleDbParameter
+        Dim p As New OleDbParameter(name, type)
+        p.Value = value
+        Return p
+    End Function
 
     ''' <summary>Sums the transaction's total lines again and sets its status.</summary>
     Private Sub SetTxnLines(ByVal QBD As QBData, ByVal txn As String)

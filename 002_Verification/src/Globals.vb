@@ -17,13 +17,20 @@ Public Module Globals
         NonScanable = 6
     End Enum
 
+    ''' <summary>The accounting plug-in, loaded by Main.</summary>
+    Public base As AccountBaseClass
     Public DbConn As OleDbConnection
     Public AppPath As String = Path.GetDirectoryName(GetType(Globals).Assembly.Location)
     Public LookUpLink As String = AppPath & "\LookUp.exe"
     Public Version As String = GetType(Globals).Assembly.GetName.Version.ToString
     Public Major As Integer = GetType(Globals).Assembly.GetName.Version.Major
 
+    ''' <summary>
+    ''' Loads the accounting plug-in by name from its assembly in the program folder, then makes the
+    ''' program's database connection. (Application.Run(New MainForm) follows once MainForm builds.)
+    ''' </summary>
     Public Sub Main()
+        base = CType(Reflection.Assembly.LoadFrom(Path.Combine(AppPath, "QBAccountBase.dll")).CreateInstance("QBAccountBase.QBSalesOrders"), AccountBaseClass)
         DbConn = New OleDbConnection("Provider=Microsoft.Jet.OLEDB.4.0;Data Source=" & AppPath & "\Verification.mdb")
     End Sub
 
