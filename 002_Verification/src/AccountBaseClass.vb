@@ -30,6 +30,7 @@ Public MustInherit Class AccountBaseClass
     Private m_ReportTime As Date = Now
     Private m_RefN As String = String.Empty
 
+    ''' <summary>The window for the company with this id; the base keeps nothing per company.</summary>
     Public Sub New(ByVal id As Guid)
         Me.FormBorderStyle = Windows.Forms.FormBorderStyle.FixedToolWindow
         Me.StartPosition = FormStartPosition.CenterScreen
