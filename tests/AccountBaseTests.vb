@@ -16,13 +16,10 @@ Public Class AccountBaseTests
         End Sub
     End Class
 
-    Private ReadOnly Program As Reflection.Assembly = GetType(Globals).Assembly
-    Private ReadOnly Folder As String = Path.GetDirectoryName(New Uri(Program.CodeBase).LocalPath)
     Private ReadOnly Base As New NoAccounting
 
     Public Sub New()
-        Globals.DbConn = Activator.CreateInstance(Program.GetType("System.Data.OleDb.OleDbConnection"), _
-            "Provider=Microsoft.Jet.OLEDB.4.0;Data Source=" & Folder & "\Verification.mdb")
+        Globals.DbConn = FreshConnection("AccountBaseTests")
     End Sub
 
     ''' <summary>An order with item lines as the plug-in loads them (Conversion 1, the items in the item list).</summary>

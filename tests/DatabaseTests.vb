@@ -10,17 +10,13 @@ Imports System.Text.RegularExpressions
 ''' </summary>
 Public Class DatabaseTests
 
-    Private ReadOnly Program As Reflection.Assembly = GetType(Verification.Globals).Assembly
-    ' Where the tests run from: under the runner's shadow copy, Globals.AppPath is the copy's folder.
-    Private ReadOnly Folder As String = Path.GetDirectoryName(New Uri(Program.CodeBase).LocalPath)
     Private Identity As Object
     Private Checked As Integer
 
     <Fact()> _
     Public Sub EveryDesignerAdapterSavesAndReloadsARow()
         Dim Problems As New List(Of String)
-        Dim Conn As Object = Activator.CreateInstance(Program.GetType("System.Data.OleDb.OleDbConnection"), _
-            "Provider=Microsoft.Jet.OLEDB.4.0;Data Source=" & Folder & "\Verification.mdb")
+        Dim Conn As Object = FreshConnection("DatabaseTests")
         Conn.Open()
         Try
             CheckForm("MainForm", "MainForm.6.vb", "M", Conn, Problems)
