@@ -1,0 +1,111 @@
+Imports System.Collections.Specialized
+
+''' <summary>
+''' Edits the settings the program reads, one page per group; MainForm enables the pages from the
+''' user's rights. A control whose Tag names a setting shows and saves that setting. The column
+''' lists (DsPropertiesData) are filled by MainForm and saved into Base.ListCols / DetailCols.
+''' OK saves My.Settings and sets Saved.
+''' </summary>
+Friend Class FrmProperties
+
+    Friend Const PageCount As Integer = 8
+
+    Public DsQb As QBData
+    Public Saved As Boolean = False
+    Private m_sites As QBData.SitesRow()
+
+    Private Sub FrmProperties_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
+        Me.CmbPort.Items.AddRange(IO.Ports.SerialPort.GetPortNames)
+        Me.CmbBaud.Items.AddRange(New Object() {1200, 2400, 4800, 9600, 19200, 38400, 57600, 115200})
+        For Each p As IO.Ports.Parity In [Enum].GetValues(GetType(IO.Ports.Parity))
+            Me.CmbParity.Items.Add(p)
+        Next
+        For Each s As IO.Ports.StopBits In [Enum].GetValues(GetType(IO.Ports.StopBits))
+            Me.CmbStopBits.Items.Add(s)
+        Next
+        Me.CmbUpdateType.Items.AddRange([Enum].GetNames(GetType(UpdateType)))
+        Me.CmbShipDateSrc.Items.AddRange(New Object() {"Transaction Date", "Import Date"})
+        Me.CmbSaveFreq.Items.AddRange(New Object() {"Always", "Years", "Months", "Weeks", "Days"})
+        For Each r As QBData.CustomFieldsRow In DsQb.CustomFields.Select("", "Index")
+            Me.CmbBarcode.Items.Add(r.Name)
+            Me.CmbLocation.Items.Add(r.Name)
+            Me.CmbOther1.Items.Add(r.Name)
+            Me.CmbOther2.Items.Add(r.Name)
+        Next
+        m_sites = DsQb.Sites.Select("", "Name")
+        For Each r As QBData.SitesRow In m_sites
+            Me.LstSites.Items.Add(r.Name, My.Settings.SiteFilter Is Nothing OrElse Not My.Settings.SiteFilter.Contains(r.ListID))
+        Next
+        For Each de As DictionaryEntry In My.Settings.TxnAccounts
+            Me.GridAccounts.Rows.Add(de.Key, de.Value)
+        Next
+        For Each g As DataGridView In New DataGridView() {Me.GridListCols, Me.GridDetailCols}
+            g.Columns("Name").Visible = False
+            g.Columns("Header").ReadOnly = True
+        Next
+        LoadValues(Me)
+    End Sub
+
+    ''' <summary>The control property that shows a setting.</summary>
+    Private Function ValueProperty(ByVal c As Control) As String
+        If TypeOf c Is CheckBox Then Return "Checked"
+        If TypeOf c Is NumericUpDown Then Return "Value"
+        If TypeOf c Is Button Then Return "BackColor"
+        If TypeOf c Is ComboBox AndAlso CType(c, ComboBox).DropDownStyle = ComboBoxStyle.DropDownList Then
+            If My.Settings.Properties(c.Tag).PropertyType Is GetType(Integer) Then Return "SelectedIndex"
+            Return "SelectedItem"
+        End If
+        Return "Text"
+    End Function
+
+    Private Sub LoadValues(ByVal parent As Control)
+        For Each c As Control In parent.Controls
+            If c.Tag IsNot Nothing Then CallByName(c, ValueProperty(c), CallType.Set, My.Settings(c.Tag))
+            LoadValues(c)
+        Next
+    End Sub
+
+    Private Sub SaveValues(ByVal parent As Control)
+        For Each c As Control In parent.Controls
+            If c.Tag IsNot Nothing Then
+                My.Settings(c.Tag) = Convert.ChangeType(CallByName(c, ValueProperty(c), CallType.Get), My.Settings.Properties(c.Tag).PropertyType)
+            End If
+            SaveValues(c)
+        Next
+    End Sub
+
+    Private Sub BtColor_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles BtNSBack.Click, BtNSFore.Click, BtCBack.Click, BtCFore.Click, BtOBack.Click, BtOFore.Click
+        Me.ColorDialog.Color = sender.BackColor
+        If Me.ColorDialog.ShowDialog(Me) = Windows.Forms.DialogResult.OK Then sender.BackColor = Me.ColorDialog.Color
+    End Sub
+
+    Private Sub BtOK_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles BtOK.Click
+        Me.Validate()
+        SaveValues(Me)
+
+        Dim filter As New StringCollection
+        For i As Integer = 0 To m_sites.Length - 1
+            If Not Me.LstSites.GetItemChecked(i) Then filter.Add(m_sites(i).ListID)
+        Next
+        My.Settings.SiteFilter = filter
+
+        My.Settings.TxnAccounts.Clear()
+        For Each r As DataGridViewRow In Me.GridAccounts.Rows
+            If Not r.IsNewRow AndAlso CStr(r.Cells(0).Value) <> "" Then My.Settings.TxnAccounts(r.Cells(0).Value) = CStr(r.Cells(1).Value)
+        Next
+
+        For Each r As DsPropertiesData.ListGridRow In Me.DsPropertiesData.ListGrid
+            Globals.base.ListCols.Visible(r.Name) = r.Visible
+            Globals.base.ListCols.Order(r.Name) = r.DisplayIndex
+        Next
+        For Each r As DsPropertiesData.DetailGridRow In Me.DsPropertiesData.DetailGrid
+            Globals.base.DetailCols.Visible(r.Name) = r.Visible
+            Globals.base.DetailCols.Order(r.Name) = r.DisplayIndex
+        Next
+
+        My.Settings.Save()
+        Saved = True
+        Me.DialogResult = Windows.Forms.DialogResult.OK
+    End Sub
+
+End Class
