@@ -1,9 +1,33 @@
+Imports System.Linq
 Imports System.Windows.Forms
 
 Public Class DialogTests
 
-    ''' <summary>Chooses a range in FrmGetTxn as the user does and reads what MainForm passes to GetTxns.</summary>
-    Private Function Choose(ByVal page As Integer, ByVal fill As Action(Of FrmGetTxn)) As FrmGetTxn
+    Private ReadOnly Settings As Verification.My.MySettings = Verification.My.Settings
+
+    ''' <summary>The accounting plug-in's base with nothing overridden.</summary>
+    Private Class PlainBase
+        Inherits AccountBaseClass
+        Public Sub New()
+            MyBase.New(Guid.Empty)
+        End Sub
+    End Class
+
+    Public Sub New()
+        If Verification.Globals.base Is Nothing Then Verification.Globals.base = New PlainBase
+    End Sub
+
+    Private Shared Function AddRow(ByVal t As DataTable, ByVal ParamArray values() As Object) As DataRow
+        Dim r As DataRow = t.NewRow
+        For i As Integer = 0 To values.Length - 1 Step 2
+            r(CStr(values(i))) = values(i + 1)
+        Next
+        t.Rows.Add(r)
+        Return r
+    End Function
+
+    ''' <summary>Chooses a range in FrmGetTxn as the user does; MainForm passes its values to GetTxns.</summary>
+    Private Shared Function Choose(ByVal page As Integer, ByVal fill As Action(Of FrmGetTxn)) As FrmGetTxn
         Dim frm As New FrmGetTxn
         frm.Show()
         frm.Tabs.SelectedIndex = page
@@ -12,6 +36,19 @@ Public Class DialogTests
         Assert.Equal(DialogResult.OK, frm.DialogResult)
         frm.Close()
         Return frm
+    End Function
+
+    ''' <summary>Exports the report through FrmPrint as the user does and returns the file's text.</summary>
+    Private Shared Function Export(ByVal report As CrystalDecisions.CrystalReports.Engine.ReportDocument) As String
+        Dim path As String = IO.Path.GetTempFileName
+        Dim frm As New FrmPrint(report)
+        frm.Show()
+        frm.ChFile.Checked = True
+        frm.CmbType.Text = "Text"
+        frm.TxtPath.Text = path
+        frm.BtPrint.PerformClick()
+        frm.Dispose()
+        Return IO.File.ReadAllText(path)
     End Function
 
     <Fact()> _
@@ -34,6 +71,86 @@ Public Class DialogTests
 
         ' The page last used opens next time.
         Assert.Equal(1, New FrmGetTxn().Type)
+    End Sub
+
+    <Fact()> _
+    Public Sub PropertiesSavedComeBackOnReload()
+        Dim q As New QBData
+        AddRow(q.Sites, "ListID", "S1", "Name", "Main")
+        AddRow(q.Sites, "ListID", "S2", "Name", "Annex")
+        AddRow(q.CustomFields, "Index", 0, "Name", "UPC")
+        Dim frm As New FrmProperties
+        frm.DsPropertiesData.ListGrid.AddListGridRow("PO #", "DGCListPON", True, 4)
+        frm.DsQb = q
+        frm.Show()
+        frm.CmbParity.SelectedItem = IO.Ports.Parity.Even
+        frm.NumDatabits.Value = 7
+        frm.CmbBarcode.Text = "UPC"
+        frm.CmbSaveFreq.SelectedIndex = 3
+        frm.LstSites.SetItemChecked(0, False)
+        frm.GridAccounts.Rows.Add("cad", "Sales CA")
+        frm.DsPropertiesData.ListGrid(0).Visible = False
+        frm.BtOK.PerformClick()
+        Assert.True(frm.Saved)
+        frm.Dispose()
+
+        Settings.Reload()
+        Assert.Equal(IO.Ports.Parity.Even, Settings.Parity)
+        Assert.Equal(7, Settings.Databits)
+        Assert.Equal("UPC", Settings.Barcode)
+        Assert.Equal(3, Settings.SaveFreq)
+        Assert.Equal(New String() {"S2"}, Settings.SiteFilter.Cast(Of String).ToArray)
+        Assert.Equal("Sales CA", Settings.TxnAccounts("cad"))
+        Assert.False(Settings.ListCols.Visible("DGCListPON"))
+
+        ' The dialog shows them again.
+        frm = New FrmProperties
+        frm.DsQb = q
+        frm.Show()
+        Assert.Equal(IO.Ports.Parity.Even, frm.CmbParity.SelectedItem)
+        Assert.Equal(7D, frm.NumDatabits.Value)
+        Assert.False(frm.LstSites.GetItemChecked(0))
+        Assert.True(frm.LstSites.GetItemChecked(1))
+        frm.Dispose()
+    End Sub
+
+    <Fact()> _
+    Public Sub PackingSlipOfScannedOrderExportsLinesAndSerials()
+        Dim q As New QBData
+        Dim t As QBData.TransactionRow = AddRow(q.Transaction, "TxnID", "T1", "RefN", "1001", "Name", "Acme Stores")
+        AddRow(q.TxnLineTotal, "TxnID", "T1", "Name", "Widget", "Description", "Blue widget", "LineQty", 2.0, "PrevQty", 0.0, "ScanQty", 2.0, "Unit", "ea")
+        AddRow(q.TxnLineTotal, "TxnID", "T1", "Name", "Gadget", "Description", "Gadget", "LineQty", 1.0, "PrevQty", 0.0, "ScanQty", 1.0, "Unit", "ea")
+        Verification.Globals.base.LoadPackingSlip(q, t, 0)
+        q.PackSlipLIDetail.AddPackSlipLIDetailRow("Widget", "SN-0001", 1)
+        q.PackSlipLIDetail.AddPackSlipLIDetailRow("Widget", "SN-0002", 1)
+
+        Dim text As String = Export(New PackingSlip(q, Verification.Globals.base.GetReportData()))
+        For Each expected As String In New String() {"1001", "Acme Stores", "Blue widget", "Gadget", "SN-0001", "SN-0002"}
+            Assert.Contains(expected, text)
+        Next
+    End Sub
+
+    <Fact()> _
+    Public Sub PickListExportsOpenLinesOfListedOrders()
+        Dim q As New QBData
+        For Each id As String In New String() {"T1", "T2", "T3"}
+            AddRow(q.Transaction, "TxnID", id, "RefN", "10" & id)
+        Next
+        AddRow(q.TxnLine, "TxnID", "T1", "Name", "Widget", "IsClosed", False, "RemQty", 3.0, "Status", 0)
+        AddRow(q.TxnLine, "TxnID", "T1", "Name", "Bolt", "IsClosed", True, "RemQty", 5.0, "Status", 0)
+        AddRow(q.TxnLine, "TxnID", "T2", "Name", "Gadget", "IsClosed", False, "RemQty", 1.0, "Status", 3)
+        AddRow(q.TxnLine, "TxnID", "T2", "Name", "Freight", "IsClosed", False, "RemQty", 1.0, "Status", 6)
+        AddRow(q.TxnLine, "TxnID", "T2", "Name", "Nut", "IsClosed", False, "RemQty", 0.0, "Status", 2)
+        AddRow(q.TxnLine, "TxnID", "T3", "Name", "Thing", "IsClosed", False, "RemQty", 2.0, "Status", 0)
+        q.Selector2.AddSelector2Row("T1")
+        q.Selector2.AddSelector2Row("T2")
+
+        Dim text As String = Export(New PickList(q, Verification.Globals.base.GetReportData()))
+        Assert.Contains("Widget", text)
+        Assert.Contains("Gadget", text)
+        For Each left As String In New String() {"Bolt", "Freight", "Nut", "Thing", "10T3"}
+            Assert.DoesNotContain(left, text)
+        Next
     End Sub
 
 End Class

@@ -14,29 +14,7 @@ Partial Friend Class FrmTransfers
 	End Function
 
 	Private Sub CheckInTxn(ByVal TxnID As String)
-		Dim rowco As DeviceData.CheckedOutRow = DsDeviceData.CheckedOut.FindByTxnID(TxnID)
-		Dim row As QBData.TransactionRow = Nothing
-		Try
-			' Select(...)(0) throws when nothing matches, and the empty catch leaves row as
-			' Nothing.
-			row = qbd.Transaction.Select("TxnID = '" & TxnID & "'")(0)
-		Catch ex As Exception
-
-		End Try
-		If Not row Is Nothing Then
-			' Status 0 is the code the Open filter button shows. Checking in undoes the 5 set in
-			' CheckOutTxn, which the row filter always hides.
-			row.Status = 0
-			base.SetTxnStatus(row, qbd)
-			qbd.AcceptChanges()
-		End If
-		rowco.Delete()
-		base.CheckInTxn(TxnID)
-		Dim row2 As DeviceData.CheckedOutLinesRow
-		Dim rows As DataRow() = DsDeviceData.CheckedOutLines.Select("TxnID = '" & TxnID & "'")
-		For Each row2 In rows
-			row2.Delete()
-		Next
+		CheckInRows(qbd, DsDeviceData, TxnID)
 		' Update must run before AcceptChanges. Accepting first would drop the deleted rows, and
 		' the database would never remove them.
 		With DsDeviceData
@@ -51,136 +29,7 @@ Partial Friend Class FrmTransfers
 	End Sub
 
 	Private Sub CheckOutTxn(ByVal TxnID As String)
-		Dim rowHH As DeviceData.CheckedOutRow = Nothing
-		Dim row As QBData.TransactionRow = Nothing
-		Try
-			row = qbd.Transaction.Select("TxnID = '" & TxnID & "'")(0)
-		Catch ex As Exception
-
-		End Try
-		If Not row Is Nothing Then
-			rowHH = DsDeviceData.CheckedOut.NewCheckedOutRow()
-			rowHH.TxnID = TxnID
-			rowHH.RefN = row.RefN
-			rowHH.DeviceID = DeviceID
-			' Typed row getters throw on DBNull, so each optional field is copied on its own. A
-			' null field stays unset on rowHH and the rest still copy.
-			Try
-				rowHH.Entity = row.Name
-			Catch ex As Exception
-			End Try
-			rowHH.OldStatus = row.Status
-			If (row.Is_ClassNull) Then
-				rowHH._Class = ""
-			Else
-				rowHH._Class = row._Class
-			End If
-			Try
-				rowHH.Addr1City = row.Addr1City
-			Catch ex As Exception
-			End Try
-			Try
-				rowHH.Addr1Line1 = row.Addr1Line1
-			Catch ex As Exception
-			End Try
-			Try
-				rowHH.Addr1Line2 = row.Addr1Line2
-			Catch ex As Exception
-			End Try
-			Try
-				rowHH.Addr1Line3 = row.Addr1Line3
-			Catch ex As Exception
-			End Try
-			Try
-				rowHH.Addr1Line4 = row.Addr1Line4
-			Catch ex As Exception
-			End Try
-			Try
-				rowHH.Addr1Zip = row.Addr1Zip
-			Catch ex As Exception
-			End Try
-			Try
-				rowHH.Addr1State = row.Addr1State
-			Catch ex As Exception
-			End Try
-			Try
-				rowHH.Addr2City = row.Addr2City
-			Catch ex As Exception
-			End Try
-			Try
-				rowHH.Addr2Line1 = row.Addr2Line1
-			Catch ex As Exception
-			End Try
-			Try
-				rowHH.Addr2Line2 = row.Addr2Line2
-			Catch ex As Exception
-			End Try
-			Try
-				rowHH.Addr2Line3 = row.Addr2Line3
-			Catch ex As Exception
-			End Try
-			Try
-				rowHH.Addr2Line4 = row.Addr2Line4
-			Catch ex As Exception
-			End Try
-			Try
-				rowHH.Addr2Zip = row.Addr2Zip
-			Catch ex As Exception
-			End Try
-			Try
-				rowHH.Addr2State = row.Addr2State
-			Catch ex As Exception
-			End Try
-			Try
-				rowHH.DueDate = row.DueDate
-			Catch ex As Exception
-
-			End Try
-			Try
-				rowHH.DDate = row.DDate
-			Catch ex As Exception
-			End Try
-			Try
-				rowHH.ShipMethod = row.ShipMethod
-			Catch ex As Exception
-			End Try
-			Try
-				rowHH.Msg = row.Msg
-			Catch ex As Exception
-			End Try
-			Try
-				rowHH.PON = row.PON
-			Catch ex As Exception
-			End Try
-
-			DsDeviceData.CheckedOut.AddCheckedOutRow(rowHH)
-			base.CheckOutTxn(rowHH)
-
-			' Status 5 is excluded by the "Status < 5" term of the list filter, so checked-out
-			' orders drop out of LVTxns.
-			row.Status = 5
-			qbd.AcceptChanges()
-		End If
-
-		Dim rowl As QBData.TxnLineRow
-		' Unlike SendTxn, this does not require RemQty > 0. Lines with nothing remaining are
-		' stored here even though they were not sent.
-		For Each row2 As DataRow In qbd.TxnLine.Select("TxnID = '" & TxnID & "' And IsClosed = 0 And Status <> 6")
-			rowl = row2
-			If Not rowl.IsNameNull Then
-				Dim desc As String
-				Try
-					desc = rowl.Description
-				Catch ex As Exception
-					desc = ""
-				End Try
-				' A 300-character description is stored as its first 255 characters.
-				If desc.Length > 255 Then
-					desc = desc.Substring(0, 255)
-				End If
-				DsDeviceData.CheckedOutLines.AddCheckedOutLinesRow(TxnID, rowl.Name, rowl.Site, rowl.LineQty, rowl.PrevQty, desc, rowl.Unit, rowl.Conversion, rowl.SiteName)
-			End If
-		Next
+		CheckOutRows(qbd, DsDeviceData, TxnID, DeviceID)
 		With DsDeviceData
 			If .HasChanges Then
 				DbConn.Open()
@@ -465,105 +314,7 @@ Partial Friend Class FrmTransfers
 		Dim filename As String = Globals.AppPath & "\Exports\" & Me.Pattern.Replace("*", lvi.SubItems(0).Text & "_" & lvi.SubItems(1).Text.Trim("*"))
 		Dim build = New Text.StringBuilder()
 		Try
-			' The HD record is tab-separated: TxnID, RefN, Name, DDate, "Open", LIMode, ScnPat.
-			' Null fields stay empty so column positions hold.
-			build.Append("HD")
-			build.Append(vbTab)
-			Dim row As QBData.TransactionRow = qbd.Transaction.Select("TxnID = '" & lvi.SubItems(0).Text & "'")(0)
-			build.Append(row.TxnID)
-			build.Append(vbTab)
-			build.Append(row.RefN)
-			build.Append(vbTab)
-			If (Not row.IsNameNull) Then
-				build.Append(row.Name)
-			End If
-			build.Append(vbTab)
-			If (Not row.IsDDateNull) Then
-				build.Append(row.DDate)
-			End If
-			build.Append(vbTab)
-			build.Append("Open")
-			build.Append(vbTab)
-			build.Append(base.LIMode)
-			build.Append(vbTab)
-			build.Append(ScnPat)
-			build.Append(vbNewLine)
-			Dim rowl As QBData.TxnLineRow
-
-			For Each row2 As DataRow In qbd.TxnLine.Select("TxnID = '" & lvi.SubItems(0).Text & "' And IsClosed = 0 And RemQty > 0 And Status <> " & 6)
-				rowl = row2
-				' Cleared before the site check, so an order whose lines are all site-filtered
-				' still counts as not empty.
-				Empty = False
-				If Not TestIsSiteFilter(rowl) Then
-					build.Append("DT")
-					build.Append(vbTab)
-					If (Not rowl.IsNameNull) Then
-						build.Append(rowl.Name)
-					End If
-					build.Append(vbTab)
-					If (Not rowl.IsBarcodeNull) Then
-						build.Append(rowl.Barcode)
-					End If
-					build.Append(vbTab)
-					' CR, LF and tab would break the record and field layout, so they become
-					' spaces before the cut to 160 characters.
-					If Not rowl.IsDescriptionNull Then build.Append(Left(rowl.Description.Replace(vbCr, " ").Replace(vbLf, " ").Replace(vbTab, " "), 160))
-					build.Append(vbTab)
-					If (Not rowl.IsLocationNull) Then
-						build.Append(rowl.Location)
-					End If
-					build.Append(vbTab)
-					' Remaining quantity is written both here and as the last field, with a 0
-					' between. Null or non-positive gives 0. CInt rounds half to even, so 2.5
-					' gives 2.
-					If (Not rowl.IsRemQtyNull AndAlso CInt(rowl.RemQty) > 0) Then
-						build.Append(CInt(rowl.RemQty))
-					Else
-						build.Append(0)
-					End If
-                    build.Append(vbTab)
-                    build.Append(0)
-                    build.Append(vbTab)
-                    If (Not rowl.IsHasSerialNull) Then
-                        build.Append(rowl.HasSerial)
-                    Else
-                        build.Append(False)
-                    End If
-                    build.Append(vbTab)
-                    If (Not rowl.IsHasLotNull) Then
-                        build.Append(rowl.HasLot)
-                    Else
-                        build.Append(False)
-                    End If
-                    build.Append(vbTab)
-                    If (Not rowl.IsUnitNull) Then
-                        build.Append(rowl.Unit)
-                    Else
-                        ' Missing values default to False for serial and lot, "ea" for unit and 1
-                        ' for conversion.
-                        build.Append("ea")
-                    End If
-                    build.Append(vbTab)
-					Try
-						build.Append(rowl.Site)
-					Catch ex As Exception
-					End Try
-					build.Append(vbTab)
-					If (Not rowl.IsConversionNull) Then
-						build.Append(rowl.Conversion)
-					Else
-						build.Append(1)
-					End If
-					build.Append(vbTab)
-					If (Not rowl.IsRemQtyNull AndAlso CInt(rowl.RemQty) > 0) Then
-						build.Append(CInt(rowl.RemQty))
-					Else
-						build.Append(0)
-					End If
-					build.Append(vbNewLine)
-				End If
-			Next
+			build.Append(TxnFileText(qbd, lvi, ScnPat, Empty))
 			' The message does not stop the send. A header-only file is still written and
 			' transferred.
 			If (Empty) Then
@@ -601,16 +352,6 @@ Partial Friend Class FrmTransfers
         SendSites()
 
     End Sub
-
-    Private Function TestIsSiteFilter(ByVal row As QBData.TxnLineRow) As Boolean
-        Try
-            ' Any exception counts as not filtered, so the line is sent.
-            Return My.Settings.SiteFilter.Contains(row.Site)
-        Catch ex As Exception
-
-        End Try
-        Return False
-    End Function
 
     Private Sub SendSites()
         Dim dest As String = MobilePath & "\Imports\SITES.txt"
