@@ -78,17 +78,14 @@ Public Class DialogTests
         Dim q As New QBData
         AddRow(q.Sites, "ListID", "S1", "Name", "Main")
         AddRow(q.Sites, "ListID", "S2", "Name", "Annex")
-        AddRow(q.CustomFields, "Index", 0, "Name", "UPC")
         Dim frm As New FrmProperties
         frm.DsPropertiesData.ListGrid.AddListGridRow("PO #", "DGCListPON", True, 4)
         frm.DsQb = q
         frm.Show()
         frm.CmbParity.SelectedItem = IO.Ports.Parity.Even
         frm.NumDatabits.Value = 7
-        frm.CmbBarcode.Text = "UPC"
         frm.CmbSaveFreq.SelectedIndex = 3
         frm.LstSites.SetItemChecked(0, False)
-        frm.GridAccounts.Rows.Add("cad", "Sales CA")
         frm.DsPropertiesData.ListGrid(0).Visible = False
         frm.BtOK.PerformClick()
         Assert.True(frm.Saved)
@@ -97,10 +94,8 @@ Public Class DialogTests
         Settings.Reload()
         Assert.Equal(IO.Ports.Parity.Even, Settings.Parity)
         Assert.Equal(7, Settings.Databits)
-        Assert.Equal("UPC", Settings.Barcode)
         Assert.Equal(3, Settings.SaveFreq)
         Assert.Equal(New String() {"S2"}, Settings.SiteFilter.Cast(Of String).ToArray)
-        Assert.Equal("Sales CA", Settings.TxnAccounts("cad"))
         Assert.False(Settings.ListCols.Visible("DGCListPON"))
 
         ' The dialog shows them again.

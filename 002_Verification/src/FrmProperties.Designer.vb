@@ -53,8 +53,14 @@ Partial Class FrmProperties
         Me.BtOFore = New System.Windows.Forms.Button
         Me.LblListCols = New System.Windows.Forms.Label
         Me.GridListCols = New System.Windows.Forms.DataGridView
+        Me.DGCListColsHeader = New System.Windows.Forms.DataGridViewTextBoxColumn
+        Me.DGCListColsVisible = New System.Windows.Forms.DataGridViewCheckBoxColumn
+        Me.DGCListColsOrder = New System.Windows.Forms.DataGridViewTextBoxColumn
         Me.LblDetailCols = New System.Windows.Forms.Label
         Me.GridDetailCols = New System.Windows.Forms.DataGridView
+        Me.DGCDetailColsHeader = New System.Windows.Forms.DataGridViewTextBoxColumn
+        Me.DGCDetailColsVisible = New System.Windows.Forms.DataGridViewCheckBoxColumn
+        Me.DGCDetailColsOrder = New System.Windows.Forms.DataGridViewTextBoxColumn
         Me.TabList = New System.Windows.Forms.TabPage
         Me.FlowList = New System.Windows.Forms.FlowLayoutPanel
         Me.ChShipVia = New System.Windows.Forms.CheckBox
@@ -79,35 +85,14 @@ Partial Class FrmProperties
         Me.ChASM = New System.Windows.Forms.CheckBox
         Me.ChFAS = New System.Windows.Forms.CheckBox
         Me.ChGROUP = New System.Windows.Forms.CheckBox
-        Me.LblBarcode = New System.Windows.Forms.Label
-        Me.CmbBarcode = New System.Windows.Forms.ComboBox
-        Me.LblLocation = New System.Windows.Forms.Label
-        Me.CmbLocation = New System.Windows.Forms.ComboBox
-        Me.LblOther1 = New System.Windows.Forms.Label
-        Me.CmbOther1 = New System.Windows.Forms.ComboBox
-        Me.LblOther2 = New System.Windows.Forms.Label
-        Me.CmbOther2 = New System.Windows.Forms.ComboBox
         Me.ChLidSerial = New System.Windows.Forms.CheckBox
         Me.ChLidLot = New System.Windows.Forms.CheckBox
         Me.ChLidAuto = New System.Windows.Forms.CheckBox
-        Me.LblSerialPrefix = New System.Windows.Forms.Label
-        Me.TxtSerialPrefix = New System.Windows.Forms.TextBox
-        Me.LblLotPrefix = New System.Windows.Forms.Label
-        Me.TxtLotPrefix = New System.Windows.Forms.TextBox
-        Me.LblNonePrefix = New System.Windows.Forms.Label
-        Me.TxtNonePrefix = New System.Windows.Forms.TextBox
         Me.TabUpdates = New System.Windows.Forms.TabPage
         Me.FlowUpdates = New System.Windows.Forms.FlowLayoutPanel
         Me.ChUpdateOn = New System.Windows.Forms.CheckBox
         Me.ChAutoUpdate = New System.Windows.Forms.CheckBox
-        Me.LblUpdateType = New System.Windows.Forms.Label
-        Me.CmbUpdateType = New System.Windows.Forms.ComboBox
-        Me.LblTxnAccount = New System.Windows.Forms.Label
-        Me.TxtTxnAccount = New System.Windows.Forms.TextBox
-        Me.LblAccounts = New System.Windows.Forms.Label
-        Me.GridAccounts = New System.Windows.Forms.DataGridView
-        Me.ChSLOnToDo = New System.Windows.Forms.CheckBox
-        Me.ChToDoOnError = New System.Windows.Forms.CheckBox
+        Me.ChUpdateAbs = New System.Windows.Forms.CheckBox
         Me.TabReports = New System.Windows.Forms.TabPage
         Me.FlowReports = New System.Windows.Forms.FlowLayoutPanel
         Me.ChAutoPack = New System.Windows.Forms.CheckBox
@@ -133,7 +118,6 @@ Partial Class FrmProperties
         CType(Me.DsPropertiesData, System.ComponentModel.ISupportInitialize).BeginInit()
         CType(Me.GridListCols, System.ComponentModel.ISupportInitialize).BeginInit()
         CType(Me.GridDetailCols, System.ComponentModel.ISupportInitialize).BeginInit()
-        CType(Me.GridAccounts, System.ComponentModel.ISupportInitialize).BeginInit()
         Me.Tabs.SuspendLayout()
         Me.SuspendLayout()
         '
@@ -383,6 +367,7 @@ Partial Class FrmProperties
         Me.BtNSFore.AutoSize = True
         Me.BtNSFore.Text = "Non-scannable text"
         Me.BtNSFore.MinimumSize = New System.Drawing.Size(150, 23)
+        Me.BtNSFore.ForeColor = System.Drawing.Color.Gray
         Me.BtNSFore.Tag = "NSFore"
         '
         'BtCBack
@@ -399,6 +384,7 @@ Partial Class FrmProperties
         Me.BtCFore.AutoSize = True
         Me.BtCFore.Text = "Complete text"
         Me.BtCFore.MinimumSize = New System.Drawing.Size(150, 23)
+        Me.BtCFore.ForeColor = System.Drawing.Color.Gray
         Me.BtCFore.Tag = "CFore"
         '
         'BtOBack
@@ -415,6 +401,7 @@ Partial Class FrmProperties
         Me.BtOFore.AutoSize = True
         Me.BtOFore.Text = "Over text"
         Me.BtOFore.MinimumSize = New System.Drawing.Size(150, 23)
+        Me.BtOFore.ForeColor = System.Drawing.Color.Gray
         Me.BtOFore.Tag = "OFore"
         '
         'LblListCols
@@ -430,9 +417,30 @@ Partial Class FrmProperties
         Me.GridListCols.AllowUserToDeleteRows = False
         Me.GridListCols.RowHeadersVisible = False
         Me.GridListCols.AutoSizeColumnsMode = System.Windows.Forms.DataGridViewAutoSizeColumnsMode.Fill
+        Me.GridListCols.AutoGenerateColumns = False
+        Me.GridListCols.Columns.AddRange(New System.Windows.Forms.DataGridViewColumn() {Me.DGCListColsHeader, Me.DGCListColsVisible, Me.DGCListColsOrder})
         Me.GridListCols.AllowUserToAddRows = False
         Me.GridListCols.DataMember = "ListGrid"
         Me.GridListCols.DataSource = Me.DsPropertiesData
+        '
+        'DGCListColsHeader
+        '
+        Me.DGCListColsHeader.DataPropertyName = "Header"
+        Me.DGCListColsHeader.HeaderText = "Column"
+        Me.DGCListColsHeader.Name = "DGCListColsHeader"
+        Me.DGCListColsHeader.ReadOnly = True
+        '
+        'DGCListColsVisible
+        '
+        Me.DGCListColsVisible.DataPropertyName = "Visible"
+        Me.DGCListColsVisible.HeaderText = "Visible"
+        Me.DGCListColsVisible.Name = "DGCListColsVisible"
+        '
+        'DGCListColsOrder
+        '
+        Me.DGCListColsOrder.DataPropertyName = "DisplayIndex"
+        Me.DGCListColsOrder.HeaderText = "Position"
+        Me.DGCListColsOrder.Name = "DGCListColsOrder"
         '
         'LblDetailCols
         '
@@ -447,9 +455,30 @@ Partial Class FrmProperties
         Me.GridDetailCols.AllowUserToDeleteRows = False
         Me.GridDetailCols.RowHeadersVisible = False
         Me.GridDetailCols.AutoSizeColumnsMode = System.Windows.Forms.DataGridViewAutoSizeColumnsMode.Fill
+        Me.GridDetailCols.AutoGenerateColumns = False
+        Me.GridDetailCols.Columns.AddRange(New System.Windows.Forms.DataGridViewColumn() {Me.DGCDetailColsHeader, Me.DGCDetailColsVisible, Me.DGCDetailColsOrder})
         Me.GridDetailCols.AllowUserToAddRows = False
         Me.GridDetailCols.DataMember = "DetailGrid"
         Me.GridDetailCols.DataSource = Me.DsPropertiesData
+        '
+        'DGCDetailColsHeader
+        '
+        Me.DGCDetailColsHeader.DataPropertyName = "Header"
+        Me.DGCDetailColsHeader.HeaderText = "Column"
+        Me.DGCDetailColsHeader.Name = "DGCDetailColsHeader"
+        Me.DGCDetailColsHeader.ReadOnly = True
+        '
+        'DGCDetailColsVisible
+        '
+        Me.DGCDetailColsVisible.DataPropertyName = "Visible"
+        Me.DGCDetailColsVisible.HeaderText = "Visible"
+        Me.DGCDetailColsVisible.Name = "DGCDetailColsVisible"
+        '
+        'DGCDetailColsOrder
+        '
+        Me.DGCDetailColsOrder.DataPropertyName = "DisplayIndex"
+        Me.DGCDetailColsOrder.HeaderText = "Position"
+        Me.DGCDetailColsOrder.Name = "DGCDetailColsOrder"
         '
         'TabList
         '
@@ -578,23 +607,9 @@ Partial Class FrmProperties
         Me.FlowItems.Controls.Add(Me.ChASM)
         Me.FlowItems.Controls.Add(Me.ChFAS)
         Me.FlowItems.Controls.Add(Me.ChGROUP)
-        Me.FlowItems.Controls.Add(Me.LblBarcode)
-        Me.FlowItems.Controls.Add(Me.CmbBarcode)
-        Me.FlowItems.Controls.Add(Me.LblLocation)
-        Me.FlowItems.Controls.Add(Me.CmbLocation)
-        Me.FlowItems.Controls.Add(Me.LblOther1)
-        Me.FlowItems.Controls.Add(Me.CmbOther1)
-        Me.FlowItems.Controls.Add(Me.LblOther2)
-        Me.FlowItems.Controls.Add(Me.CmbOther2)
         Me.FlowItems.Controls.Add(Me.ChLidSerial)
         Me.FlowItems.Controls.Add(Me.ChLidLot)
         Me.FlowItems.Controls.Add(Me.ChLidAuto)
-        Me.FlowItems.Controls.Add(Me.LblSerialPrefix)
-        Me.FlowItems.Controls.Add(Me.TxtSerialPrefix)
-        Me.FlowItems.Controls.Add(Me.LblLotPrefix)
-        Me.FlowItems.Controls.Add(Me.TxtLotPrefix)
-        Me.FlowItems.Controls.Add(Me.LblNonePrefix)
-        Me.FlowItems.Controls.Add(Me.TxtNonePrefix)
         Me.FlowItems.Dock = System.Windows.Forms.DockStyle.Fill
         Me.FlowItems.FlowDirection = System.Windows.Forms.FlowDirection.TopDown
         Me.FlowItems.Name = "FlowItems"
@@ -648,54 +663,6 @@ Partial Class FrmProperties
         Me.ChGROUP.Text = "Groups"
         Me.ChGROUP.Tag = "GROUP"
         '
-        'LblBarcode
-        '
-        Me.LblBarcode.AutoSize = True
-        Me.LblBarcode.Name = "LblBarcode"
-        Me.LblBarcode.Text = "Barcode field:"
-        '
-        'CmbBarcode
-        '
-        Me.CmbBarcode.Name = "CmbBarcode"
-        Me.CmbBarcode.Size = New System.Drawing.Size(150, 21)
-        Me.CmbBarcode.Tag = "Barcode"
-        '
-        'LblLocation
-        '
-        Me.LblLocation.AutoSize = True
-        Me.LblLocation.Name = "LblLocation"
-        Me.LblLocation.Text = "Location field:"
-        '
-        'CmbLocation
-        '
-        Me.CmbLocation.Name = "CmbLocation"
-        Me.CmbLocation.Size = New System.Drawing.Size(150, 21)
-        Me.CmbLocation.Tag = "Location"
-        '
-        'LblOther1
-        '
-        Me.LblOther1.AutoSize = True
-        Me.LblOther1.Name = "LblOther1"
-        Me.LblOther1.Text = "Other field 1:"
-        '
-        'CmbOther1
-        '
-        Me.CmbOther1.Name = "CmbOther1"
-        Me.CmbOther1.Size = New System.Drawing.Size(150, 21)
-        Me.CmbOther1.Tag = "Other1"
-        '
-        'LblOther2
-        '
-        Me.LblOther2.AutoSize = True
-        Me.LblOther2.Name = "LblOther2"
-        Me.LblOther2.Text = "Other field 2:"
-        '
-        'CmbOther2
-        '
-        Me.CmbOther2.Name = "CmbOther2"
-        Me.CmbOther2.Size = New System.Drawing.Size(150, 21)
-        Me.CmbOther2.Tag = "Other2"
-        '
         'ChLidSerial
         '
         Me.ChLidSerial.Name = "ChLidSerial"
@@ -717,42 +684,6 @@ Partial Class FrmProperties
         Me.ChLidAuto.Text = "Prompt for serial/lot numbers"
         Me.ChLidAuto.Tag = "LidAuto"
         '
-        'LblSerialPrefix
-        '
-        Me.LblSerialPrefix.AutoSize = True
-        Me.LblSerialPrefix.Name = "LblSerialPrefix"
-        Me.LblSerialPrefix.Text = "Serial prefix:"
-        '
-        'TxtSerialPrefix
-        '
-        Me.TxtSerialPrefix.Name = "TxtSerialPrefix"
-        Me.TxtSerialPrefix.Size = New System.Drawing.Size(150, 21)
-        Me.TxtSerialPrefix.Tag = "SerialPrefix"
-        '
-        'LblLotPrefix
-        '
-        Me.LblLotPrefix.AutoSize = True
-        Me.LblLotPrefix.Name = "LblLotPrefix"
-        Me.LblLotPrefix.Text = "Lot prefix:"
-        '
-        'TxtLotPrefix
-        '
-        Me.TxtLotPrefix.Name = "TxtLotPrefix"
-        Me.TxtLotPrefix.Size = New System.Drawing.Size(150, 21)
-        Me.TxtLotPrefix.Tag = "LotPrefix"
-        '
-        'LblNonePrefix
-        '
-        Me.LblNonePrefix.AutoSize = True
-        Me.LblNonePrefix.Name = "LblNonePrefix"
-        Me.LblNonePrefix.Text = "No serial/lot prefix:"
-        '
-        'TxtNonePrefix
-        '
-        Me.TxtNonePrefix.Name = "TxtNonePrefix"
-        Me.TxtNonePrefix.Size = New System.Drawing.Size(150, 21)
-        Me.TxtNonePrefix.Tag = "NonePrefix"
-        '
         'TabUpdates
         '
         Me.TabUpdates.Controls.Add(Me.FlowUpdates)
@@ -764,14 +695,7 @@ Partial Class FrmProperties
         '
         Me.FlowUpdates.Controls.Add(Me.ChUpdateOn)
         Me.FlowUpdates.Controls.Add(Me.ChAutoUpdate)
-        Me.FlowUpdates.Controls.Add(Me.LblUpdateType)
-        Me.FlowUpdates.Controls.Add(Me.CmbUpdateType)
-        Me.FlowUpdates.Controls.Add(Me.LblTxnAccount)
-        Me.FlowUpdates.Controls.Add(Me.TxtTxnAccount)
-        Me.FlowUpdates.Controls.Add(Me.LblAccounts)
-        Me.FlowUpdates.Controls.Add(Me.GridAccounts)
-        Me.FlowUpdates.Controls.Add(Me.ChSLOnToDo)
-        Me.FlowUpdates.Controls.Add(Me.ChToDoOnError)
+        Me.FlowUpdates.Controls.Add(Me.ChUpdateAbs)
         Me.FlowUpdates.Dock = System.Windows.Forms.DockStyle.Fill
         Me.FlowUpdates.FlowDirection = System.Windows.Forms.FlowDirection.TopDown
         Me.FlowUpdates.Name = "FlowUpdates"
@@ -790,60 +714,11 @@ Partial Class FrmProperties
         Me.ChAutoUpdate.Text = "Update after each import"
         Me.ChAutoUpdate.Tag = "AutoUpdate"
         '
-        'LblUpdateType
+        'ChUpdateAbs
         '
-        Me.LblUpdateType.AutoSize = True
-        Me.LblUpdateType.Name = "LblUpdateType"
-        Me.LblUpdateType.Text = "Update type:"
-        '
-        'CmbUpdateType
-        '
-        Me.CmbUpdateType.Name = "CmbUpdateType"
-        Me.CmbUpdateType.Size = New System.Drawing.Size(150, 21)
-        Me.CmbUpdateType.DropDownStyle = System.Windows.Forms.ComboBoxStyle.DropDownList
-        Me.CmbUpdateType.Tag = "UpdateType"
-        '
-        'LblTxnAccount
-        '
-        Me.LblTxnAccount.AutoSize = True
-        Me.LblTxnAccount.Name = "LblTxnAccount"
-        Me.LblTxnAccount.Text = "Account:"
-        '
-        'TxtTxnAccount
-        '
-        Me.TxtTxnAccount.Name = "TxtTxnAccount"
-        Me.TxtTxnAccount.Size = New System.Drawing.Size(150, 21)
-        Me.TxtTxnAccount.Tag = "TxnAccount"
-        '
-        'LblAccounts
-        '
-        Me.LblAccounts.AutoSize = True
-        Me.LblAccounts.Name = "LblAccounts"
-        Me.LblAccounts.Text = "Account per currency:"
-        '
-        'GridAccounts
-        '
-        Me.GridAccounts.Name = "GridAccounts"
-        Me.GridAccounts.Size = New System.Drawing.Size(250, 150)
-        Me.GridAccounts.AllowUserToDeleteRows = False
-        Me.GridAccounts.RowHeadersVisible = False
-        Me.GridAccounts.AutoSizeColumnsMode = System.Windows.Forms.DataGridViewAutoSizeColumnsMode.Fill
-        Me.GridAccounts.Columns.Add("DGCCurrency", "Currency")
-        Me.GridAccounts.Columns.Add("DGCAccount", "Account")
-        '
-        'ChSLOnToDo
-        '
-        Me.ChSLOnToDo.Name = "ChSLOnToDo"
-        Me.ChSLOnToDo.AutoSize = True
-        Me.ChSLOnToDo.Text = "Serial/lot numbers in a To Do"
-        Me.ChSLOnToDo.Tag = "SLOnToDo"
-        '
-        'ChToDoOnError
-        '
-        Me.ChToDoOnError.Name = "ChToDoOnError"
-        Me.ChToDoOnError.AutoSize = True
-        Me.ChToDoOnError.Text = "To Do on update errors"
-        Me.ChToDoOnError.Tag = "ToDoOnError"
+        Me.ChUpdateAbs.Name = "ChUpdateAbs"
+        Me.ChUpdateAbs.AutoSize = True
+        Me.ChUpdateAbs.Text = "Scans replace the quantity done (else add to it)"
         '
         'TabReports
         '
@@ -976,7 +851,6 @@ Partial Class FrmProperties
         '
         'BtOK
         '
-        Me.BtOK.Anchor = CType((System.Windows.Forms.AnchorStyles.Bottom Or System.Windows.Forms.AnchorStyles.Right), System.Windows.Forms.AnchorStyles)
         Me.BtOK.Location = New System.Drawing.Point(456, 4)
         Me.BtOK.Name = "BtOK"
         Me.BtOK.Size = New System.Drawing.Size(75, 23)
@@ -984,7 +858,6 @@ Partial Class FrmProperties
         '
         'BtCancel
         '
-        Me.BtCancel.Anchor = CType((System.Windows.Forms.AnchorStyles.Bottom Or System.Windows.Forms.AnchorStyles.Right), System.Windows.Forms.AnchorStyles)
         Me.BtCancel.DialogResult = System.Windows.Forms.DialogResult.Cancel
         Me.BtCancel.Location = New System.Drawing.Point(537, 4)
         Me.BtCancel.Name = "BtCancel"
@@ -1011,6 +884,7 @@ Partial Class FrmProperties
         Me.ClientSize = New System.Drawing.Size(620, 460)
         Me.Controls.Add(Me.Tabs)
         Me.Controls.Add(Me.PanButtons)
+        Me.FormBorderStyle = System.Windows.Forms.FormBorderStyle.FixedDialog
         Me.MaximizeBox = False
         Me.MinimizeBox = False
         Me.Name = "FrmProperties"
@@ -1019,7 +893,6 @@ Partial Class FrmProperties
         Me.Text = "Properties"
         CType(Me.GridListCols, System.ComponentModel.ISupportInitialize).EndInit()
         CType(Me.GridDetailCols, System.ComponentModel.ISupportInitialize).EndInit()
-        CType(Me.GridAccounts, System.ComponentModel.ISupportInitialize).EndInit()
         CType(Me.DsPropertiesData, System.ComponentModel.ISupportInitialize).EndInit()
         Me.Tabs.ResumeLayout(False)
         Me.ResumeLayout(False)
@@ -1062,8 +935,14 @@ Partial Class FrmProperties
     Friend WithEvents BtOFore As System.Windows.Forms.Button
     Friend WithEvents LblListCols As System.Windows.Forms.Label
     Friend WithEvents GridListCols As System.Windows.Forms.DataGridView
+    Friend WithEvents DGCListColsHeader As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents DGCListColsVisible As System.Windows.Forms.DataGridViewCheckBoxColumn
+    Friend WithEvents DGCListColsOrder As System.Windows.Forms.DataGridViewTextBoxColumn
     Friend WithEvents LblDetailCols As System.Windows.Forms.Label
     Friend WithEvents GridDetailCols As System.Windows.Forms.DataGridView
+    Friend WithEvents DGCDetailColsHeader As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents DGCDetailColsVisible As System.Windows.Forms.DataGridViewCheckBoxColumn
+    Friend WithEvents DGCDetailColsOrder As System.Windows.Forms.DataGridViewTextBoxColumn
     Friend WithEvents TabList As System.Windows.Forms.TabPage
     Friend WithEvents FlowList As System.Windows.Forms.FlowLayoutPanel
     Friend WithEvents ChShipVia As System.Windows.Forms.CheckBox
@@ -1088,35 +967,14 @@ Partial Class FrmProperties
     Friend WithEvents ChASM As System.Windows.Forms.CheckBox
     Friend WithEvents ChFAS As System.Windows.Forms.CheckBox
     Friend WithEvents ChGROUP As System.Windows.Forms.CheckBox
-    Friend WithEvents LblBarcode As System.Windows.Forms.Label
-    Friend WithEvents CmbBarcode As System.Windows.Forms.ComboBox
-    Friend WithEvents LblLocation As System.Windows.Forms.Label
-    Friend WithEvents CmbLocation As System.Windows.Forms.ComboBox
-    Friend WithEvents LblOther1 As System.Windows.Forms.Label
-    Friend WithEvents CmbOther1 As System.Windows.Forms.ComboBox
-    Friend WithEvents LblOther2 As System.Windows.Forms.Label
-    Friend WithEvents CmbOther2 As System.Windows.Forms.ComboBox
     Friend WithEvents ChLidSerial As System.Windows.Forms.CheckBox
     Friend WithEvents ChLidLot As System.Windows.Forms.CheckBox
     Friend WithEvents ChLidAuto As System.Windows.Forms.CheckBox
-    Friend WithEvents LblSerialPrefix As System.Windows.Forms.Label
-    Friend WithEvents TxtSerialPrefix As System.Windows.Forms.TextBox
-    Friend WithEvents LblLotPrefix As System.Windows.Forms.Label
-    Friend WithEvents TxtLotPrefix As System.Windows.Forms.TextBox
-    Friend WithEvents LblNonePrefix As System.Windows.Forms.Label
-    Friend WithEvents TxtNonePrefix As System.Windows.Forms.TextBox
     Friend WithEvents TabUpdates As System.Windows.Forms.TabPage
     Friend WithEvents FlowUpdates As System.Windows.Forms.FlowLayoutPanel
     Friend WithEvents ChUpdateOn As System.Windows.Forms.CheckBox
     Friend WithEvents ChAutoUpdate As System.Windows.Forms.CheckBox
-    Friend WithEvents LblUpdateType As System.Windows.Forms.Label
-    Friend WithEvents CmbUpdateType As System.Windows.Forms.ComboBox
-    Friend WithEvents LblTxnAccount As System.Windows.Forms.Label
-    Friend WithEvents TxtTxnAccount As System.Windows.Forms.TextBox
-    Friend WithEvents LblAccounts As System.Windows.Forms.Label
-    Friend WithEvents GridAccounts As System.Windows.Forms.DataGridView
-    Friend WithEvents ChSLOnToDo As System.Windows.Forms.CheckBox
-    Friend WithEvents ChToDoOnError As System.Windows.Forms.CheckBox
+    Friend WithEvents ChUpdateAbs As System.Windows.Forms.CheckBox
     Friend WithEvents TabReports As System.Windows.Forms.TabPage
     Friend WithEvents FlowReports As System.Windows.Forms.FlowLayoutPanel
     Friend WithEvents ChAutoPack As System.Windows.Forms.CheckBox

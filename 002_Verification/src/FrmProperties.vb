@@ -23,27 +23,14 @@ Friend Class FrmProperties
         For Each s As IO.Ports.StopBits In [Enum].GetValues(GetType(IO.Ports.StopBits))
             Me.CmbStopBits.Items.Add(s)
         Next
-        Me.CmbUpdateType.Items.AddRange([Enum].GetNames(GetType(UpdateType)))
         Me.CmbShipDateSrc.Items.AddRange(New Object() {"Transaction Date", "Import Date"})
         Me.CmbSaveFreq.Items.AddRange(New Object() {"Always", "Years", "Months", "Weeks", "Days"})
-        For Each r As QBData.CustomFieldsRow In DsQb.CustomFields.Select("", "Index")
-            Me.CmbBarcode.Items.Add(r.Name)
-            Me.CmbLocation.Items.Add(r.Name)
-            Me.CmbOther1.Items.Add(r.Name)
-            Me.CmbOther2.Items.Add(r.Name)
-        Next
         m_sites = DsQb.Sites.Select("", "Name")
         For Each r As QBData.SitesRow In m_sites
             Me.LstSites.Items.Add(r.Name, My.Settings.SiteFilter Is Nothing OrElse Not My.Settings.SiteFilter.Contains(r.ListID))
         Next
-        For Each de As DictionaryEntry In My.Settings.TxnAccounts
-            Me.GridAccounts.Rows.Add(de.Key, de.Value)
-        Next
-        For Each g As DataGridView In New DataGridView() {Me.GridListCols, Me.GridDetailCols}
-            g.Columns("Name").Visible = False
-            g.Columns("Header").ReadOnly = True
-        Next
         LoadValues(Me)
+        Me.ChUpdateAbs.Checked = My.Settings.UpdateType = UpdateType.Abs
     End Sub
 
     ''' <summary>The control property that shows a setting.</summary>
@@ -82,17 +69,13 @@ Friend Class FrmProperties
     Private Sub BtOK_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles BtOK.Click
         Me.Validate()
         SaveValues(Me)
+        My.Settings.UpdateType = If(Me.ChUpdateAbs.Checked, UpdateType.Abs, 0)
 
         Dim filter As New StringCollection
         For i As Integer = 0 To m_sites.Length - 1
             If Not Me.LstSites.GetItemChecked(i) Then filter.Add(m_sites(i).ListID)
         Next
         My.Settings.SiteFilter = filter
-
-        My.Settings.TxnAccounts.Clear()
-        For Each r As DataGridViewRow In Me.GridAccounts.Rows
-            If Not r.IsNewRow AndAlso CStr(r.Cells(0).Value) <> "" Then My.Settings.TxnAccounts(r.Cells(0).Value) = CStr(r.Cells(1).Value)
-        Next
 
         For Each r As DsPropertiesData.ListGridRow In Me.DsPropertiesData.ListGrid
             Globals.base.ListCols.Visible(r.Name) = r.Visible
