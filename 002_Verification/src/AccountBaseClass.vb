@@ -777,10 +777,30 @@ Public MustInherit Class AccountBaseClass
     Public Function GetReportData() As ReportData
         Dim rd As New ReportData
         Dim s = My.Settings
-        rd.ReportHeader.AddReportHeaderRow(s.HDCompany, s.HDAddrLab, s.HDAddr1, s.HDAddr2, s.HDAddr3, s.HDAddr4, _
-            s.HDLab1, s.HDLab2, s.HDLab3, s.HDLab4, s.HDLab5, s.HDFld1, s.HDFld2, s.HDFld3, s.HDFld4, s.HDFld5)
+        rd.ReportHeader(0).ItemArray = New Object() {s.HDCompany, s.HDAddrLab, s.HDAddr1, s.HDAddr2, s.HDAddr3, s.HDAddr4, _
+            s.HDLab1, s.HDLab2, s.HDLab3, s.HDLab4, s.HDLab5, s.HDFld1, s.HDFld2, s.HDFld3, s.HDFld4, s.HDFld5}
         Return rd
     End Function
+
+    ''' <summary>The reports the print menus offer; the packing slip where the plug-in has one.</summary>
+    Private ReadOnly Property ReportNames() As String()
+        Get
+            If HasPackingSlip Then Return New String() {"Packing Slip", "Pick List"}
+            Return New String() {"Pick List"}
+        End Get
+    End Property
+
+    Public Function GetReport(ByVal QBD As QBData, ByVal name As String) As CrystalDecisions.CrystalReports.Engine.ReportDocument
+        If name = "Packing Slip" Then Return New PackingSlip(QBD, GetReportData())
+        Return New PickList(QBD, GetReportData())
+    End Function
+
+    Public Sub SetUpPrintMenus(ByVal menu As ToolStripMenuItem, ByVal handler As EventHandler)
+        menu.DropDownItems.Clear()
+        For Each name As String In ReportNames
+            menu.DropDownItems.Add(name, Nothing, handler)
+        Next
+    End Sub
 
 #End Region
 
