@@ -32,6 +32,7 @@ Public Module Globals
     Public Sub Main()
         base = CType(Reflection.Assembly.LoadFrom(Path.Combine(AppPath, "QBAccountBase.dll")).CreateInstance("QBAccountBase.QBSalesOrders"), AccountBaseClass)
         DbConn = New OleDbConnection("Provider=Microsoft.Jet.OLEDB.4.0;Data Source=" & AppPath & "\Verification.mdb")
+        Application.Run(New MainForm)
     End Sub
 
     Public Function StatusToString(ByVal s As Status, ByVal suffix As String) As String

@@ -531,6 +531,16 @@ Partial Class MainForm
     ShowTabs()
   End Sub
 
+  ''' <summary>
+  ''' The status columns and the row view paint with the colour settings (NSBack/NSFore, CBack/CFore,
+  ''' OBack/OFore); after the settings are loaded they paint again with the current ones.
+  ''' </summary>
+  Private Sub SetBrushes()
+    GridList.Invalidate()
+    GridDetail.Invalidate()
+    RowView.Invalidate()
+  End Sub
+
   Private Sub LoadLICols()
     RowView.Items.Clear()
     LIAddColumn(DGCDetailStatus, True, string.Empty)
