@@ -150,7 +150,6 @@ Public Interface ISalesOrderRet : Inherits IQBElement : End Interface
 Public Interface ISalesOrderLineRet : Inherits IQBElement : End Interface
 Public Interface IInvoiceAdd : Inherits IQBElement : End Interface
 Public Interface IInvoiceLineAdd : Inherits IQBElement : End Interface
-Public Interface IInvoiceRet : Inherits IQBElement : End Interface
 
 Public Interface IItemInventoryRetList : Inherits IQBRetList : End Interface
 Public Interface IItemNonInventoryRetList : Inherits IQBRetList : End Interface

@@ -11,7 +11,7 @@ Public Class QBElement
         IDataExtAdd, IUnitOfMeasureSetQuery, IUnitOfMeasureSetRet, IRelatedUnit, IPreferencesRet, _
         ICurrencyQuery, ICurrencyRet, ICompanyQuery, ICompanyRet, IToDoAdd, ITxnDisplayMod, _
         IInventorySiteRet, IAddress, ISalesOrderQuery, ISalesOrderRet, ISalesOrderLineRet, IInvoiceAdd, _
-        IInvoiceLineAdd, IInvoiceRet
+        IInvoiceLineAdd
 
     Public ReadOnly Node As XElement
     Private ReadOnly m_req As Boolean
