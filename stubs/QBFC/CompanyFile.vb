@@ -95,6 +95,7 @@ Friend Class CompanyFile
     End Function
 
     Private Function Matches(ByVal rq As XElement, ByVal e As XElement) As Boolean
+        If rq.Element("TxnID") IsNot Nothing AndAlso Not rq.Elements("TxnID").Any(Function(t) Same(t, e.Element("TxnID"), Nothing)) Then Return False
         If rq.Element("FromModifiedDate") IsNot Nothing AndAlso DateOf(e, "TimeModified") < DateOf(rq, "FromModifiedDate") Then Return False
         If rq.Element("FromTxnDate") IsNot Nothing AndAlso DateOf(e, "TxnDate").Date < DateOf(rq, "FromTxnDate").Date Then Return False
         If rq.Element("ToTxnDate") IsNot Nothing AndAlso DateOf(e, "TxnDate").Date > DateOf(rq, "ToTxnDate").Date Then Return False

@@ -22,6 +22,7 @@ Public Interface IQBElement
     Function OwnerIDList() As QBAddList
     Function AssignToObjectList() As QBAddList
     Function ORInvoiceLineAddList() As QBAddList
+    Function TxnIDList() As QBAddList
     Function DataExtRetList() As QBRetList
     Function RelatedUnitList() As QBRetList
     Function ORSalesOrderLineRetList() As QBRetList
@@ -70,6 +71,7 @@ Public Interface IQBElement
     Function RefNumber() As QBValue(Of String)
     Function PONumber() As QBValue(Of String)
     Function Memo() As QBValue(Of String)
+    Function Other() As QBValue(Of String)
     Function Desc() As QBValue(Of String)
     Function UnitOfMeasure() As QBValue(Of String)
     Function SerialNumber() As QBValue(Of String)

@@ -63,6 +63,9 @@ Public Class QBElement
     Public Function ORInvoiceLineAddList() As QBAddList Implements IQBElement.ORInvoiceLineAddList
         Return New QBAddList(Me.Node, "InvoiceLineAdd")
     End Function
+    Public Function TxnIDList() As QBAddList Implements IQBElement.TxnIDList
+        Return New QBAddList(Me.Node, "TxnID")
+    End Function
     Public Function DataExtRetList() As QBRetList Implements IQBElement.DataExtRetList
         Return L("DataExtRet")
     End Function
@@ -206,6 +209,9 @@ Public Class QBElement
     End Function
     Public Function Memo() As QBValue(Of String) Implements IQBElement.Memo
         Return V(Of String)("Memo")
+    End Function
+    Public Function Other() As QBValue(Of String) Implements IQBElement.Other
+        Return V(Of String)("Other")
     End Function
     Public Function Desc() As QBValue(Of String) Implements IQBElement.Desc
         Return V(Of String)("Desc")
