@@ -287,4 +287,31 @@ Public Class QBAccountBaseTests
         Assert.Equal(1.0, line.RemQty)
     End Sub
 
+    <Fact()> _
+    Public Sub InAMultiCurrencyCompanyTheOrdersCurrencyPicksTheAccountSetInTheProperties()
+        Dim file As String = Start("Currency")
+        Edit(file, "<IsMultiCurrencyOn>false</IsMultiCurrencyOn>", "<IsMultiCurrencyOn>true</IsMultiCurrencyOn>")
+        Edit(file, "<RefNumber>1001</RefNumber>", "<RefNumber>1001</RefNumber><CurrencyRef><FullName>Canadian Dollar</FullName></CurrencyRef>")
+        Edit(file, "</CompanyFile>", "<CurrencyRet><Name>US Dollar</Name></CurrencyRet><CurrencyRet><Name>Canadian Dollar</Name></CurrencyRet>" & _
+             "<AccountRet><FullName>Receivables CAD</FullName></AccountRet></CompanyFile>")
+        Dim program As AccountBaseClass = Globals.base
+        Globals.base = Base
+        Try
+            ScanFirstOrder(file)
+            Dim frm As New FrmProperties
+            frm.DsQb = Qbd
+            frm.Show()
+            CType(frm.FlowUpdates.Controls("Canadian Dollar"), TextBox).Text = "Receivables CAD"
+            Assert.NotNull(frm.FlowUpdates.Controls("US Dollar"))
+            frm.BtOK.PerformClick()
+            frm.Dispose()
+            Base.ReportUpdate(Qbd)
+        Finally
+            Globals.base = program
+            Settings.TxnAccounts.Clear()
+        End Try
+        Assert.Empty(Qbd.Update.Select())
+        Assert.Matches("<ARAccountRef>\s*<FullName>Receivables CAD</FullName>", IO.File.ReadAllText(file))
+    End Sub
+
 End Class

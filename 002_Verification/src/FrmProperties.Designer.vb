@@ -88,11 +88,29 @@ Partial Class FrmProperties
         Me.ChLidSerial = New System.Windows.Forms.CheckBox
         Me.ChLidLot = New System.Windows.Forms.CheckBox
         Me.ChLidAuto = New System.Windows.Forms.CheckBox
+        Me.LblBarcode = New System.Windows.Forms.Label
+        Me.TxtBarcode = New System.Windows.Forms.TextBox
+        Me.LblLocation = New System.Windows.Forms.Label
+        Me.TxtLocation = New System.Windows.Forms.TextBox
+        Me.LblOther1 = New System.Windows.Forms.Label
+        Me.TxtOther1 = New System.Windows.Forms.TextBox
+        Me.LblOther2 = New System.Windows.Forms.Label
+        Me.TxtOther2 = New System.Windows.Forms.TextBox
         Me.TabUpdates = New System.Windows.Forms.TabPage
         Me.FlowUpdates = New System.Windows.Forms.FlowLayoutPanel
         Me.ChUpdateOn = New System.Windows.Forms.CheckBox
         Me.ChAutoUpdate = New System.Windows.Forms.CheckBox
         Me.ChUpdateAbs = New System.Windows.Forms.CheckBox
+        Me.ChSLOnToDo = New System.Windows.Forms.CheckBox
+        Me.ChToDoOnError = New System.Windows.Forms.CheckBox
+        Me.LblSerialPrefix = New System.Windows.Forms.Label
+        Me.TxtSerialPrefix = New System.Windows.Forms.TextBox
+        Me.LblLotPrefix = New System.Windows.Forms.Label
+        Me.TxtLotPrefix = New System.Windows.Forms.TextBox
+        Me.LblNonePrefix = New System.Windows.Forms.Label
+        Me.TxtNonePrefix = New System.Windows.Forms.TextBox
+        Me.LblTxnAccount = New System.Windows.Forms.Label
+        Me.TxtTxnAccount = New System.Windows.Forms.TextBox
         Me.TabReports = New System.Windows.Forms.TabPage
         Me.FlowReports = New System.Windows.Forms.FlowLayoutPanel
         Me.ChAutoPack = New System.Windows.Forms.CheckBox
@@ -610,6 +628,14 @@ Partial Class FrmProperties
         Me.FlowItems.Controls.Add(Me.ChLidSerial)
         Me.FlowItems.Controls.Add(Me.ChLidLot)
         Me.FlowItems.Controls.Add(Me.ChLidAuto)
+        Me.FlowItems.Controls.Add(Me.LblBarcode)
+        Me.FlowItems.Controls.Add(Me.TxtBarcode)
+        Me.FlowItems.Controls.Add(Me.LblLocation)
+        Me.FlowItems.Controls.Add(Me.TxtLocation)
+        Me.FlowItems.Controls.Add(Me.LblOther1)
+        Me.FlowItems.Controls.Add(Me.TxtOther1)
+        Me.FlowItems.Controls.Add(Me.LblOther2)
+        Me.FlowItems.Controls.Add(Me.TxtOther2)
         Me.FlowItems.Dock = System.Windows.Forms.DockStyle.Fill
         Me.FlowItems.FlowDirection = System.Windows.Forms.FlowDirection.TopDown
         Me.FlowItems.Name = "FlowItems"
@@ -684,6 +710,54 @@ Partial Class FrmProperties
         Me.ChLidAuto.Text = "Prompt for serial/lot numbers"
         Me.ChLidAuto.Tag = "LidAuto"
         '
+        'LblBarcode
+        '
+        Me.LblBarcode.Name = "LblBarcode"
+        Me.LblBarcode.AutoSize = True
+        Me.LblBarcode.Text = "Barcode custom field:"
+        '
+        'TxtBarcode
+        '
+        Me.TxtBarcode.Name = "TxtBarcode"
+        Me.TxtBarcode.Size = New System.Drawing.Size(150, 21)
+        Me.TxtBarcode.Tag = "Barcode"
+        '
+        'LblLocation
+        '
+        Me.LblLocation.Name = "LblLocation"
+        Me.LblLocation.AutoSize = True
+        Me.LblLocation.Text = "Location custom field:"
+        '
+        'TxtLocation
+        '
+        Me.TxtLocation.Name = "TxtLocation"
+        Me.TxtLocation.Size = New System.Drawing.Size(150, 21)
+        Me.TxtLocation.Tag = "Location"
+        '
+        'LblOther1
+        '
+        Me.LblOther1.Name = "LblOther1"
+        Me.LblOther1.AutoSize = True
+        Me.LblOther1.Text = "Other 1 custom field:"
+        '
+        'TxtOther1
+        '
+        Me.TxtOther1.Name = "TxtOther1"
+        Me.TxtOther1.Size = New System.Drawing.Size(150, 21)
+        Me.TxtOther1.Tag = "Other1"
+        '
+        'LblOther2
+        '
+        Me.LblOther2.Name = "LblOther2"
+        Me.LblOther2.AutoSize = True
+        Me.LblOther2.Text = "Other 2 custom field:"
+        '
+        'TxtOther2
+        '
+        Me.TxtOther2.Name = "TxtOther2"
+        Me.TxtOther2.Size = New System.Drawing.Size(150, 21)
+        Me.TxtOther2.Tag = "Other2"
+        '
         'TabUpdates
         '
         Me.TabUpdates.Controls.Add(Me.FlowUpdates)
@@ -696,6 +770,16 @@ Partial Class FrmProperties
         Me.FlowUpdates.Controls.Add(Me.ChUpdateOn)
         Me.FlowUpdates.Controls.Add(Me.ChAutoUpdate)
         Me.FlowUpdates.Controls.Add(Me.ChUpdateAbs)
+        Me.FlowUpdates.Controls.Add(Me.ChSLOnToDo)
+        Me.FlowUpdates.Controls.Add(Me.ChToDoOnError)
+        Me.FlowUpdates.Controls.Add(Me.LblSerialPrefix)
+        Me.FlowUpdates.Controls.Add(Me.TxtSerialPrefix)
+        Me.FlowUpdates.Controls.Add(Me.LblLotPrefix)
+        Me.FlowUpdates.Controls.Add(Me.TxtLotPrefix)
+        Me.FlowUpdates.Controls.Add(Me.LblNonePrefix)
+        Me.FlowUpdates.Controls.Add(Me.TxtNonePrefix)
+        Me.FlowUpdates.Controls.Add(Me.LblTxnAccount)
+        Me.FlowUpdates.Controls.Add(Me.TxtTxnAccount)
         Me.FlowUpdates.Dock = System.Windows.Forms.DockStyle.Fill
         Me.FlowUpdates.FlowDirection = System.Windows.Forms.FlowDirection.TopDown
         Me.FlowUpdates.Name = "FlowUpdates"
@@ -719,6 +803,68 @@ Partial Class FrmProperties
         Me.ChUpdateAbs.Name = "ChUpdateAbs"
         Me.ChUpdateAbs.AutoSize = True
         Me.ChUpdateAbs.Text = "Scans replace the quantity done (else add to it)"
+        '
+        'ChSLOnToDo
+        '
+        Me.ChSLOnToDo.Name = "ChSLOnToDo"
+        Me.ChSLOnToDo.AutoSize = True
+        Me.ChSLOnToDo.Text = "Send serial/lot numbers as a To Do"
+        Me.ChSLOnToDo.Tag = "SLOnToDo"
+        '
+        'ChToDoOnError
+        '
+        Me.ChToDoOnError.Name = "ChToDoOnError"
+        Me.ChToDoOnError.AutoSize = True
+        Me.ChToDoOnError.Text = "Send a To Do when an update fails"
+        Me.ChToDoOnError.Tag = "ToDoOnError"
+        '
+        'LblSerialPrefix
+        '
+        Me.LblSerialPrefix.Name = "LblSerialPrefix"
+        Me.LblSerialPrefix.AutoSize = True
+        Me.LblSerialPrefix.Text = "Serial number prefix:"
+        '
+        'TxtSerialPrefix
+        '
+        Me.TxtSerialPrefix.Name = "TxtSerialPrefix"
+        Me.TxtSerialPrefix.Size = New System.Drawing.Size(150, 21)
+        Me.TxtSerialPrefix.Tag = "SerialPrefix"
+        '
+        'LblLotPrefix
+        '
+        Me.LblLotPrefix.Name = "LblLotPrefix"
+        Me.LblLotPrefix.AutoSize = True
+        Me.LblLotPrefix.Text = "Lot number prefix:"
+        '
+        'TxtLotPrefix
+        '
+        Me.TxtLotPrefix.Name = "TxtLotPrefix"
+        Me.TxtLotPrefix.Size = New System.Drawing.Size(150, 21)
+        Me.TxtLotPrefix.Tag = "LotPrefix"
+        '
+        'LblNonePrefix
+        '
+        Me.LblNonePrefix.Name = "LblNonePrefix"
+        Me.LblNonePrefix.AutoSize = True
+        Me.LblNonePrefix.Text = "Other number prefix:"
+        '
+        'TxtNonePrefix
+        '
+        Me.TxtNonePrefix.Name = "TxtNonePrefix"
+        Me.TxtNonePrefix.Size = New System.Drawing.Size(150, 21)
+        Me.TxtNonePrefix.Tag = "NonePrefix"
+        '
+        'LblTxnAccount
+        '
+        Me.LblTxnAccount.Name = "LblTxnAccount"
+        Me.LblTxnAccount.AutoSize = True
+        Me.LblTxnAccount.Text = "A/R account (empty for the default):"
+        '
+        'TxtTxnAccount
+        '
+        Me.TxtTxnAccount.Name = "TxtTxnAccount"
+        Me.TxtTxnAccount.Size = New System.Drawing.Size(150, 21)
+        Me.TxtTxnAccount.Tag = "TxnAccount"
         '
         'TabReports
         '
@@ -970,11 +1116,29 @@ Partial Class FrmProperties
     Friend WithEvents ChLidSerial As System.Windows.Forms.CheckBox
     Friend WithEvents ChLidLot As System.Windows.Forms.CheckBox
     Friend WithEvents ChLidAuto As System.Windows.Forms.CheckBox
+    Friend WithEvents LblBarcode As System.Windows.Forms.Label
+    Friend WithEvents TxtBarcode As System.Windows.Forms.TextBox
+    Friend WithEvents LblLocation As System.Windows.Forms.Label
+    Friend WithEvents TxtLocation As System.Windows.Forms.TextBox
+    Friend WithEvents LblOther1 As System.Windows.Forms.Label
+    Friend WithEvents TxtOther1 As System.Windows.Forms.TextBox
+    Friend WithEvents LblOther2 As System.Windows.Forms.Label
+    Friend WithEvents TxtOther2 As System.Windows.Forms.TextBox
     Friend WithEvents TabUpdates As System.Windows.Forms.TabPage
     Friend WithEvents FlowUpdates As System.Windows.Forms.FlowLayoutPanel
     Friend WithEvents ChUpdateOn As System.Windows.Forms.CheckBox
     Friend WithEvents ChAutoUpdate As System.Windows.Forms.CheckBox
     Friend WithEvents ChUpdateAbs As System.Windows.Forms.CheckBox
+    Friend WithEvents ChSLOnToDo As System.Windows.Forms.CheckBox
+    Friend WithEvents ChToDoOnError As System.Windows.Forms.CheckBox
+    Friend WithEvents LblSerialPrefix As System.Windows.Forms.Label
+    Friend WithEvents TxtSerialPrefix As System.Windows.Forms.TextBox
+    Friend WithEvents LblLotPrefix As System.Windows.Forms.Label
+    Friend WithEvents TxtLotPrefix As System.Windows.Forms.TextBox
+    Friend WithEvents LblNonePrefix As System.Windows.Forms.Label
+    Friend WithEvents TxtNonePrefix As System.Windows.Forms.TextBox
+    Friend WithEvents LblTxnAccount As System.Windows.Forms.Label
+    Friend WithEvents TxtTxnAccount As System.Windows.Forms.TextBox
     Friend WithEvents TabReports As System.Windows.Forms.TabPage
     Friend WithEvents FlowReports As System.Windows.Forms.FlowLayoutPanel
     Friend WithEvents ChAutoPack As System.Windows.Forms.CheckBox

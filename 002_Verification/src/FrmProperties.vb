@@ -13,6 +13,8 @@ Friend Class FrmProperties
     Public DsQb As QBData
     Public Saved As Boolean = False
     Private m_sites As QBData.SitesRow()
+    ''' <summary>The A/R account of each currency (TxnAccounts), when the company uses several.</summary>
+    Private m_accounts As New List(Of TextBox)
 
     Private Sub FrmProperties_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
         Me.CmbPort.Items.AddRange(IO.Ports.SerialPort.GetPortNames)
@@ -29,6 +31,23 @@ Friend Class FrmProperties
         For Each r As QBData.SitesRow In m_sites
             Me.LstSites.Items.Add(r.Name, My.Settings.SiteFilter Is Nothing OrElse Not My.Settings.SiteFilter.Contains(r.ListID))
         Next
+        If Globals.base.UsesMultiCurrency Then
+            If Globals.base.Open(DsQb.QBFileInfo(0).QBFilePath, DsQb.QBFileInfo(0).QBFileID) Then
+                For Each cur As String In Globals.base.GetCurrencyList(DsQb)
+                    Dim box As New TextBox
+                    box.Name = cur
+                    box.Size = Me.TxtTxnAccount.Size
+                    box.Text = My.Settings.TxnAccounts(cur)
+                    Dim lbl As New Label
+                    lbl.AutoSize = True
+                    lbl.Text = "A/R account for " & cur & ":"
+                    Me.FlowUpdates.Controls.Add(lbl)
+                    Me.FlowUpdates.Controls.Add(box)
+                    m_accounts.Add(box)
+                Next
+            End If
+            Globals.base.Close()
+        End If
         LoadValues(Me)
         Me.ChUpdateAbs.Checked = My.Settings.UpdateType = UpdateType.Abs
     End Sub
@@ -76,6 +95,9 @@ Friend Class FrmProperties
             If Not Me.LstSites.GetItemChecked(i) Then filter.Add(m_sites(i).ListID)
         Next
         My.Settings.SiteFilter = filter
+        For Each box As TextBox In m_accounts
+            My.Settings.TxnAccounts(box.Name) = box.Text
+        Next
 
         For Each r As DsPropertiesData.ListGridRow In Me.DsPropertiesData.ListGrid
             Globals.base.ListCols.Visible(r.Name) = r.Visible

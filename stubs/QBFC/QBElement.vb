@@ -219,12 +219,6 @@ Public Class QBElement
     Public Function UnitOfMeasure() As QBValue(Of String) Implements IQBElement.UnitOfMeasure
         Return V(Of String)("UnitOfMeasure")
     End Function
-    Public Function SerialNumber() As QBValue(Of String) Implements IQBElement.SerialNumber
-        Return V(Of String)("SerialNumber")
-    End Function
-    Public Function LotNumber() As QBValue(Of String) Implements IQBElement.LotNumber
-        Return V(Of String)("LotNumber")
-    End Function
     Public Function iteratorID() As QBValue(Of String) Implements IQBElement.iteratorID
         Return V(Of String)("iteratorID")
     End Function
@@ -242,9 +236,6 @@ Public Class QBElement
     End Function
     Public Function ReminderDate() As QBValue(Of Date) Implements IQBElement.ReminderDate
         Return V(Of Date)("ReminderDate")
-    End Function
-    Public Function TxnDate() As QBValue(Of Date) Implements IQBElement.TxnDate
-        Return V(Of Date)("TxnDate")
     End Function
     Public Function ShipDate() As QBValue(Of Date) Implements IQBElement.ShipDate
         Return V(Of Date)("ShipDate")
@@ -275,9 +266,6 @@ Public Class QBElement
     End Function
     Public Function IsManuallyClosed() As QBValue(Of Boolean) Implements IQBElement.IsManuallyClosed
         Return V(Of Boolean)("IsManuallyClosed")
-    End Function
-    Public Function IsFullyInvoiced() As QBValue(Of Boolean) Implements IQBElement.IsFullyInvoiced
-        Return V(Of Boolean)("IsFullyInvoiced")
     End Function
     Public Function IncludeLineItems() As QBValue(Of Boolean) Implements IQBElement.IncludeLineItems
         Return V(Of Boolean)("IncludeLineItems")

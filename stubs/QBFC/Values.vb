@@ -25,10 +25,6 @@ Public Class QBValue(Of T)
         Return m_parent.Element(m_name).Value
     End Function
 
-    Public Function IsSet() As Boolean
-        Return m_parent.Element(m_name) IsNot Nothing
-    End Function
-
     Friend Shared Function ToText(ByVal value As Object) As String
         If TypeOf value Is Date Then Return CDate(value).ToString("yyyy-MM-ddTHH:mm:ss", CultureInfo.InvariantCulture)
         If TypeOf value Is Boolean Then Return If(CBool(value), "true", "false")
