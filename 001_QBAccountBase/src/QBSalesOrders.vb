@@ -10,10 +10,6 @@ Imports Verification
 Public Class QBSalesOrders
     Inherits QBBaseClass
 
-    Public Sub New()
-        MyBase.New()
-    End Sub
-
 #Region "Wording"
     Public Overrides ReadOnly Property ProgramName() As String
         Get
