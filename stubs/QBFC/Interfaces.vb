@@ -22,6 +22,7 @@ Public Interface IQBElement
     Function OwnerIDList() As QBAddList
     Function AssignToObjectList() As QBAddList
     Function ORInvoiceLineAddList() As QBAddList
+    Function TxnIDList() As QBAddList
     Function DataExtRetList() As QBRetList
     Function RelatedUnitList() As QBRetList
     Function ORSalesOrderLineRetList() As QBRetList
@@ -70,17 +71,15 @@ Public Interface IQBElement
     Function RefNumber() As QBValue(Of String)
     Function PONumber() As QBValue(Of String)
     Function Memo() As QBValue(Of String)
+    Function Other() As QBValue(Of String)
     Function Desc() As QBValue(Of String)
     Function UnitOfMeasure() As QBValue(Of String)
-    Function SerialNumber() As QBValue(Of String)
-    Function LotNumber() As QBValue(Of String)
     Function iteratorID() As QBValue(Of String)
     Function FromRefNumber() As QBValue(Of String)
     Function ToRefNumber() As QBValue(Of String)
     Function TimeModified() As QBValue(Of Date)
     Function FromModifiedDate() As QBValue(Of Date)
     Function ReminderDate() As QBValue(Of Date)
-    Function TxnDate() As QBValue(Of Date)
     Function ShipDate() As QBValue(Of Date)
     Function DueDate() As QBValue(Of Date)
     Function FromTxnDate() As QBValue(Of Date)
@@ -91,7 +90,6 @@ Public Interface IQBElement
     Function IsMultiCurrencyOn() As QBValue(Of Boolean)
     Function IsToBePrinted() As QBValue(Of Boolean)
     Function IsManuallyClosed() As QBValue(Of Boolean)
-    Function IsFullyInvoiced() As QBValue(Of Boolean)
     Function IncludeLineItems() As QBValue(Of Boolean)
     Function ConversionRatio() As QBValue(Of Double)
     Function Quantity() As QBValue(Of Double)

@@ -63,6 +63,9 @@ Public Class QBElement
     Public Function ORInvoiceLineAddList() As QBAddList Implements IQBElement.ORInvoiceLineAddList
         Return New QBAddList(Me.Node, "InvoiceLineAdd")
     End Function
+    Public Function TxnIDList() As QBAddList Implements IQBElement.TxnIDList
+        Return New QBAddList(Me.Node, "TxnID")
+    End Function
     Public Function DataExtRetList() As QBRetList Implements IQBElement.DataExtRetList
         Return L("DataExtRet")
     End Function
@@ -207,17 +210,14 @@ Public Class QBElement
     Public Function Memo() As QBValue(Of String) Implements IQBElement.Memo
         Return V(Of String)("Memo")
     End Function
+    Public Function Other() As QBValue(Of String) Implements IQBElement.Other
+        Return V(Of String)("Other")
+    End Function
     Public Function Desc() As QBValue(Of String) Implements IQBElement.Desc
         Return V(Of String)("Desc")
     End Function
     Public Function UnitOfMeasure() As QBValue(Of String) Implements IQBElement.UnitOfMeasure
         Return V(Of String)("UnitOfMeasure")
-    End Function
-    Public Function SerialNumber() As QBValue(Of String) Implements IQBElement.SerialNumber
-        Return V(Of String)("SerialNumber")
-    End Function
-    Public Function LotNumber() As QBValue(Of String) Implements IQBElement.LotNumber
-        Return V(Of String)("LotNumber")
     End Function
     Public Function iteratorID() As QBValue(Of String) Implements IQBElement.iteratorID
         Return V(Of String)("iteratorID")
@@ -236,9 +236,6 @@ Public Class QBElement
     End Function
     Public Function ReminderDate() As QBValue(Of Date) Implements IQBElement.ReminderDate
         Return V(Of Date)("ReminderDate")
-    End Function
-    Public Function TxnDate() As QBValue(Of Date) Implements IQBElement.TxnDate
-        Return V(Of Date)("TxnDate")
     End Function
     Public Function ShipDate() As QBValue(Of Date) Implements IQBElement.ShipDate
         Return V(Of Date)("ShipDate")
@@ -269,9 +266,6 @@ Public Class QBElement
     End Function
     Public Function IsManuallyClosed() As QBValue(Of Boolean) Implements IQBElement.IsManuallyClosed
         Return V(Of Boolean)("IsManuallyClosed")
-    End Function
-    Public Function IsFullyInvoiced() As QBValue(Of Boolean) Implements IQBElement.IsFullyInvoiced
-        Return V(Of Boolean)("IsFullyInvoiced")
     End Function
     Public Function IncludeLineItems() As QBValue(Of Boolean) Implements IQBElement.IncludeLineItems
         Return V(Of Boolean)("IncludeLineItems")
