@@ -43,28 +43,12 @@ Public Class QBAccountBaseTests
         IO.File.WriteAllText(file, text.Replace(before, after))
     End Sub
 
-    ''' <summary>
-    ''' Runs the action while answering every message box it shows as the user would, and gives the
-    ''' boxes' texts (read from the Mono message box).
-    ''' </summary>
+    ''' <summary>Runs the action while answering its message boxes as the user would; gives their texts.</summary>
     Private Shared Function Answering(ByVal answer As DialogResult, ByVal action As Action) As List(Of String)
-        Dim texts As New List(Of String)
-        Dim timer As New Timer With {.Interval = 100}
-        AddHandler timer.Tick, Sub()
-                                   For Each f As Form In New ArrayList(Application.OpenForms)
-                                       If f.GetType.Name = "MessageBoxForm" Then
-                                           texts.Add(CStr(f.GetType.GetField("msgbox_text", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(f)))
-                                           f.DialogResult = answer
-                                       End If
-                                   Next
-                               End Sub
-        timer.Start()
-        Try
-            action()
-        Finally
-            timer.Dispose()
-        End Try
-        Return texts
+        FormDriver.Drive()
+        FormDriver.Answers.Enqueue(answer)
+        action()
+        Return FormDriver.Messages
     End Function
 
     <Fact()> _
