@@ -396,7 +396,15 @@ Public MustInherit Class AccountBaseClass
 
     Public Sub SetLineStatus(ByVal row As QBData.TxnLineRow)
         Dim QBD As QBData = CType(row.Table.DataSet, QBData)
-        row.Status = LineStatus(row.IsClosed, IsScannable(row, QBD), row.LineQty, row.PrevQty, row.ScanQty, row.RemQty)
+        SetValue(row, "Status", CByte(LineStatus(row.IsClosed, IsScannable(row, QBD), row.LineQty, row.PrevQty, row.ScanQty, row.RemQty)))
+    End Sub
+
+    ''' <summary>
+    ''' Statuses and totals are worked out again and again; a value is written only when it differs,
+    ''' so that rows nobody scanned stay unchanged (the order list shows only unchanged orders).
+    ''' </summary>
+    Private Shared Sub SetValue(ByVal row As DataRow, ByVal column As String, ByVal value As Object)
+        If Not row(column).Equals(value) Then row(column) = value
     End Sub
 
     ''' <summary>An item's total line is closed when all of its lines are, and scannable when one of them is.</summary>
@@ -409,7 +417,7 @@ Public MustInherit Class AccountBaseClass
             If Not line.IsClosed Then closed = False
             If IsScannable(line, QBD) Then scannable = True
         Next
-        row.Status = LineStatus(closed, scannable AndAlso IsScannable(row, QBD), row.LineQty, row.PrevQty, row.ScanQty, row.RemQty)
+        SetValue(row, "Status", CByte(LineStatus(closed, scannable AndAlso IsScannable(row, QBD), row.LineQty, row.PrevQty, row.ScanQty, row.RemQty)))
     End Sub
 
     ''' <summary>
@@ -433,17 +441,17 @@ Public MustInherit Class AccountBaseClass
                     If line.Status = Globals.Status.Open Then open += 1
             End Select
         Next
+        Dim status As Globals.Status = Globals.Status.Short
         If over Then
-            row.Status = Globals.Status.Over
+            status = Globals.Status.Over
         ElseIf n = 0 Then
-            row.Status = If(closed > 0, Globals.Status.Closed, Globals.Status.NonScanable)
+            status = If(closed > 0, Globals.Status.Closed, Globals.Status.NonScanable)
         ElseIf filled = n Then
-            row.Status = Globals.Status.Filled
+            status = Globals.Status.Filled
         ElseIf open = n Then
-            row.Status = Globals.Status.Open
-        Else
-            row.Status = Globals.Status.Short
+            status = Globals.Status.Open
         End If
+        SetValue(row, "Status", CByte(status))
     End Sub
 
     ''' <summary>
@@ -459,9 +467,9 @@ Public MustInherit Class AccountBaseClass
         Next
         For Each row As QBData.TransactionRow In QBD.Transaction
             If m_CheckedOut.Contains(row.TxnID) Then
-                row.Status = Globals.Status.CheckedOut
+                SetValue(row, "Status", CByte(Globals.Status.CheckedOut))
             Else
-                row.Status = Globals.Status.Open
+                If row.IsStatusNull OrElse row.Status = Globals.Status.CheckedOut Then row.Status = Globals.Status.Open
                 SetTxnStatus(row, QBD)
             End If
         Next
@@ -480,10 +488,10 @@ Public MustInherit Class AccountBaseClass
                     rq += line.RemQty * c
                 End If
             Next
-            total.LineQty = FixFloat(lq)
-            total.PrevQty = FixFloat(pq)
-            total.ScanQty = FixFloat(sq)
-            total.RemQty = FixFloat(rq)
+            SetValue(total, "LineQty", FixFloat(lq))
+            SetValue(total, "PrevQty", FixFloat(pq))
+            SetValue(total, "ScanQty", FixFloat(sq))
+            SetValue(total, "RemQty", FixFloat(rq))
         End If
         SetLineStatus(total)
     End Sub
