@@ -29,6 +29,7 @@ Public Class MainFormTests
 
     Public Sub Dispose() Implements IDisposable.Dispose
         If Main IsNot Nothing Then Main.Dispose()
+        Global.Verification.My.Settings.Reload()
     End Sub
 
     ''' <summary>A private field, control or property of the main window, as its handlers reach it.</summary>

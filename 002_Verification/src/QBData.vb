@@ -285,7 +285,7 @@ Partial Public Class QBData
     Partial Public Class LineDetailDataDataTable
         Private Sub QtyChanged(ByVal sender As Object, ByVal e As DataRowChangeEventArgs) Handles Me.RowChanged, Me.RowDeleted
             If e.Action = DataRowAction.Add OrElse e.Action = DataRowAction.Change OrElse e.Action = DataRowAction.Delete Then
-                CType(Me.DataSet, QBData).OnLIQtyChanged()
+                If Me.DataSet IsNot Nothing Then CType(Me.DataSet, QBData).OnLIQtyChanged()
             End If
         End Sub
 
