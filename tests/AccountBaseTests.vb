@@ -23,7 +23,7 @@ Public Class AccountBaseTests
     End Sub
 
     ''' <summary>An order with item lines as the plug-in loads them (Conversion 1, the items in the item list).</summary>
-    Private Function Order(ByVal qbd As QBData, ByVal txn As String, ByVal ParamArray lines()() As Object) As QBData.TransactionRow
+    Friend Shared Function Order(ByVal qbd As QBData, ByVal txn As String, ByVal ParamArray lines()() As Object) As QBData.TransactionRow
         Dim t As QBData.TransactionRow = qbd.Transaction.NewTransactionRow
         t.TxnID = txn
         t.RefN = "R" & txn
@@ -44,7 +44,7 @@ Public Class AccountBaseTests
         Return t
     End Function
 
-    Private Function L(ByVal item As String, ByVal lineQty As Double, ByVal prevQty As Double, ByVal scanQty As Double, Optional ByVal closed As Boolean = False, Optional ByVal site As String = "") As Object()
+    Friend Shared Function L(ByVal item As String, ByVal lineQty As Double, ByVal prevQty As Double, ByVal scanQty As Double, Optional ByVal closed As Boolean = False, Optional ByVal site As String = "") As Object()
         Return New Object() {item, site, lineQty, prevQty, scanQty, closed}
     End Function
 
