@@ -1,6 +1,7 @@
 Imports System.IO
 Imports System.Windows.Forms
 Imports Globals = Verification.Globals
+Imports ScanStatus = Verification.Globals.Status
 
 ''' <summary>
 ''' The handheld transfers (FrmTransfers, as MainForm's Mobile Device menu opens it) against a
@@ -24,6 +25,12 @@ Public Class TransferTests
         AccountBaseTests.Order(Qbd, "T1", AccountBaseTests.L("Bolt", 5, 0, 0), AccountBaseTests.L("Drill", 2, 0, 0))
         Globals.base.SetAllLineStatus(Qbd)
         Qbd.AcceptChanges()
+        ' The items as MainForm saved them when it got the order.
+        Dim save As Object = Globals.DbConn.CreateCommand
+        save.CommandText = "INSERT INTO ItemList (Name, Type, HasSerial, HasLot) SELECT 'Bolt', 'Inventory', 1, 0 UNION SELECT 'Drill', 'Inventory', 1, 0"
+        Globals.DbConn.Open()
+        save.ExecuteNonQuery()
+        Globals.DbConn.Close()
     End Sub
 
     Public Sub Dispose() Implements IDisposable.Dispose
@@ -76,6 +83,82 @@ Public Class TransferTests
         OpenAndConnect()
         Assert.Equal("Connected to Dock 3", Member("LblStatus").Text)
         Assert.Equal("Re&name Device", Member("BtName").Text)
+    End Sub
+
+    ''' <summary>Exports the order to the handheld as the user does: select it, Export.</summary>
+    Private Sub ExportOrder()
+        Installed()
+        FormDriver.Drive()
+        OpenAndConnect()
+        Dim list As ListView = Member("LVTxns")
+        Assert.Equal("RT1", list.Items(0).SubItems(1).Text)
+        list.Items(0).Selected = True
+        Click("Export")
+    End Sub
+
+    <Fact()> _
+    Public Sub ExportsAnOrderToTheHandheld()
+        ExportOrder()
+        Dim lines As String() = File.ReadAllLines(Program & "/Imports/TT1_RT1.txt")
+        Assert.Equal(3, lines.Length)
+        Assert.StartsWith("HD" & vbTab & "T1" & vbTab & "RT1" & vbTab & "Acme" & vbTab, lines(0))
+        Assert.Contains("DT" & vbTab & "Bolt" & vbTab & vbTab & vbTab & vbTab & "5" & vbTab & "0" & vbTab & "True" & vbTab & "False" & vbTab & "ea" & vbTab & vbTab & "1" & vbTab & "5", lines)
+        Assert.True(File.Exists(Program & "/Imports/SITES.txt"))
+        ' Checked out: gone from the list here, out on the handheld, kept in the database.
+        Assert.Equal(0, CType(Member("LVTxns"), ListView).Items.Count)
+        Assert.Equal("To Be Loaded", CType(Member("LVTxnsOut"), ListView).Items(0).SubItems(2).Text)
+        Assert.Equal(ScanStatus.CheckedOut, CType(Qbd.Transaction(0).Status, ScanStatus))
+        Form.Close()
+        OpenAndConnect()
+        Assert.Equal("RT1", CType(Member("LVTxnsOut"), ListView).Items(0).SubItems(1).Text)
+    End Sub
+
+    ''' <summary>
+    ''' What the handheld program does once the order is scanned: it takes the order out of Imports,
+    ''' writes the scans into Exports and reports the order's state in LStat.txt; then the user
+    ''' refreshes and imports it.
+    ''' </summary>
+    Private Sub ScanAndImport(ByVal ParamArray lines() As String)
+        File.Delete(Program & "/Imports/TT1_RT1.txt")
+        File.WriteAllText(Program & "/Exports/TT1_RT1.txt", "HD" & vbTab & "T1" & vbTab & "RT1" & vbCrLf & String.Join(vbCrLf, lines) & vbCrLf)
+        File.WriteAllText(Program & "/Exports/LStat.txt", "T1" & vbTab & "Scanned")
+        Click("BtRefresh")
+        Dim list As ListView = Member("LVTxnsOut")
+        Assert.Equal("Scanned", list.Items(0).SubItems(2).Text)
+        list.Items(0).Selected = True
+        Click("Import")
+    End Sub
+
+    <Fact()> _
+    Public Sub ImportsTheScansTheHandheldWrote()
+        Dim s = Global.Verification.My.Settings
+        s.LidSerial = True
+        s.UpdateOn = True
+        s.AutoUpdate = False
+        ExportOrder()
+        Directory.CreateDirectory(Program & "/Exports")
+        ScanAndImport("DT" & vbTab & "Bolt" & vbTab & vbTab & vbTab & vbTab & "5" & vbTab & "3" & vbTab & "False" & vbTab & "False" & vbTab & "ea" & vbTab & vbTab & "1" & vbTab & "5", _
+                      "DT" & vbTab & "Drill" & vbTab & vbTab & vbTab & vbTab & "2" & vbTab & "2" & vbTab & "True" & vbTab & "False" & vbTab & "ea" & vbTab & vbTab & "1" & vbTab & "2", _
+                      "LI" & vbTab & "SN-1" & vbTab & "1", "LI" & vbTab & "SN-2" & vbTab & "1")
+        Assert.True(FormDriver.Messages.Count = 0, String.Join(vbLf, FormDriver.Messages.ToArray))
+        Assert.False(File.Exists(Program & "/Exports/TT1_RT1.txt"))
+        Assert.Equal(0, CType(Member("LVTxnsOut"), ListView).Items.Count)
+        Assert.Equal(ScanStatus.Short, CType(Qbd.Transaction(0).Status, ScanStatus))
+        Assert.Equal(3.0, Qbd.TxnLine.FindRow("T1", "Bolt", "").PrevQty)
+        Assert.False(Qbd.ItemList.FindByName("Bolt").HasSerial)
+        Assert.Equal(2, Qbd.LineDetailData.Count)
+        Assert.Equal(2, Qbd.Update.Count)
+        Assert.True(Qbd.Update(0).ID > 0)
+        Form.Close()
+
+        ' Loaded again, the order keeps its scans; it is no longer out on the handheld.
+        Dim again As New QBData
+        AccountBaseTests.Order(again, "T1", AccountBaseTests.L("Bolt", 5, 0, 0), AccountBaseTests.L("Drill", 2, 0, 0))
+        Globals.base.LoadScanData(again)
+        Globals.base.SetAllLineStatus(again)
+        Assert.Equal(3.0, again.TxnLineTotal.FindRow("T1", "Bolt").PrevQty)
+        OpenAndConnect()
+        Assert.Equal(0, CType(Member("LVTxnsOut"), ListView).Items.Count)
     End Sub
 
 End Class

@@ -284,7 +284,8 @@ Partial Public Class QBData
 
     Partial Public Class LineDetailDataDataTable
         Private Sub QtyChanged(ByVal sender As Object, ByVal e As DataRowChangeEventArgs) Handles Me.RowChanged, Me.RowDeleted
-            If e.Action = DataRowAction.Add OrElse e.Action = DataRowAction.Change OrElse e.Action = DataRowAction.Delete Then
+            ' GetChanges fills a copy of the table that belongs to no DataSet.
+            If Me.DataSet IsNot Nothing AndAlso (e.Action = DataRowAction.Add OrElse e.Action = DataRowAction.Change OrElse e.Action = DataRowAction.Delete) Then
                 CType(Me.DataSet, QBData).OnLIQtyChanged()
             End If
         End Sub
