@@ -97,6 +97,44 @@ Public Class TransferTests
     End Sub
 
     <Fact()> _
+    Public Sub InstallsTheProgramFromTheCabs()
+        ' A handheld scanner with .NET CF and its scanner support, but not the program.
+        File.AppendAllText(Device & "/Device.txt", "HHP=True" & vbCrLf)
+        File.WriteAllText(Device & "/Windows/GAC_mscorlib_v2_0_0_0_cneutral_1.dll", "")
+        File.WriteAllText(Device & "/Windows/GAC_System.Net.IrDA_v2_0_0_0_cneutral_1.dll", "")
+        File.WriteAllText(Device & "/Windows/Scanner.dll", "")
+        Dim mobile As String = Globals.AppPath & "/Mobile"
+        Directory.CreateDirectory(mobile)
+        File.WriteAllText(mobile & "/Devices.txt", "DEV" & vbTab & "Dolphin" & vbTab & "\Windows" & vbTab & vbTab & "5" & vbTab & "1" & vbCrLf & _
+                          "INS" & vbTab & "\Windows\Scanner.dll" & vbTab & "Scanner.+.cab" & vbTab & "Scanner Support" & vbCrLf)
+        File.WriteAllText(mobile & "/MTV.CAB", "\Program Files\Mobile Transaction Verification\Mobile Transaction Verification.exe" & vbCrLf)
+        Try
+            FormDriver.Drive()
+            OpenAndConnect()
+            Assert.Equal("Dolphin", Member("LblDeviceType").Text)
+            Click("BtInstall")
+            Assert.Empty(FormDriver.Messages)
+            Assert.Empty(Directory.GetFiles(Device, "*.CAB"))
+            ' The install ends by toggling the connection; the user connects again.
+            Assert.Equal("Not Connected", Member("LblStatus").Text)
+            Click("Connect")
+            Assert.Equal("Mobile Transaction Verification Installed", Member("LblProgram").Text)
+        Finally
+            Directory.Delete(mobile, True)
+        End Try
+    End Sub
+
+    <Fact()> _
+    Public Sub RunsTheProgramOnTheHandheld()
+        Installed()
+        FormDriver.Drive()
+        OpenAndConnect()
+        Click("BtRun")
+        Assert.Equal("Mobile Transaction Verification is Running", Member("LblProgram").Text)
+        Assert.False(CType(Member("BtInstall"), ToolStripButton).Enabled)
+    End Sub
+
+    <Fact()> _
     Public Sub ExportsAnOrderToTheHandheld()
         ExportOrder()
         Dim lines As String() = File.ReadAllLines(Program & "/Imports/TT1_RT1.txt")

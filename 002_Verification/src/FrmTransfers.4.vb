@@ -128,7 +128,7 @@ Partial Friend Class FrmTransfers
 				cab = cabs(0)
 			End If
 			If Not TxtAction.Text = "" Then TxtAction.Text &= vbCrLf
-			Dim dest As String = "\" & GetFileName(cab)
+			Dim dest As String = "\" & IO.Path.GetFileName(cab)
 			TxtAction.Text &= "Installing - " & disp & " . "
 
 			' The +1 keeps Maximum at least 1.

@@ -201,12 +201,20 @@ Public Class Rapi
     End Function
 
     ''' <summary>
-    ''' Starts a program on the device. wceload with /delete removes the cab it is given, as the
-    ''' installer does once it has installed it; any other program is recorded as running.
+    ''' Starts a program on the device. wceload installs the cab it is given (a placeholder cab is
+    ''' a text file naming the device files it installs, one a line) and with /delete removes it,
+    ''' as the installer does; any other program is recorded as running.
     ''' </summary>
     Public Sub Shell(ByVal exe As String, ByVal args As String)
         If String.Compare(exe, "\Windows\wceload.exe", True) = 0 Then
-            If args.Contains("/delete") Then File.Delete(Map(args.Substring(args.IndexOf(""""c)).Trim(""""c)))
+            Dim cab As String = Map(args.Substring(args.IndexOf(""""c)).Trim(""""c))
+            For Each installed As String In File.ReadAllLines(cab)
+                If installed.Trim <> "" Then
+                    Directory.CreateDirectory(Path.GetDirectoryName(Map(installed)))
+                    File.WriteAllText(Map(installed), "")
+                End If
+            Next
+            If args.Contains("/delete") Then File.Delete(cab)
         Else
             File.AppendAllText(Map("\Running.txt"), exe & vbCrLf)
         End If
