@@ -199,4 +199,28 @@ Public Class TransferTests
         Assert.Equal(0, CType(Member("LVTxnsOut"), ListView).Items.Count)
     End Sub
 
+    <Fact()> _
+    Public Sub ImportErrorsLeaveTheOrderOnTheHandheld()
+        ExportOrder()
+        Dim list As ListView = Member("LVTxnsOut")
+        ' Taken by the handheld but not yet sent back: refused.
+        File.Delete(Program & "/Imports/TT1_RT1.txt")
+        Click("BtRefresh")
+        list.Items(0).Selected = True
+        Click("Import")
+        Assert.Equal("Import Failed Please Select Send Transaction on the HandHeld", FormDriver.Messages(0))
+        ' A file in Imports for no order out: the user removes it.
+        File.WriteAllText(Program & "/Imports/TX9_R9.txt", "")
+        Click("BtRefresh")
+        Assert.StartsWith("The Following Inport File Appears Invaild", FormDriver.Messages(1))
+        Assert.False(File.Exists(Program & "/Imports/TX9_R9.txt"))
+        ' Scans of an item the order does not have: not recorded, the file goes back to the handheld.
+        Directory.CreateDirectory(Program & "/Exports")
+        ScanAndImport("DT" & vbTab & "Saw" & vbTab & vbTab & vbTab & vbTab & "1" & vbTab & "1")
+        Assert.StartsWith("Import Failed Could Not Be Recorded Correctly", FormDriver.Messages(2))
+        Assert.True(File.Exists(Program & "/Exports/TT1_RT1.txt"))
+        Assert.Equal("RT1", list.Items(0).SubItems(1).Text)
+        Assert.Equal(ScanStatus.CheckedOut, CType(Qbd.Transaction(0).Status, ScanStatus))
+    End Sub
+
 End Class
