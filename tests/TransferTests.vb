@@ -25,6 +25,10 @@ Public Class TransferTests
         AccountBaseTests.Order(Qbd, "T1", AccountBaseTests.L("Bolt", 5, 0, 0), AccountBaseTests.L("Drill", 2, 0, 0))
         Globals.base.SetAllLineStatus(Qbd)
         Qbd.AcceptChanges()
+        Dim settings = Global.Verification.My.Settings
+        settings.LidSerial = True
+        settings.UpdateOn = True
+        settings.AutoUpdate = False
         ' The items as MainForm saved them when it got the order.
         Dim save As Object = Globals.DbConn.CreateCommand
         save.CommandText = "INSERT INTO ItemList (Name, Type, HasSerial, HasLot) SELECT 'Bolt', 'Inventory', 1, 0 UNION SELECT 'Drill', 'Inventory', 1, 0"
@@ -167,36 +171,48 @@ Public Class TransferTests
         Click("Import")
     End Sub
 
-    <Fact()> _
-    Public Sub ImportsTheScansTheHandheldWrote()
-        Dim s = Global.Verification.My.Settings
-        s.LidSerial = True
-        s.UpdateOn = True
-        s.AutoUpdate = False
-        ExportOrder()
-        Directory.CreateDirectory(Program & "/Exports")
-        ScanAndImport("DT" & vbTab & "Bolt" & vbTab & vbTab & vbTab & vbTab & "5" & vbTab & "3" & vbTab & "False" & vbTab & "False" & vbTab & "ea" & vbTab & vbTab & "1" & vbTab & "5", _
-                      "DT" & vbTab & "Drill" & vbTab & vbTab & vbTab & vbTab & "2" & vbTab & "2" & vbTab & "True" & vbTab & "False" & vbTab & "ea" & vbTab & vbTab & "1" & vbTab & "2", _
-                      "LI" & vbTab & "SN-1" & vbTab & "1", "LI" & vbTab & "SN-2" & vbTab & "1")
-        Assert.True(FormDriver.Messages.Count = 0, String.Join(vbLf, FormDriver.Messages.ToArray))
-        Assert.False(File.Exists(Program & "/Exports/TT1_RT1.txt"))
-        Assert.Equal(0, CType(Member("LVTxnsOut"), ListView).Items.Count)
-        Assert.Equal(ScanStatus.Short, CType(Qbd.Transaction(0).Status, ScanStatus))
-        Assert.Equal(3.0, Qbd.TxnLine.FindRow("T1", "Bolt", "").PrevQty)
-        Assert.False(Qbd.ItemList.FindByName("Bolt").HasSerial)
-        Assert.Equal(2, Qbd.LineDetailData.Count)
-        Assert.Equal(2, Qbd.Update.Count)
-        Assert.True(Qbd.Update(0).ID > 0)
-        Form.Close()
+    ''' <summary>Scans of the order: 3 of 5 bolts, both drills with their serial numbers.</summary>
+    Private ReadOnly Scans As String() = { _
+        "DT" & vbTab & "Bolt" & vbTab & vbTab & vbTab & vbTab & "5" & vbTab & "3" & vbTab & "False" & vbTab & "False" & vbTab & "ea" & vbTab & vbTab & "1" & vbTab & "5", _
+        "DT" & vbTab & "Drill" & vbTab & vbTab & vbTab & vbTab & "2" & vbTab & "2" & vbTab & "True" & vbTab & "False" & vbTab & "ea" & vbTab & vbTab & "1" & vbTab & "2", _
+        "LI" & vbTab & "SN-1" & vbTab & "1", "LI" & vbTab & "SN-2" & vbTab & "1"}
 
-        ' Loaded again, the order keeps its scans; it is no longer out on the handheld.
+    Private Function Count(ByVal sql As String) As Integer
+        Dim cmd As Object = Globals.DbConn.CreateCommand
+        cmd.CommandText = "SELECT COUNT(*) FROM " & sql
+        Globals.DbConn.Open()
+        Count = CInt(cmd.ExecuteScalar)
+        Globals.DbConn.Close()
+    End Function
+
+    ''' <summary>
+    ''' The scans are recorded and saved: the order is short, its scans load again with it, the
+    ''' serial numbers, update messages and item flags are in the database, and it is checked in.
+    ''' </summary>
+    Private Sub AssertRecorded()
+        Assert.True(FormDriver.Messages.Count = 0, String.Join(vbLf, FormDriver.Messages.ToArray))
+        Assert.Equal(ScanStatus.Short, CType(Qbd.Transaction(0).Status, ScanStatus))
         Dim again As New QBData
         AccountBaseTests.Order(again, "T1", AccountBaseTests.L("Bolt", 5, 0, 0), AccountBaseTests.L("Drill", 2, 0, 0))
         Globals.base.LoadScanData(again)
         Globals.base.SetAllLineStatus(again)
         Assert.Equal(3.0, again.TxnLineTotal.FindRow("T1", "Bolt").PrevQty)
-        OpenAndConnect()
+        Assert.Equal(2, Count("LineDetailData WHERE TxnID = 'T1' AND Item = 'Drill'"))
+        Assert.Equal(2, Count("[Update] WHERE TxnID = 'T1'"))
+        Assert.Equal(2, Count("UpdateLI WHERE ID IN (SELECT ID FROM [Update] WHERE Item = 'Drill')"))
+        Assert.Equal(1, Count("ItemList WHERE Name = 'Bolt' AND HasSerial = 0"))
+        Assert.Equal(0, Count("CheckedOut"))
+        Assert.Equal(0, Count("CheckedOutLines"))
+    End Sub
+
+    <Fact()> _
+    Public Sub ImportsTheScansTheHandheldWrote()
+        ExportOrder()
+        Directory.CreateDirectory(Program & "/Exports")
+        ScanAndImport(Scans)
+        Assert.False(File.Exists(Program & "/Exports/TT1_RT1.txt"))
         Assert.Equal(0, CType(Member("LVTxnsOut"), ListView).Items.Count)
+        AssertRecorded()
     End Sub
 
     <Fact()> _
