@@ -239,4 +239,45 @@ Public Class TransferTests
         Assert.Equal(ScanStatus.CheckedOut, CType(Qbd.Transaction(0).Status, ScanStatus))
     End Sub
 
+    ''' <summary>
+    ''' The remote scan terminal (FrmRemote, as MainForm's Remote Scan Terminal menu opens it): the
+    ''' folder Remote\Dock3 beside the program. Exported, the order waits in its Imports folder;
+    ''' the terminal takes it and writes the scans into its Exports folder.
+    ''' </summary>
+    <Fact()> _
+    Public Sub RemoteTerminalExportsAndImports()
+        Dim terminal As String = Globals.AppPath & "/Remote/Dock3"
+        Directory.CreateDirectory(terminal)
+        Try
+            FormDriver.Drive()
+            Dim remote As New FrmRemote(Qbd, True, True, True, True, False, "pat")
+            remote.Show()
+            remote.LVTxns.Items(0).Selected = True
+            remote.BtExport.PerformClick()
+            Assert.True(File.Exists(terminal & "/Imports/TT1_RT1.txt"))
+            Assert.Equal("To Be Loaded", remote.LVTerminal.Items(0).SubItems(2).Text)
+            Assert.Equal(1, Count("CheckedOut WHERE DeviceID = 'Dock3'"))
+
+            ' Not yet sent back: refused. Then the scans come back and are imported.
+            File.Delete(terminal & "/Imports/TT1_RT1.txt")
+            remote.BtRefresh.PerformClick()
+            remote.LVTerminal.Items(0).Selected = True
+            remote.BtImport.PerformClick()
+            FormDriver.Settle()
+            Assert.StartsWith("Import Failed: the terminal has", FormDriver.Messages(0))
+            FormDriver.Messages.Clear()
+            Directory.CreateDirectory(terminal & "/Exports")
+            File.WriteAllText(terminal & "/Exports/TT1_RT1.txt", "HD" & vbCrLf & String.Join(vbCrLf, Scans))
+            remote.BtRefresh.PerformClick()
+            Assert.Equal("Scanned", remote.LVTerminal.Items(0).SubItems(2).Text)
+            remote.LVTerminal.Items(0).Selected = True
+            remote.BtImport.PerformClick()
+            Assert.Equal(0, remote.LVTerminal.Items.Count)
+            AssertRecorded()
+            remote.Dispose()
+        Finally
+            Directory.Delete(terminal, True)
+        End Try
+    End Sub
+
 End Class

@@ -135,6 +135,7 @@ Friend Class FrmRemote
             base.ClearPackSlip(qbd)
             base.SaveScanData(txn, lines, qbd)
             If My.Settings.UpdateOn AndAlso My.Settings.AutoUpdate Then base.ReportUpdate(qbd)
+            SaveScans()
             File.Delete(scans)
         ElseIf File.Exists(Folder & "\Imports\" & FileName(lvi)) Then
             File.Delete(Folder & "\Imports\" & FileName(lvi))
@@ -170,7 +171,7 @@ Friend Class FrmRemote
         DbConn.Open()
         Try
             Insert(DsDeviceData.CheckedOut, "CheckedOut")
-            Insert(DsDeviceData.CheckedOutLines, "CheckedOutLines")
+            Insert(DsDeviceData.CheckedOutLines, "CheckedOutLines", "SiteName")
             For Each r As DataRow In DsDeviceData.CheckedOut.Select("", "", DataViewRowState.Deleted)
                 Command("DELETE FROM CheckedOutLines WHERE TxnID = ?", r("TxnID", DataRowVersion.Original)).ExecuteNonQuery()
                 Command("DELETE FROM CheckedOut WHERE TxnID = ?", r("TxnID", DataRowVersion.Original)).ExecuteNonQuery()
@@ -181,22 +182,55 @@ Friend Class FrmRemote
         DsDeviceData.AcceptChanges()
     End Sub
 
-    ''' <summary>The database column of a DataSet column is its name without the leading "_"; SiteName is not stored.</summary>
-    Private Sub Insert(ByVal t As DataTable, ByVal table As String)
+    ''' <summary>
+    ''' Inserts the added rows. The database column of a DataSet column is its name without the
+    ''' leading "_"; the skipped columns are not stored. An update message takes the ID the
+    ''' database gives it, and its values follow.
+    ''' </summary>
+    Private Sub Insert(ByVal t As DataTable, ByVal table As String, ByVal ParamArray skip() As String)
         Dim cols As New List(Of String), marks As New List(Of String)
         For Each c As DataColumn In t.Columns
-            If c.ColumnName <> "SiteName" Then
-                cols.Add(c.ColumnName.TrimStart("_"c))
+            If Array.IndexOf(skip, c.ColumnName) < 0 Then
+                cols.Add("[" & c.ColumnName.TrimStart("_"c) & "]")
                 marks.Add("?")
             End If
         Next
         For Each r As DataRow In t.Select("", "", DataViewRowState.Added)
             Dim values As New List(Of Object)
             For Each c As DataColumn In t.Columns
-                If c.ColumnName <> "SiteName" Then values.Add(r(c))
+                If Array.IndexOf(skip, c.ColumnName) < 0 Then values.Add(r(c))
             Next
             Command("INSERT INTO " & table & " (" & String.Join(", ", cols.ToArray) & ") VALUES (" & String.Join(", ", marks.ToArray) & ")", values.ToArray).ExecuteNonQuery()
+            If t Is qbd.Update Then
+                Dim id As Integer = Command("SELECT @@IDENTITY").ExecuteScalar
+                qbd.UpdateLI.UpdateIDRows(r("ID"), id)
+                r("ID") = id
+            End If
         Next
+    End Sub
+
+    ''' <summary>
+    ''' Saves what an import recorded, as the handheld transfers save it: the items' serial and lot
+    ''' flags, the update messages with their values, and the serial and lot numbers.
+    ''' </summary>
+    Private Sub SaveScans()
+        qbd.ItemList.UpdateTxnItems()
+        DbConn.Open()
+        Try
+            For Each r As QBData.ItemListRow In qbd.ItemList.Select("", "", DataViewRowState.ModifiedCurrent)
+                Command("UPDATE ItemList SET HasSerial = ?, HasLot = ? WHERE Name = ?", r.HasSerial, r.HasLot, r.Name).ExecuteNonQuery()
+            Next
+            Insert(qbd.Update, "[Update]", "ID", "SiteName", "Selected")
+            qbd.UpdateLI.ClearUp()
+            Insert(qbd.UpdateLI, "UpdateLI")
+            Insert(qbd.LineDetailData, "LineDetailData", "Flag")
+            For Each r As QBData.LineDetailDataRow In qbd.LineDetailData.Select("", "", DataViewRowState.ModifiedCurrent)
+                Command("UPDATE LineDetailData SET Qty = ? WHERE Item = ? AND TxnID = ? AND [Value] = ? AND Site = ?", r.Qty, r._Item, r.TxnID, r.Value, r.Site).ExecuteNonQuery()
+            Next
+        Finally
+            DbConn.Close()
+        End Try
+        qbd.AcceptChanges()
     End Sub
 
 #End Region
