@@ -1,133 +1,81 @@
-Imports System.IO
-Imports System.Resources
-Imports System.Text.RegularExpressions
+Imports Globals = Verification.Globals
 
 ''' <summary>
-''' The adapters of MainForm and FrmTransfers as their designer code builds them (command texts from
-''' the designer code or the forms' resources, parameters, column mappings), run through the OleDb
-''' stand-in against the empty database made from Verification.sql. The OleDb types are reached by
-''' name: the framework's System.Data.OleDb would make them ambiguous here.
+''' The adapters of MainForm and FrmTransfers, as their InitializeComponent builds them (the SQL of
+''' the designer code and the forms' resources), on the empty database made from Verification.sql:
+''' a row saved through an adapter into the form's own DataSet comes back, changed in every column
+''' the adapter's UPDATE sets comes back changed, and deleted is gone.
 ''' </summary>
 Public Class DatabaseTests
+    Implements IDisposable
 
-    Private Identity As Object
-    Private Checked As Integer
+    Private ReadOnly Main As MainForm
+    Private ReadOnly Transfers As FrmTransfers
 
-    <Fact()> _
-    Public Sub EveryDesignerAdapterSavesAndReloadsARow()
-        Dim Problems As New List(Of String)
-        Dim Conn As Object = FreshConnection("DatabaseTests")
-        Conn.Open()
-        Try
-            CheckForm("MainForm", "MainForm.6.vb", "M", Conn, Problems)
-            CheckForm("FrmTransfers", "FrmTransfers.Designer.vb", "F", Conn, Problems)
-        Finally
-            Conn.Close()
-        End Try
-        Assert.True(Problems.Count = 0, String.Join(vbLf, Problems.ToArray))
-        Assert.Equal(14, Checked)
+    Public Sub New()
+        Globals.DbConn = FreshConnection("DatabaseTests")
+        Globals.base = New QBAccountBase.QBBaseClass
+        Main = New MainForm
+        Transfers = New FrmTransfers(New QBData, True, True, True, True, False, "", False, Today)
     End Sub
 
-    Private Sub CheckForm(ByVal form As String, ByVal file As String, ByVal tag As String, ByVal conn As Object, ByVal problems As List(Of String))
-        Dim Code As String = System.IO.File.ReadAllText(Path.Combine(Folder, "../../002_Verification/src/" & file))
-        ' One statement a line, each string literal in one piece.
-        Code = Regex.Replace(Code, """ & _\s*\n\s*""", "")
-        Code = Code.Replace(""" & Global.Microsoft.VisualBasic.ChrW(13) & Global.Microsoft.VisualBasic.ChrW(10) & """, vbCrLf)
-        Dim Resources As New ResourceManager("Verification." & form, Program)
-        Dim Commands As New Dictionary(Of String, Object)
-        For Each m As Match In Regex.Matches(Code, "Me\.(\w+)\.CommandText = (?:""([^""]*)""|resources\.GetString\(""([^""]+)""\))")
-            Commands(m.Groups(1).Value) = Activator.CreateInstance(Program.GetType("System.Data.OleDb.OleDbCommand"))
-            Commands(m.Groups(1).Value).CommandText = If(m.Groups(3).Success, Resources.GetString(m.Groups(3).Value), m.Groups(2).Value)
-            Commands(m.Groups(1).Value).Connection = conn
-        Next
-        For Each m As Match In Regex.Matches(Code, "Me\.(\w+)\.Parameters\.AddRange\((.*)\)\r?\n")
-            For Each p As Match In Regex.Matches(m.Groups(2).Value, "OleDbParameter\(""\w+"", System\.Data\.OleDb\.OleDbType\.\[?(\w+)\]?, (\d+), (?:""(\w+)""|System\.Data\.ParameterDirection\.Input, (False, )?CType\((\d+), Byte\), CType\(0, Byte\), ""(\w+)"", System\.Data\.DataRowVersion\.(\w+), (True, )?Nothing)\)")
-                Dim Type As Object = [Enum].Parse(Program.GetType("System.Data.OleDb.OleDbType"), p.Groups(1).Value)
-                Dim Args As Object() = New Object() {"", Type, CInt(p.Groups(2).Value), p.Groups(3).Value}
-                If Not p.Groups(3).Success Then
-                    Dim Version As DataRowVersion = [Enum].Parse(GetType(DataRowVersion), p.Groups(7).Value)
-                    If p.Groups(4).Success Then
-                        Args = New Object() {"", Type, CInt(p.Groups(2).Value), ParameterDirection.Input, False, CByte(p.Groups(5).Value), CByte(0), p.Groups(6).Value, Version, Nothing}
-                    Else
-                        Args = New Object() {"", Type, CInt(p.Groups(2).Value), ParameterDirection.Input, CByte(p.Groups(5).Value), CByte(0), p.Groups(6).Value, Version, p.Groups(8).Success, Nothing}
-                    End If
-                End If
-                Commands(m.Groups(1).Value).Parameters.Add(Activator.CreateInstance(Program.GetType("System.Data.OleDb.OleDbParameter"), Args))
-            Next
-        Next
-        For Each m As Match In Regex.Matches(Code, "Me\.(\w+)\.TableMappings\.AddRange\((.*)\)\r?\n")
-            Try
-                CheckAdapter(m.Groups(1).Value, m.Groups(2).Value, Code, Commands, tag, conn)
-            Catch ex As Exception
-                problems.Add(form & "." & m.Groups(1).Value & ": " & ex.ToString)
-            End Try
+    Public Sub Dispose() Implements IDisposable.Dispose
+        Main.Dispose()
+        Transfers.Dispose()
+    End Sub
+
+    ''' <summary>Saves a row through each adapter of the form, reads it back, changes it, deletes it.</summary>
+    Private Sub RoundTrip(ByVal form As Object, ByVal data As String, ByVal ParamArray adapters() As String)
+        For Each name As String In adapters
+            Dim adapter As Object = Member(form, name)
+            Dim table As DataTable = CType(Member(form, data), DataSet).Tables(CStr(adapter.TableMappings(0).DataSetTable))
+            Dim row As DataRow = table.NewRow
+            Dim saved As List(Of String) = Columns(adapter, adapter.InsertCommand, table, row, form.GetType.Name)
+            table.Rows.Add(row)
+            If table.TableName = "Update" Then saved.Add("ID")
+            Save(adapter, table)
+            ReadBack(adapter, table, Nothing, row, saved)
+            Dim changed As List(Of String) = Columns(adapter, adapter.UpdateCommand, table, row, Nothing)
+            Save(adapter, table)
+            ReadBack(adapter, table, Nothing, row, changed)
+            Dim key As Object() = Array.ConvertAll(KeyColumns(table), Function(c) row(c))
+            row.Delete()
+            Save(adapter, table)
+            Assert.True(ReadBack(adapter, table, key, Nothing, Nothing) Is Nothing, name & ": deleted row still there")
         Next
     End Sub
 
     ''' <summary>
-    ''' Saves a new row through the adapter, reads it back, changes every column the UPDATE sets and
-    ''' reads it back again. After an insert into [Update], SELECT @@IDENTITY gives the row's ID.
+    ''' Gives each DataSet column that the command's Current parameters take a value: a new one from
+    ''' the tag, or the old one changed.
     ''' </summary>
-    Private Sub CheckAdapter(ByVal name As String, ByVal mappingCode As String, ByVal code As String, ByVal commands As Dictionary(Of String, Object), ByVal tag As String, ByVal conn As Object)
-        Dim Adapter As Object = Activator.CreateInstance(Program.GetType("System.Data.OleDb.OleDbDataAdapter"))
-        Dim Mapping As New Dictionary(Of String, String)
-        Dim ColumnMappings As New List(Of Common.DataColumnMapping)
-        For Each m As Match In Regex.Matches(mappingCode, "DataColumnMapping\(""(\w+)"", ""(\w+)""\)")
-            Mapping(m.Groups(1).Value) = m.Groups(2).Value
-            ColumnMappings.Add(New Common.DataColumnMapping(m.Groups(1).Value, m.Groups(2).Value))
+    Private Function Columns(ByVal adapter As Object, ByVal command As Object, ByVal table As DataTable, ByVal row As DataRow, ByVal tag As String) As List(Of String)
+        Columns = New List(Of String)
+        For Each p As Object In command.Parameters
+            If p.SourceVersion <> DataRowVersion.Current Then Continue For
+            Dim column As String = p.SourceColumn
+            If adapter.TableMappings(0).ColumnMappings.Contains(column) Then column = adapter.TableMappings(0).ColumnMappings(column).DataSetColumn
+            Columns.Add(column)
+            row(column) = NewValue(table.Columns(column), If(tag Is Nothing, row(column), tag))
         Next
-        Dim TableName As String = Regex.Match(mappingCode, "DataTableMapping\(""Table"", ""(\w+)""").Groups(1).Value
-        Adapter.TableMappings.Add(New Common.DataTableMapping("Table", TableName, ColumnMappings.ToArray))
-        For Each m As Match In Regex.Matches(code, "Me\." & name & "\.(\w+)Command = Me\.(\w+)")
-            CallByName(Adapter, m.Groups(1).Value & "Command", CallType.Let, commands(m.Groups(2).Value))
-            Assert.Equal(commands(m.Groups(2).Value).CommandText.Split("?"c).Length - 1, commands(m.Groups(2).Value).Parameters.Count)
-        Next
-        Identity = commands("comGetIDValue")
-        Dim RowUpdated As Reflection.EventInfo = Adapter.GetType.GetEvent("RowUpdated")
-        RowUpdated.AddEventHandler(Adapter, [Delegate].CreateDelegate(RowUpdated.EventHandlerType, Me, Me.GetType.GetMethod("OnRowUpdated")))
-
-        Dim Data As New DataSet
-        Adapter.Fill(Data)
-        Dim Table As DataTable = Data.Tables(TableName)
-        For Each Column As String In Mapping.Values
-            Assert.True(Table.Columns.Contains(Column), "SELECT lacks " & Column)
-        Next
-        Dim Row As DataRow = Table.NewRow
-        Dim Saved As New List(Of String)
-        For Each p As Object In Adapter.InsertCommand.Parameters
-            Saved.Add(DataSetColumn(p.SourceColumn, Mapping))
-            Row(Saved(Saved.Count - 1)) = NewValue(Table.Columns(Saved(Saved.Count - 1)), tag)
-        Next
-        Table.Rows.Add(Row)
-        Adapter.Update(Data)
-        If TableName = "Update" Then Saved.Add("ID")
-        Dim Key As String = Saved.Find(Function(c) Table.Columns(c).DataType Is GetType(String))
-        ReadBack(Adapter, Row, Key, Saved)
-
-        Dim Changed As New List(Of String)
-        For Each p As Object In Adapter.UpdateCommand.Parameters
-            If p.SourceVersion = DataRowVersion.Current Then
-                Changed.Add(DataSetColumn(p.SourceColumn, Mapping))
-                Row(Changed(Changed.Count - 1)) = NewValue(Table.Columns(Changed(Changed.Count - 1)), Row(Changed(Changed.Count - 1)))
-            End If
-        Next
-        Adapter.Update(Data)
-        ReadBack(Adapter, Row, Key, Changed)
-        Checked += 1
-    End Sub
-
-    ''' <summary>What MainForm and FrmTransfers do after an insert into [Update]: take the new ID.</summary>
-    Public Sub OnRowUpdated(ByVal sender As Object, ByVal e As Common.RowUpdatedEventArgs)
-        If e.StatementType = StatementType.Insert AndAlso e.Row.Table.TableName = "Update" Then e.Row("ID") = Identity.ExecuteScalar
-    End Sub
-
-    Private Function DataSetColumn(ByVal sourceColumn As String, ByVal mapping As Dictionary(Of String, String)) As String
-        If mapping.ContainsKey(sourceColumn) Then Return mapping(sourceColumn)
-        Return sourceColumn
     End Function
 
+    Private Shared Function KeyColumns(ByVal table As DataTable) As String()
+        If table.PrimaryKey.Length = 0 Then Return New String() {table.Columns(0).ColumnName}
+        Return Array.ConvertAll(table.PrimaryKey, Function(c) c.ColumnName)
+    End Function
+
+    Private Sub Save(ByVal adapter As Object, ByVal table As DataTable)
+        Globals.DbConn.Open()
+        Try
+            adapter.Update(table)
+        Finally
+            Globals.DbConn.Close()
+        End Try
+    End Sub
+
     ''' <summary>A value for the column: from the tag for a new row, else changed from the old one.</summary>
-    Private Function NewValue(ByVal column As DataColumn, ByVal old As Object) As Object
+    Private Shared Function NewValue(ByVal column As DataColumn, ByVal old As Object) As Object
         Dim i As Integer = column.Ordinal + 1
         If column.DataType Is GetType(String) Then Return old & i
         If column.DataType Is GetType(Boolean) Then Return Not (TypeOf old Is Boolean AndAlso old)
@@ -135,18 +83,68 @@ Public Class DatabaseTests
         Return Convert.ChangeType(If(IsNumeric(old), old + 1, i + 0.5 * (i Mod 2)), column.DataType)
     End Function
 
-    ''' <summary>Fills a new DataSet, finds the row by its key text and compares the columns.</summary>
-    Private Sub ReadBack(ByVal adapter As Object, ByVal row As DataRow, ByVal key As String, ByVal columns As List(Of String))
-        Dim Data As New DataSet
-        adapter.Fill(Data)
-        Dim Found As DataRow = Nothing
-        For Each r As DataRow In Data.Tables(row.Table.TableName).Rows
-            If Equals(r(key), row(key)) Then Found = r
+    ''' <summary>Fills a copy of the table and compares the row found by its key; Nothing when none.</summary>
+    Private Function ReadBack(ByVal adapter As Object, ByVal table As DataTable, ByVal key As Object(), ByVal row As DataRow, ByVal columns As List(Of String)) As DataRow
+        Dim data As DataSet = table.DataSet.Clone
+        adapter.Fill(data)
+        Dim keys As String() = KeyColumns(table)
+        If row IsNot Nothing Then key = Array.ConvertAll(keys, Function(c) row(c))
+        For Each found As DataRow In data.Tables(table.TableName).Rows
+            If Enumerable.Range(0, keys.Length).All(Function(k) Equals(found(keys(k)), key(k))) Then
+                For Each c As String In If(columns, New List(Of String))
+                    Assert.True(Equals(row(c), found(c)), table.TableName & "." & c & ": saved " & row(c).ToString & ", read " & found(c).ToString)
+                Next
+                Return found
+            End If
         Next
-        Assert.NotNull(Found)
-        For Each c As String In columns
-            Assert.True(Equals(row(c), Found(c)), c & ": saved " & row(c).ToString & ", read " & Found(c).ToString)
-        Next
+        Assert.True(row Is Nothing, table.TableName & ": saved row not found")
+        Return Nothing
+    End Function
+
+    <Fact()> _
+    Public Sub ListsOfTheAccountingSystemSaveAndReload()
+        RoundTrip(Main, "DsQbData", "DACustomFields", "DASite", "DAUom")
+    End Sub
+
+    <Fact()> _
+    Public Sub ItemsSaveAndReload()
+        RoundTrip(Main, "DsQbData", "DAItemList")
+        RoundTrip(Transfers, "qbd", "DAItemList")
+    End Sub
+
+    <Fact()> _
+    Public Sub UpdateMessagesAndTheirValuesSaveAndReload()
+        RoundTrip(Main, "DsQbData", "DAUpdates", "DAUpdateLI")
+        RoundTrip(Transfers, "qbd", "DAUpdates", "DAUpdateLI")
+    End Sub
+
+    <Fact()> _
+    Public Sub SerialAndLotNumbersSaveAndReload()
+        RoundTrip(Main, "DsQbData", "DALIDetail")
+        RoundTrip(Transfers, "qbd", "DALIDetail")
+    End Sub
+
+    <Fact()> _
+    Public Sub HandheldsAndCheckedOutOrdersSaveAndReload()
+        RoundTrip(Transfers, "DsDeviceData", "DADeviceList", "DACheckedOut", "DACheckedOutLines")
+    End Sub
+
+    Private Shared Function Schema() As String
+        Dim cmd As Object = Globals.DbConn.CreateCommand
+        cmd.CommandText = "SELECT group_concat(sql, ';') FROM sqlite_master"
+        Globals.DbConn.Open()
+        Schema = cmd.ExecuteScalar
+        Globals.DbConn.Close()
+    End Function
+
+    <Fact()> _
+    Public Sub SchemaUpgradeLeavesAFreshDatabaseAsItIs()
+        Globals.DbConn = FreshConnection("DatabaseTests")
+        Dim fresh As String = Schema()
+        Globals.DbConn.Open()
+        GetType(MainForm).GetMethod("UpdateDBTables", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(Main, Nothing)
+        Globals.DbConn.Close()
+        Assert.Equal(fresh, Schema())
     End Sub
 
 End Class

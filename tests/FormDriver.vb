@@ -58,4 +58,12 @@ Public Module FormDriver
             Threading.Thread.Sleep(10)
         Next
     End Sub
+
+    ''' <summary>A private field or WithEvents member of a form, as its handlers reach it.</summary>
+    Public Function Member(ByVal owner As Object, ByVal name As String) As Object
+        Dim flags As Reflection.BindingFlags = Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance
+        Dim f As Reflection.FieldInfo = owner.GetType.GetField(name, flags)
+        If f IsNot Nothing Then Return f.GetValue(owner)
+        Return owner.GetType.GetProperty(name, flags).GetValue(owner, Nothing)
+    End Function
 End Module

@@ -41,12 +41,8 @@ Public Class TransferTests
         If Form IsNot Nothing Then Form.Dispose()
     End Sub
 
-    ''' <summary>Private members of the form, as its handlers reach them.</summary>
     Private Function Member(ByVal name As String) As Object
-        Dim flags As Reflection.BindingFlags = Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance
-        Dim f = GetType(FrmTransfers).GetField(name, flags)
-        If f IsNot Nothing Then Return f.GetValue(Form)
-        Return GetType(FrmTransfers).GetProperty(name, flags).GetValue(Form, Nothing)
+        Return FormDriver.Member(Form, name)
     End Function
 
     Private Sub Click(ByVal name As String)

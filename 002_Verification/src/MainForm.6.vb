@@ -2883,7 +2883,7 @@ Partial Friend Class MainForm
         'OleDbCommand5
         '
         Me.OleDbCommand5.CommandText = "DELETE FROM UOM WHERE ListID = ? AND UnitName = ?"
-        Me.OleDbCommand5.Parameters.AddRange(New System.Data.OleDb.OleDbParameter() {New System.Data.OleDb.OleDbParameter("ListID", System.Data.OleDb.OleDbType.VarWChar, 50, System.Data.ParameterDirection.Input, CType(0, Byte), CType(0, Byte), "ListID", System.Data.DataRowVersion.Original, True, Nothing), New System.Data.OleDb.OleDbParameter("UnitName", System.Data.OleDb.OleDbType.VarWChar, 31, System.Data.ParameterDirection.Input, False, CType(0, Byte), CType(0, Byte), "UnitName", System.Data.DataRowVersion.Original, Nothing)})
+        Me.OleDbCommand5.Parameters.AddRange(New System.Data.OleDb.OleDbParameter() {New System.Data.OleDb.OleDbParameter("ListID", System.Data.OleDb.OleDbType.VarWChar, 50, System.Data.ParameterDirection.Input, CType(0, Byte), CType(0, Byte), "ListID", System.Data.DataRowVersion.Original, False, Nothing), New System.Data.OleDb.OleDbParameter("UnitName", System.Data.OleDb.OleDbType.VarWChar, 31, System.Data.ParameterDirection.Input, False, CType(0, Byte), CType(0, Byte), "UnitName", System.Data.DataRowVersion.Original, Nothing)})
         '
         'OleDbCommand6
         '
