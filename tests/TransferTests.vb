@@ -11,13 +11,13 @@ Public Class TransferTests
     Implements IDisposable
 
     Private ReadOnly Device As String = Path.Combine(Folder, "Handheld")
-    Private ReadOnly Program As String = Device & "/Program Files/Mobile Transaction Verification"
+    Private ReadOnly Program As String = Device & "/Program Files/Mobile Sales Order Verification"
     Private ReadOnly Qbd As New QBData
     Private Form As FrmTransfers
 
     Public Sub New()
         Globals.DbConn = FreshConnection("TransferTests")
-        Globals.base = New QBAccountBase.QBBaseClass
+        Globals.base = New QBAccountBase.QBSalesOrders
         If Directory.Exists(Device) Then Directory.Delete(Device, True)
         Directory.CreateDirectory(Device & "/Windows")
         File.WriteAllText(Device & "/Device.txt", "ID=HH-0042" & vbCrLf & "CEMajor=5" & vbCrLf)
@@ -29,6 +29,7 @@ Public Class TransferTests
         settings.LidSerial = True
         settings.UpdateOn = True
         settings.AutoUpdate = False
+        settings.AutoPack = True
         ' The items as MainForm saved them when it got the order.
         Dim save As Object = Globals.DbConn.CreateCommand
         save.CommandText = "INSERT INTO ItemList (Name, Type, HasSerial, HasLot) SELECT 'Bolt', 'Inventory', 1, 0 UNION SELECT 'Drill', 'Inventory', 1, 0"
@@ -39,6 +40,7 @@ Public Class TransferTests
 
     Public Sub Dispose() Implements IDisposable.Dispose
         If Form IsNot Nothing Then Form.Dispose()
+        Global.Verification.My.Settings.AutoPack = False
     End Sub
 
     Private Function Member(ByVal name As String) As Object
@@ -62,7 +64,7 @@ Public Class TransferTests
     ''' <summary>The program as an install leaves it on the handheld, with .NET CF.</summary>
     Private Sub Installed()
         Directory.CreateDirectory(Program)
-        File.WriteAllText(Program & "/Mobile Transaction Verification.exe", "")
+        File.WriteAllText(Program & "/Mobile Sales Order Verification.exe", "")
         File.WriteAllText(Device & "/Windows/GAC_mscorlib_v2_0_0_0_cneutral_1.dll", "")
     End Sub
 
@@ -74,7 +76,7 @@ Public Class TransferTests
                          End Sub)
         OpenAndConnect()
         Assert.Equal("Connected to Unnamed Device: HH-0042", Member("LblStatus").Text)
-        Assert.Equal("Mobile Transaction Verification not Installed", Member("LblProgram").Text)
+        Assert.Equal("Mobile Sales Order Verification not Installed", Member("LblProgram").Text)
         Click("BtName")
         Assert.Equal("Connected to Dock 3", Member("LblStatus").Text)
         Form.Close()
@@ -107,7 +109,7 @@ Public Class TransferTests
         Directory.CreateDirectory(mobile)
         File.WriteAllText(mobile & "/Devices.txt", "DEV" & vbTab & "Dolphin" & vbTab & "\Windows" & vbTab & vbTab & "5" & vbTab & "1" & vbCrLf & _
                           "INS" & vbTab & "\Windows\Scanner.dll" & vbTab & "Scanner.+.cab" & vbTab & "Scanner Support" & vbCrLf)
-        File.WriteAllText(mobile & "/MTV.CAB", "\Program Files\Mobile Transaction Verification\Mobile Transaction Verification.exe" & vbCrLf)
+        File.WriteAllText(mobile & "/MSOV.CAB", "\Program Files\Mobile Sales Order Verification\Mobile Sales Order Verification.exe" & vbCrLf)
         Try
             FormDriver.Drive()
             OpenAndConnect()
@@ -118,7 +120,7 @@ Public Class TransferTests
             ' The install ends by toggling the connection; the user connects again.
             Assert.Equal("Not Connected", Member("LblStatus").Text)
             Click("Connect")
-            Assert.Equal("Mobile Transaction Verification Installed", Member("LblProgram").Text)
+            Assert.Equal("Mobile Sales Order Verification Installed", Member("LblProgram").Text)
         Finally
             Directory.Delete(mobile, True)
         End Try
@@ -130,14 +132,14 @@ Public Class TransferTests
         FormDriver.Drive()
         OpenAndConnect()
         Click("BtRun")
-        Assert.Equal("Mobile Transaction Verification is Running", Member("LblProgram").Text)
+        Assert.Equal("Mobile Sales Order Verification is Running", Member("LblProgram").Text)
         Assert.False(CType(Member("BtInstall"), ToolStripButton).Enabled)
     End Sub
 
     <Fact()> _
     Public Sub ExportsAnOrderToTheHandheld()
         ExportOrder()
-        Dim lines As String() = File.ReadAllLines(Program & "/Imports/TT1_RT1.txt")
+        Dim lines As String() = File.ReadAllLines(Program & "/Imports/ST1_RT1.txt")
         Assert.Equal(3, lines.Length)
         Assert.StartsWith("HD" & vbTab & "T1" & vbTab & "RT1" & vbTab & "Acme" & vbTab, lines(0))
         Assert.Contains("DT" & vbTab & "Bolt" & vbTab & vbTab & vbTab & vbTab & "5" & vbTab & "0" & vbTab & "True" & vbTab & "False" & vbTab & "ea" & vbTab & vbTab & "1" & vbTab & "5", lines)
@@ -157,8 +159,8 @@ Public Class TransferTests
     ''' refreshes and imports it.
     ''' </summary>
     Private Sub ScanAndImport(ByVal ParamArray lines() As String)
-        File.Delete(Program & "/Imports/TT1_RT1.txt")
-        File.WriteAllText(Program & "/Exports/TT1_RT1.txt", "HD" & vbTab & "T1" & vbTab & "RT1" & vbCrLf & String.Join(vbCrLf, lines) & vbCrLf)
+        File.Delete(Program & "/Imports/ST1_RT1.txt")
+        File.WriteAllText(Program & "/Exports/ST1_RT1.txt", "HD" & vbTab & "T1" & vbTab & "RT1" & vbCrLf & String.Join(vbCrLf, lines) & vbCrLf)
         File.WriteAllText(Program & "/Exports/LStat.txt", "T1" & vbTab & "Scanned")
         Click("BtRefresh")
         Dim list As ListView = Member("LVTxnsOut")
@@ -205,8 +207,14 @@ Public Class TransferTests
     Public Sub ImportsTheScansTheHandheldWrote()
         ExportOrder()
         Directory.CreateDirectory(Program & "/Exports")
+        Dim shown As New List(Of String)
+        FormDriver.Drive(Sub(f)
+                             shown.Add(f.GetType.Name)
+                             f.DialogResult = DialogResult.Cancel
+                         End Sub)
         ScanAndImport(Scans)
-        Assert.False(File.Exists(Program & "/Exports/TT1_RT1.txt"))
+        Assert.Equal(New String() {"FrmPrint"}, shown.ToArray)
+        Assert.False(File.Exists(Program & "/Exports/ST1_RT1.txt"))
         Assert.Equal(0, CType(Member("LVTxnsOut"), ListView).Items.Count)
         AssertRecorded()
     End Sub
@@ -216,21 +224,21 @@ Public Class TransferTests
         ExportOrder()
         Dim list As ListView = Member("LVTxnsOut")
         ' Taken by the handheld but not yet sent back: refused.
-        File.Delete(Program & "/Imports/TT1_RT1.txt")
+        File.Delete(Program & "/Imports/ST1_RT1.txt")
         Click("BtRefresh")
         list.Items(0).Selected = True
         Click("Import")
         Assert.Equal("Import Failed Please Select Send Transaction on the HandHeld", FormDriver.Messages(0))
         ' A file in Imports for no order out: the user removes it.
-        File.WriteAllText(Program & "/Imports/TX9_R9.txt", "")
+        File.WriteAllText(Program & "/Imports/SX9_R9.txt", "")
         Click("BtRefresh")
         Assert.StartsWith("The Following Inport File Appears Invaild", FormDriver.Messages(1))
-        Assert.False(File.Exists(Program & "/Imports/TX9_R9.txt"))
+        Assert.False(File.Exists(Program & "/Imports/SX9_R9.txt"))
         ' Scans of an item the order does not have: not recorded, the file goes back to the handheld.
         Directory.CreateDirectory(Program & "/Exports")
         ScanAndImport("DT" & vbTab & "Saw" & vbTab & vbTab & vbTab & vbTab & "1" & vbTab & "1")
         Assert.StartsWith("Import Failed Could Not Be Recorded Correctly", FormDriver.Messages(2))
-        Assert.True(File.Exists(Program & "/Exports/TT1_RT1.txt"))
+        Assert.True(File.Exists(Program & "/Exports/ST1_RT1.txt"))
         Assert.Equal("RT1", list.Items(0).SubItems(1).Text)
         Assert.Equal(ScanStatus.CheckedOut, CType(Qbd.Transaction(0).Status, ScanStatus))
     End Sub
@@ -250,12 +258,12 @@ Public Class TransferTests
             remote.Show()
             remote.LVTxns.Items(0).Selected = True
             remote.BtExport.PerformClick()
-            Assert.True(File.Exists(terminal & "/Imports/TT1_RT1.txt"))
+            Assert.True(File.Exists(terminal & "/Imports/ST1_RT1.txt"))
             Assert.Equal("To Be Loaded", remote.LVTerminal.Items(0).SubItems(2).Text)
             Assert.Equal(1, Count("CheckedOut WHERE DeviceID = 'Dock3'"))
 
             ' Not yet sent back: refused. Then the scans come back and are imported.
-            File.Delete(terminal & "/Imports/TT1_RT1.txt")
+            File.Delete(terminal & "/Imports/ST1_RT1.txt")
             remote.BtRefresh.PerformClick()
             remote.LVTerminal.Items(0).Selected = True
             remote.BtImport.PerformClick()
@@ -263,7 +271,7 @@ Public Class TransferTests
             Assert.StartsWith("Import Failed: the terminal has", FormDriver.Messages(0))
             FormDriver.Messages.Clear()
             Directory.CreateDirectory(terminal & "/Exports")
-            File.WriteAllText(terminal & "/Exports/TT1_RT1.txt", "HD" & vbCrLf & String.Join(vbCrLf, Scans))
+            File.WriteAllText(terminal & "/Exports/ST1_RT1.txt", "HD" & vbCrLf & String.Join(vbCrLf, Scans))
             remote.BtRefresh.PerformClick()
             Assert.Equal("Scanned", remote.LVTerminal.Items(0).SubItems(2).Text)
             remote.LVTerminal.Items(0).Selected = True
