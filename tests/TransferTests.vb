@@ -243,6 +243,32 @@ Public Class TransferTests
         Assert.Equal(ScanStatus.CheckedOut, CType(Qbd.Transaction(0).Status, ScanStatus))
     End Sub
 
+    ''' <summary>MainForm offers the remote scan terminal while a terminal's folder is in Remote.</summary>
+    <Fact()> _
+    Public Sub RemoteTerminalMenuFollowsTheTerminalFolders()
+        Dim main As New MainForm
+        Dim menu As ToolStripMenuItem = FormDriver.Member(main, "MuRemoteScanTerminal")
+        Dim handle As IntPtr = main.Handle
+        Dim terminal As String = Globals.AppPath & "/Remote/Dock4"
+        Dim waitFor As Action(Of Boolean) = Sub(shown)
+                                                For i As Integer = 1 To 40
+                                                    If menu.Available = shown Then Exit For
+                                                    FormDriver.Settle()
+                                                Next
+                                                Assert.Equal(shown, menu.Available)
+                                            End Sub
+        Try
+            waitFor(False)
+            Directory.CreateDirectory(terminal)
+            waitFor(True)
+            Directory.Delete(terminal)
+            waitFor(False)
+        Finally
+            If Directory.Exists(terminal) Then Directory.Delete(terminal)
+            main.Dispose()
+        End Try
+    End Sub
+
     ''' <summary>
     ''' The remote scan terminal (FrmRemote, as MainForm's Remote Scan Terminal menu opens it): the
     ''' folder Remote\Dock3 beside the program. Exported, the order waits in its Imports folder;

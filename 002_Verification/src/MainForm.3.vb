@@ -377,7 +377,7 @@ Partial Friend Class MainForm
         'This call is required by the Windows Form Designer.
         InitializeComponent()
         LIQtyEnterVisible = False
-        FSWRemote.Path = AppPath & "\Remote"
+        FSWRemote.Path = IO.Path.Combine(AppPath, "Remote")
         ' Temp is one of the subdirectories, so the menu shows only when at least one other folder
         ' exists beside it.
         MuRemoteScanTerminal.Visible = IO.Directory.GetDirectories(FSWRemote.Path).Length > 1
