@@ -5,7 +5,8 @@ Imports ScanStatus = Verification.Globals.Status
 
 ''' <summary>
 ''' The handheld transfers (FrmTransfers, as MainForm's Mobile Device menu opens it) against a
-''' handheld that is the folder named by RAPI_DEVICE_DIR, and a fresh database.
+''' handheld that is the folder named by RAPI_DEVICE_DIR, and the remote scan terminals (FrmRemote),
+''' on an order of the sales order plug-in and a fresh database.
 ''' </summary>
 Public Class TransferTests
     Implements IDisposable
