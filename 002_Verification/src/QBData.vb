@@ -168,7 +168,7 @@ Partial Public Class QBData
 
     Partial Public Class UpdateLIDataTable
         Public Function GetRows(ByVal id As Integer) As UpdateLIRow()
-            Return CType(Me.Select("ID = " & id), UpdateLIRow())
+            Return CType(Me.Select("ID = " & id, "Value"), UpdateLIRow())
         End Function
 
         ''' <summary>Moves the rows of an update message to the ID the database gave the message.</summary>
