@@ -168,7 +168,7 @@ Partial Public Class QBData
 
     Partial Public Class UpdateLIDataTable
         Public Function GetRows(ByVal id As Integer) As UpdateLIRow()
-            Return CType(Me.Select("ID = " & id), UpdateLIRow())
+            Return CType(Me.Select("ID = " & id, "Value"), UpdateLIRow())
         End Function
 
         ''' <summary>Moves the rows of an update message to the ID the database gave the message.</summary>
@@ -284,8 +284,9 @@ Partial Public Class QBData
 
     Partial Public Class LineDetailDataDataTable
         Private Sub QtyChanged(ByVal sender As Object, ByVal e As DataRowChangeEventArgs) Handles Me.RowChanged, Me.RowDeleted
-            If e.Action = DataRowAction.Add OrElse e.Action = DataRowAction.Change OrElse e.Action = DataRowAction.Delete Then
-                If Me.DataSet IsNot Nothing Then CType(Me.DataSet, QBData).OnLIQtyChanged()
+            ' GetChanges fills a copy of the table that belongs to no DataSet.
+            If Me.DataSet IsNot Nothing AndAlso (e.Action = DataRowAction.Add OrElse e.Action = DataRowAction.Change OrElse e.Action = DataRowAction.Delete) Then
+                CType(Me.DataSet, QBData).OnLIQtyChanged()
             End If
         End Sub
 
