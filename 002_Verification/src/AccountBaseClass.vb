@@ -353,6 +353,8 @@ Public MustInherit Class AccountBaseClass
     Public Sub SetInvSite(ByVal QBD As QBData, ByVal site As String)
         m_InvSite = site
         SetAllLineStatus(QBD)
+        ' The site is chosen between scans: its statuses are no one's scan (the list shows unchanged orders).
+        QBD.AcceptChanges()
     End Sub
     Public Sub SetInvSiteName(ByVal QBD As QBData)
         m_InvSiteName = If(m_InvSite = String.Empty, String.Empty, QBD.Sites.SiteName(m_InvSite))

@@ -394,6 +394,8 @@ Partial Friend Class MainForm
 
         GridSelectedMessages.DataSource = Nothing
         GridSelectedMessages.DataSource = DVReportSelected
+        ' Mono's grid raises no RowsAdded for the rows its data source adds: the view tells.
+        AddHandler DVReportSelected.ListChanged, AddressOf GridSelectedMessagesChanged
         LoadOnceSettings()
         LoadTxn(Nothing)
         ' The port object is created here, after LoadTxn, and must exist before ScannerOn is used
