@@ -36,10 +36,13 @@ Public Class MainFormMenuTests
 
     ''' <summary>Answers the next dialog of type T with the user's steps.</summary>
     Private Sub Answer(Of T As Form)(ByVal steps As Action(Of T))
+        ' The steps run after the driver's tick, so that a message box they open is answered too.
         FormDriver.Dialog = Sub(d As Form)
                                 FormDriver.Dialog = Nothing
-                                steps(CType(d, T))
-                                If d.Visible Then d.Close()
+                                d.BeginInvoke(New MethodInvoker(Sub()
+                                                                    steps(CType(d, T))
+                                                                    If d.Visible Then d.Close()
+                                                                End Sub))
                             End Sub
     End Sub
 
@@ -112,26 +115,205 @@ Public Class MainFormMenuTests
         Assert.Equal(0.0, Line("1002", "Tool Kit").PrevQty)
     End Sub
 
+    ''' <summary>Clicks a report of the File menu's Print or Preview list and answers its dialog.</summary>
+    Private Sub Report(Of T As Form)(ByVal menu As String, ByVal name As String, ByVal steps As Action(Of T))
+        Answer(steps)
+        CType(Member(menu), ToolStripMenuItem).DropDownItems.Cast(Of ToolStripItem).First(Function(i) i.Text = name).PerformClick()
+        FormDriver.Settle()
+    End Sub
+
     <Fact()> _
     Public Sub FileMenuPrintsExportsAndPreviewsReports()
         Start()
         GetOrders("1001", "1002")
         SelectOrder("1001")
         Dim target As String = Path.GetTempFileName
-        Answer(Of FrmPrint)(Sub(f)
-                                f.ChFile.Checked = True
-                                f.CmbType.Text = "Text"
-                                f.TxtPath.Text = target
-                                f.BtPrint.PerformClick()
-                            End Sub)
-        CType(Member("MuPrint"), ToolStripMenuItem).DropDownItems(0).PerformClick()
+        Report(Of FrmPrint)("MuPrint", "Packing Slip", Sub(f)
+                                                           f.ChFile.Checked = True
+                                                           f.CmbType.Text = "Text"
+                                                           f.TxtPath.Text = target
+                                                           f.BtPrint.PerformClick()
+                                                       End Sub)
+        Dim text As String = File.ReadAllText(target)
+        Assert.Contains("Bayside Marine", text)
+        Assert.Contains("Gift wrap, roll", text)
+        Assert.DoesNotContain("Tool kit", text)
+
+        Dim spool As String = Path.Combine(Folder, "Spool")
+        Dim before As Integer = If(Directory.Exists(spool), Directory.GetFiles(spool).Length, 0)
+        Report(Of FrmPrint)("MuPrint", "Pick List", Sub(f)
+                                                        f.ChFile.Checked = False
+                                                        f.BtPrint.PerformClick()
+                                                    End Sub)
+        Assert.Equal(before + 1, Directory.GetFiles(spool).Length)
+
+        Report(Of frmPrintPreview)("MuPrev", "Pick List", Sub(f) text = f.Viewer.Controls(0).Text)
+        Assert.Contains("Gift wrap, roll", text)
+        Assert.Contains("Tool kit", text)
+    End Sub
+
+    <Fact()> _
+    Public Sub RefusedUpdateKeepsItsMessages()
+        Settings.TxnAccount = "Accounts Receivable"
+        Dim doc As New Xml.XmlDocument
+        doc.Load(Company)
+        doc.DocumentElement.RemoveChild(doc.SelectSingleNode("//AccountRet"))
+        doc.Save(Company)
+        Start()
+        GetOrders("1002", "1002")
+        ScanDone("1002", "012345678950")
+        Page("TabPageReport")
+        Click("BtReportSelectAll")
+        Click("BtReportSend")
+        Assert.StartsWith("Could not invoice Sales Order 1002", FormDriver.Messages.Last)
+        Assert.Equal(1, Data.Update.Count)
+        doc.Load(Company)
+        Assert.Equal(1, doc.SelectNodes("//InvoiceRet").Count)
+    End Sub
+
+    <Fact()> _
+    Public Sub ReportHeaderFilledFromTheCompany()
+        Start()
+        Answer(Of FrmReportHeader)(Sub(f)
+                                       f.BtCompany.PerformClick()
+                                       f.BtOK.PerformClick()
+                                   End Sub)
+        Click("MuReportHeader")
+        Assert.Equal("Harbor Supply Co.", Globals.base.GetReportData.ReportHeader(0).Company)
+        Settings.Reload()
+        Assert.Equal("Harbor Supply Co.", Settings.HDCompany)
+    End Sub
+
+    <Fact()> _
+    Public Sub PropertiesSavedAndColumnLayoutFollows()
+        Start()
+        Answer(Of FrmProperties)(Sub(f)
+                                     f.DsPropertiesData.ListGrid.Select("Name = 'DGCListPON'")(0)("Visible") = False
+                                     f.DsPropertiesData.DetailGrid.Select("Name = 'DGCDetailType'")(0)("Visible") = False
+                                     f.ChUpdateOn.Checked = False
+                                     f.BtOK.PerformClick()
+                                 End Sub)
+        Click("MuProperties")
+        Assert.False(CType(Member("DGCListPON"), DataGridViewColumn).Visible)
+        Assert.False(CType(Member("DGCDetailType"), DataGridViewColumn).Visible)
+        Assert.DoesNotContain(CType(Member("TabPageReport"), TabPage), CType(Member("Tabs"), TabControl).TabPages.Cast(Of TabPage))
+        Settings.Reload()
+        Assert.False(Settings.UpdateOn)
+        Assert.False(Settings.DetailCols.Visible("DGCDetailType"))
+    End Sub
+
+    <Fact()> _
+    Public Sub ItemListShowsItemsWithCustomFieldNames()
+        Start()
+        Dim headers As String() = Nothing, count As Integer
+        GetOrders("1001", "1001")
+        Answer(Of FrmItemList)(Sub(f)
+                                   headers = f.GridItems.Columns.Cast(Of DataGridViewColumn).Where(Function(c) c.Visible).Select(Function(c) c.HeaderText).ToArray
+                                   count = f.GridItems.Rows.Count
+                               End Sub)
+        Click("MuViewItemList")
+        Assert.Equal(Data.ItemList.Count, count)
+        Assert.Contains("Barcode", headers)
+        Assert.Contains("Location", headers)
+    End Sub
+
+    <Fact()> _
+    Public Sub LogOnAsksUntilOKAndAbortExits()
+        Settings.LoginOn = True
+        Dim shown As Integer = 0
+        FormDriver.Drive(Sub(d As Form)
+                             Dim f As FrmLogIn = CType(d, FrmLogIn)
+                             shown += 1
+                             If shown = 1 Then f.BtCancel.PerformClick() Else f.CmbUser.Text = "front desk" : f.BtOK.PerformClick()
+                         End Sub)
+        Main = New MainForm
+        Main.Show()
         FormDriver.Settle()
-        Console.WriteLine(File.ReadAllText(target))
+        Assert.Equal(2, shown)
+        Assert.Equal("Front Desk", Member("User"))
+        Assert.Equal("Front Desk", Settings.LastUser(0))
+
+        Dim names As String = ""
+        FormDriver.Dialog = Sub(d As Form)
+                                names = String.Join(",", CType(d, FrmLogIn).CmbUser.Items.Cast(Of String))
+                                CType(d, FrmLogIn).BtExit.PerformClick()
+                            End Sub
+        Click("MuLogOff")
+        Assert.Equal("Front Desk", names)
+        Assert.False(Main.Visible)
+    End Sub
+
+    <Fact()> _
+    Public Sub SearchStartsTheLookUpProgram()
+        Settings.LidSerial = True
+        Start()
+        Assert.True(CType(Member("MuSearch"), ToolStripItem).Available)
+        Click("MuSearch")
+        Dim p As Process = CType(Member("m_searchp"), Process)
+        Assert.Equal("-q", p.StartInfo.Arguments)
+        Main.Close()
+        Assert.True(p.HasExited)
+    End Sub
+
+    <Fact()> _
+    Public Sub HelpMenu()
+        Start()
+        Assert.False(CType(Member("MuHelpHelp"), ToolStripItem).Available)
+        Click("MuContactInfo")
+        Assert.Contains("support@sample-software.example", FormDriver.Messages.Last)
+
+        Dim outbox As String = Path.Combine(Folder, "Outbox")
+        Dim before As Integer = If(Directory.Exists(outbox), Directory.GetFiles(outbox).Length, 0)
+        Click("MuSendEmail")
+        Dim mail As String = File.ReadAllText(Directory.GetFiles(outbox).OrderBy(Function(f) File.GetLastWriteTime(f)).Last)
+        Assert.Equal(before + 1, Directory.GetFiles(outbox).Length)
+        Assert.Contains("Subject: Sales Order Verification Support Question", mail)
+
         Dim text As String = ""
-        Answer(Of frmPrintPreview)(Sub(f) text = f.Viewer.Controls(0).Text)
-        CType(Member("MuPrev"), ToolStripMenuItem).DropDownItems(1).PerformClick()
-        FormDriver.Settle()
-        Console.WriteLine(text)
+        Answer(Of Form)(Sub(f)
+                            text = f.Controls(0).Text
+                            f.Controls(1).Text = "1234-5678"
+                            CType(f.Controls(2), Button).PerformClick()
+                        End Sub)
+        Click("MuRegInfo")
+        Assert.Contains("not registered", text)
+        Assert.Contains("""1234-5678"" is not valid", FormDriver.Messages.Last)
+
+        Answer(Of FrmAbout)(Sub(f) text = f.LblProgram.Text & "|" & f.LblVersion.Text & "|" & f.TxtVersions.Text)
+        Click("MuAbout")
+        Assert.StartsWith("Sales Order Verification|Version 1.0.0.0 (For QuickBooks)|", text)
+    End Sub
+
+    <Fact()> _
+    Public Sub ExitSavesSettingsAndColumnWidths()
+        Start()
+        CType(Member("DGCListRefN"), DataGridViewColumn).Width = 137
+        CType(Member("ChShowClosed"), CheckBox).Checked = False
+        Click("MuExit")
+        Settings.Reload()
+        Assert.False(Settings.ShowClosed)
+        Assert.Equal(137, Settings.ListCols.Width("DGCListRefN"))
+
+        Start()
+        Assert.Equal(137, CType(Member("DGCListRefN"), DataGridViewColumn).Width)
+        Assert.False(CType(Member("ChShowClosed"), CheckBox).Checked)
+    End Sub
+
+    <Fact()> _
+    Public Sub RemoteScanTerminalOpensWithTheOrders()
+        Dim terminal As String = Path.Combine(Globals.AppPath, "Remote", "Dock1")
+        Directory.CreateDirectory(terminal)
+        Try
+            Start()
+            GetOrders("1001", "1002")
+            Assert.True(CType(Member("MuRemoteScanTerminal"), ToolStripItem).Available)
+            Dim shown As String = ""
+            Answer(Of FrmRemote)(Sub(f) shown = f.CmbTerminal.Text & ":" & f.LVTxns.Items.Count)
+            Click("MuRemoteScanTerminal")
+            Assert.Equal("Dock1:2", shown)
+        Finally
+            Directory.Delete(terminal)
+        End Try
     End Sub
 
 End Class
