@@ -153,6 +153,22 @@ Public Class MainFormMenuTests
     End Sub
 
     <Fact()> _
+    Public Sub ExportToAMissingFolderIsRefused()
+        Start()
+        GetOrders("1001", "1001")
+        Dim open As Boolean
+        Report(Of FrmPrint)("MuPrint", "Pick List", Sub(f)
+                                                        f.ChFile.Checked = True
+                                                        f.TxtPath.Text = Path.Combine(Folder, "no such folder", "pick.txt")
+                                                        f.BtPrint.PerformClick()
+                                                        open = f.Visible
+                                                    End Sub)
+        Assert.True(open)
+        Assert.Contains("no such folder", FormDriver.Messages.Last)
+        Assert.NotEqual(Path.Combine(Folder, "no such folder", "pick.txt"), Settings.LastPrintPath)
+    End Sub
+
+    <Fact()> _
     Public Sub RefusedUpdateKeepsItsMessages()
         Settings.TxnAccount = "Accounts Receivable"
         Dim doc As New Xml.XmlDocument
