@@ -3,11 +3,11 @@ Imports System.Windows.Forms
 Imports Globals = Verification.Globals
 
 ''' <summary>
-''' The jobs of the main window, driven through its own controls and handlers as a user drives
-''' them, against a copy of the sample company and a fresh database. Other test classes of the main
+''' The jobs of the main window are driven through its own controls and handlers as a user drives
+''' them, against a copy of the sample company and a fresh database. The test classes of the main
 ''' window inherit the setting up and the user's steps from here.
 ''' </summary>
-Public Class MainFormTests
+Public MustInherit Class MainFormTests
     Implements IDisposable
 
     Protected ReadOnly Company As String
@@ -94,6 +94,11 @@ Public Class MainFormTests
         Next
         FormDriver.Settle()
     End Sub
+
+End Class
+
+Public Class MainFormStartTests
+    Inherits MainFormTests
 
     <Fact()> _
     Public Sub StartOffersToConnectACompanyAndConnectsIt()

@@ -353,8 +353,10 @@ Public MustInherit Class AccountBaseClass
     Public Sub SetInvSite(ByVal QBD As QBData, ByVal site As String)
         m_InvSite = site
         SetAllLineStatus(QBD)
-        ' The site is chosen between scans: its statuses are no one's scan (the list shows unchanged orders).
-        QBD.AcceptChanges()
+        ' The site is chosen between scans: its totals and statuses are no one's scan (the list shows unchanged orders).
+        QBD.Transaction.AcceptChanges()
+        QBD.TxnLineTotal.AcceptChanges()
+        QBD.TxnLine.AcceptChanges()
     End Sub
     Public Sub SetInvSiteName(ByVal QBD As QBData)
         m_InvSiteName = If(m_InvSite = String.Empty, String.Empty, QBD.Sites.SiteName(m_InvSite))
