@@ -1027,7 +1027,7 @@ Partial Class FrmProperties
         '
         Me.AcceptButton = Me.BtOK
         Me.CancelButton = Me.BtCancel
-        Me.ClientSize = New System.Drawing.Size(620, 460)
+        Me.ClientSize = New System.Drawing.Size(620, 500)
         Me.Controls.Add(Me.Tabs)
         Me.Controls.Add(Me.PanButtons)
         Me.FormBorderStyle = System.Windows.Forms.FormBorderStyle.FixedDialog
