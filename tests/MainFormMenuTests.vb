@@ -18,16 +18,11 @@ Public Class MainFormMenuTests
         Settings.UpdateOn = True
     End Sub
 
-    Private Sub Page(ByVal name As String)
-        CType(Member("Tabs"), TabControl).SelectedTab = CType(Member(name), TabPage)
-        FormDriver.Settle()
-    End Sub
-
     ''' <summary>Scans one item of the order on its detail tab and finishes it with Done.</summary>
     Private Sub ScanDone(ByVal refN As String, ByVal barcode As String)
-        Page("TabPageList")
+        ShowPage("TabPageList")
         SelectOrder(refN)
-        Page("TabPageDetail")
+        ShowPage("TabPageDetail")
         Dim box As TextBox = CType(Member("TxtScanCode"), TextBox)
         box.Text = barcode
         GetType(MainForm).GetMethod("TxtScanCode_KeyPress", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(Main, New Object() {box, New KeyPressEventArgs(ControlChars.Cr)})
@@ -83,7 +78,7 @@ Public Class MainFormMenuTests
         GetOrders("1001", "1002")
         ScanDone("1002", "012345678950")
         ScanDone("1001", "012345678943")
-        Page("TabPageReport")
+        ShowPage("TabPageReport")
         Click("BtReportSelectAll")
         PickMessage("GridSelectedMessages", "1002")
         Click("BtReportUnselect")
@@ -105,7 +100,7 @@ Public Class MainFormMenuTests
         GetOrders("1002", "1002")
         ScanDone("1002", "012345678950")
         Assert.Equal(1.0, Line("1002", "Tool Kit").PrevQty)
-        Page("TabPageReport")
+        ShowPage("TabPageReport")
         PickMessage("GridMessages", "1002")
         Click("BtReportSelect")
         Click("BtReportDelete")
@@ -178,7 +173,7 @@ Public Class MainFormMenuTests
         Start()
         GetOrders("1002", "1002")
         ScanDone("1002", "012345678950")
-        Page("TabPageReport")
+        ShowPage("TabPageReport")
         Click("BtReportSelectAll")
         Click("BtReportSend")
         Assert.StartsWith("Could not invoice Sales Order 1002", FormDriver.Messages.Last)

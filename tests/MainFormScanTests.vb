@@ -16,12 +16,7 @@ Public Class MainFormScanTests
         Start()
         GetOrders(refN, refN)
         SelectOrder(refN)
-        Show("TabPageDetail")
-    End Sub
-
-    Private Sub Show(ByVal page As String)
-        CType(Member("Tabs"), TabControl).SelectedTab = CType(Member(page), TabPage)
-        FormDriver.Settle()
+        ShowPage("TabPageDetail")
     End Sub
 
     ''' <summary>Types or scans a code into the box and presses Enter.</summary>
@@ -169,7 +164,7 @@ Public Class MainFormScanTests
             Assert.Equal(1, Line("Drill 18V").ScanQty)
             Assert.Equal(1, Line("Gift Wrap").ScanQty)
             Click("BtCancel")
-            Show("TabPageList")
+            ShowPage("TabPageList")
             Assert.False(CBool(Member("ComScannerDetail").IsOpen))
         Finally
             If Main IsNot Nothing Then Member("ComScannerDetail").Close()
@@ -196,14 +191,14 @@ Public Class MainFormScanTests
         Click("BtLIDelete")
         Assert.Equal(0, Line("Drill 18V").ScanQty)
 
-        Show("TabPageDetail")
+        ShowPage("TabPageDetail")
         Enter("TxtScanCode", "Hinge Brass")
         CType(Member("RBLILot"), RadioButton).Checked = True
         CType(Member("NUDLIQty"), NumericUpDown).Value = 2
         Enter("TxtLIScan", "HB-2403")
         Assert.Equal("Qty: 2", CType(Member("LblLITotal"), Label).Text)
         Assert.Equal(2, Line("Hinge Brass").ScanQty)
-        Show("TabPageDetail")
+        ShowPage("TabPageDetail")
         Click("BtDone")
         Assert.Equal(2, Line("Hinge Brass").PrevQty)
         Dim db As Object = Verification.Globals.DbConn

@@ -50,6 +50,12 @@ Public MustInherit Class MainFormTests
         FormDriver.Settle()
     End Sub
 
+    ''' <summary>Opens a tab of the window, as a click on it does.</summary>
+    Protected Sub ShowPage(ByVal name As String)
+        CType(Member("Tabs"), TabControl).SelectedTab = CType(Member(name), TabPage)
+        FormDriver.Settle()
+    End Sub
+
     ''' <summary>Starts the program's window and connects the sample company when it offers to.</summary>
     Protected Sub Start()
         FormDriver.Drive()
