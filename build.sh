@@ -5,7 +5,7 @@ set -euo pipefail
 cd "$(dirname "$0")"
 dotnet build Verification.slnx -nologo -v:q
 if [ "${1:-}" = "test" ]; then
-  runner=$(ls ~/.nuget/packages/xunit.runner.console/2.9.3/tools/net48/xunit.console.exe)
+  runner=$(ls "${NUGET_PACKAGES:-$HOME/.nuget/packages}"/xunit.runner.console/2.9.3/tools/net48/xunit.console.exe)
   cd tests/bin
   # The tests' settings and link records start afresh on every run.
   rm -rf appdata && export XDG_DATA_HOME=$PWD/appdata
