@@ -63,6 +63,7 @@ Public Class MainFormMenuTests
         Assert.Equal(New String() {"1002"}, Listed)
         cmb.SelectedItem = "Main Warehouse"
         Assert.Equal(New String() {"1004"}, Listed)
+        Assert.Equal("Main Warehouse", CType(Member("LblDetailSite"), Label).Text)
     End Sub
 
     ''' <summary>The grid's row that shows the order's message, made current as a click does.</summary>
@@ -85,6 +86,7 @@ Public Class MainFormMenuTests
         Click("BtReportSend")
         Assert.Equal(1, Data.Update.Count)
         Assert.Equal("1002", Data.Update(0).RefN)
+        Assert.True(CType(Member("BtReportSelectAll"), Button).Enabled)
 
         Dim doc As New Xml.XmlDocument
         doc.Load(Company)
@@ -195,10 +197,22 @@ Public Class MainFormMenuTests
         Assert.Equal("Harbor Supply Co.", Settings.HDCompany)
     End Sub
 
+    ''' <summary>The names of the grid's columns in the order it shows them.</summary>
+    Private Function Shown(ByVal grid As String) As String()
+        Return CType(Member(grid), DataGridView).Columns.Cast(Of DataGridViewColumn).OrderBy(Function(c) c.DisplayIndex).Select(Function(c) c.Name).ToArray
+    End Function
+
     <Fact()> _
     Public Sub PropertiesSavedAndColumnLayoutFollows()
         Start()
+        Dim order As String() = Nothing
         Answer(Of FrmProperties)(Sub(f)
+                                     ' The user turns the list's column order round.
+                                     Dim rows As DataRow() = f.DsPropertiesData.ListGrid.Select("", "DisplayIndex DESC")
+                                     For i As Integer = 0 To rows.Length - 1
+                                         rows(i)("DisplayIndex") = i
+                                     Next
+                                     order = rows.Select(Function(r) CStr(r("Name"))).ToArray
                                      f.DsPropertiesData.ListGrid.Select("Name = 'DGCListPON'")(0)("Visible") = False
                                      f.DsPropertiesData.DetailGrid.Select("Name = 'DGCDetailType'")(0)("Visible") = False
                                      f.ChUpdateOn.Checked = False
@@ -211,19 +225,26 @@ Public Class MainFormMenuTests
         Settings.Reload()
         Assert.False(Settings.UpdateOn)
         Assert.False(Settings.DetailCols.Visible("DGCDetailType"))
+        Assert.Equal(order, Shown("GridList"))
+        Click("MuExit")
+        Start()
+        Assert.Equal(order, Shown("GridList"))
     End Sub
 
     <Fact()> _
     Public Sub ItemListShowsItemsWithCustomFieldNames()
         Start()
-        Dim headers As String() = Nothing, count As Integer
+        Dim headers As String() = Nothing, count As Integer, mpn As String = ""
         GetOrders("1001", "1001")
         Answer(Of FrmItemList)(Sub(f)
                                    headers = f.GridItems.Columns.Cast(Of DataGridViewColumn).Where(Function(c) c.Visible).Select(Function(c) c.HeaderText).ToArray
                                    count = f.GridItems.Rows.Count
+                                   Dim widget As DataGridViewRow = f.GridItems.Rows.Cast(Of DataGridViewRow).First(Function(r) CStr(r.Cells("Name").Value) = "Widget Blue")
+                                   mpn = CStr(widget.Cells(f.GridItems.Columns.Cast(Of DataGridViewColumn).First(Function(c) c.HeaderText = "Manufacturer Part #").Index).Value)
                                End Sub)
         Click("MuViewItemList")
         Assert.Equal(Data.ItemList.Count, count)
+        Assert.Equal("WB-100", mpn)
         Assert.Contains("Barcode", headers)
         Assert.Contains("Location", headers)
     End Sub

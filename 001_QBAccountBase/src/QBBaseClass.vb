@@ -375,6 +375,7 @@ Public Class QBBaseClass
             QBQry.IncludeRetElementList.Add("TimeModified")
             QBQry.IncludeRetElementList.Add("DataExtRet")
             If QBD.QBFileInfo(0).XmlMajor >= 7 Then QBQry.IncludeRetElementList.Add("UnitOfMeasureSetRef")
+            If QBD.QBFileInfo(0).XmlMajor >= 7 Then QBQry.IncludeRetElementList.Add("ManufacturerPartNumber")
         End If
         ' OwnerID 0 makes QuickBooks include the item's public custom field values as DataExtRet
         ' entries.
@@ -498,6 +499,7 @@ Public Class QBBaseClass
                     CCQ.IncludeRetElementList.Add("TimeModified")
                     CCQ.IncludeRetElementList.Add("DataExtRet")
                     If QBD.QBFileInfo(0).XmlMajor >= 7 Then CCQ.IncludeRetElementList.Add("UnitOfMeasureSetRef")
+                    If QBD.QBFileInfo(0).XmlMajor >= 7 Then CCQ.IncludeRetElementList.Add("ManufacturerPartNumber")
                     CCQ.OwnerIDList.Add("0")
 
                     If ReloadItems = False Then
@@ -551,6 +553,7 @@ Public Class QBBaseClass
             QBQry.IncludeRetElementList.Add("TimeModified")
             QBQry.IncludeRetElementList.Add("DataExtRet")
             If QBD.QBFileInfo(0).XmlMajor >= 7 Then QBQry.IncludeRetElementList.Add("UnitOfMeasureSetRef")
+            If QBD.QBFileInfo(0).XmlMajor >= 7 Then QBQry.IncludeRetElementList.Add("ManufacturerPartNumber")
         End If
         If ReloadItems = False Then
             QBQry.ORListQuery.ListFilter.FromModifiedDate.SetValue(LastItem)
@@ -645,6 +648,7 @@ Public Class QBBaseClass
                     CCQ.IncludeRetElementList.Add("TimeModified")
                     CCQ.IncludeRetElementList.Add("DataExtRet")
                     If QBD.QBFileInfo(0).XmlMajor >= 7 Then CCQ.IncludeRetElementList.Add("UnitOfMeasureSetRef")
+                    If QBD.QBFileInfo(0).XmlMajor >= 7 Then CCQ.IncludeRetElementList.Add("ManufacturerPartNumber")
                     CCQ.OwnerIDList.Add("0")
 
                     If ReloadItems = False Then

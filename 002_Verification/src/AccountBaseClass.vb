@@ -352,6 +352,7 @@ Public MustInherit Class AccountBaseClass
     End Function
     Public Sub SetInvSite(ByVal QBD As QBData, ByVal site As String)
         m_InvSite = site
+        SetInvSiteName(QBD)
         SetAllLineStatus(QBD)
         ' The site is chosen between scans: its totals and statuses are no one's scan (the list shows unchanged orders).
         QBD.Transaction.AcceptChanges()

@@ -391,10 +391,11 @@ Partial Friend Class MainForm
         ' Trick to avoid binding flag
         GridMessages.DataSource = Nothing
         GridMessages.DataSource = DVReportMessages
+        AddHandler DVReportMessages.ListChanged, AddressOf GridMessagesChanged
 
         GridSelectedMessages.DataSource = Nothing
         GridSelectedMessages.DataSource = DVReportSelected
-        ' Mono's grid raises no RowsAdded for the rows its data source adds: the view tells.
+        ' Mono's grids raise no RowsAdded for the rows their data sources add: the views tell.
         AddHandler DVReportSelected.ListChanged, AddressOf GridSelectedMessagesChanged
         LoadOnceSettings()
         LoadTxn(Nothing)

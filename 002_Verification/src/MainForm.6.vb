@@ -2045,7 +2045,7 @@ Partial Friend Class MainForm
         Me.TableLayoutPanel3.ColumnStyles.Add(New System.Windows.Forms.ColumnStyle(System.Windows.Forms.SizeType.Absolute, 46.0!))
         Me.TableLayoutPanel3.ColumnStyles.Add(New System.Windows.Forms.ColumnStyle(System.Windows.Forms.SizeType.Absolute, 70.0!))
         Me.TableLayoutPanel3.ColumnStyles.Add(New System.Windows.Forms.ColumnStyle(System.Windows.Forms.SizeType.Percent, 100.0!))
-        Me.TableLayoutPanel3.ColumnStyles.Add(New System.Windows.Forms.ColumnStyle(System.Windows.Forms.SizeType.Absolute, 150.0!))
+        Me.TableLayoutPanel3.ColumnStyles.Add(New System.Windows.Forms.ColumnStyle(System.Windows.Forms.SizeType.Absolute, 180.0!))
         Me.TableLayoutPanel3.ColumnStyles.Add(New System.Windows.Forms.ColumnStyle(System.Windows.Forms.SizeType.Absolute, 90.0!))
         Me.TableLayoutPanel3.Controls.Add(Me.GridLIErrors, 0, 7)
         Me.TableLayoutPanel3.Controls.Add(Me.LblLITypeFor, 0, 0)
@@ -2320,7 +2320,7 @@ Partial Friend Class MainForm
         Me.FlowLayoutPanel1.Margin = New System.Windows.Forms.Padding(0)
         Me.FlowLayoutPanel1.Name = "FlowLayoutPanel1"
         Me.TableLayoutPanel3.SetRowSpan(Me.FlowLayoutPanel1, 2)
-        Me.FlowLayoutPanel1.Size = New System.Drawing.Size(150, 36)
+        Me.FlowLayoutPanel1.Size = New System.Drawing.Size(180, 36)
         Me.FlowLayoutPanel1.TabIndex = 30
         '
         'RBLINone

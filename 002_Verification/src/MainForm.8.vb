@@ -579,6 +579,7 @@ Partial Class MainForm
     For Each Column As DataGridViewColumn In Grid.Columns
       SetColumn(Column, ci)
     Next
+    ShowSavedOrder(Grid, ci, Nothing)
   End Sub
 
 End Class

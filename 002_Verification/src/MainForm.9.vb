@@ -21,6 +21,25 @@ Partial Friend Class MainForm
         ' IgnoreCol must not be Nothing. The loop would then apply saved settings to every column
         ' and this line would throw. The skipped column always ends up last.
         IgnoreCol.DisplayIndex = Grid.Columns.Count - 1
+        ShowSavedOrder(Grid, ci, IgnoreCol)
+    End Sub
+
+    ''' <summary>
+    ''' Mono's grid does not shift the other columns when one column's DisplayIndex is set: it sorts
+    ''' them all again by DisplayIndex, ties in the columns' own order, so the loops above can end in
+    ''' another order. There each column, in saved order, is moved past the last one, the skipped
+    ''' column last.
+    ''' </summary>
+    Private Sub ShowSavedOrder(ByVal Grid As DataGridView, ByVal ci As ColumnInfoList, ByVal IgnoreCol As DataGridViewColumn)
+        If Type.GetType("Mono.Runtime") Is Nothing Then Exit Sub
+        Dim cols As New SortedList(Of Integer, DataGridViewColumn)
+        For Each col As DataGridViewColumn In Grid.Columns
+            If col IsNot IgnoreCol Then cols.Add(ci.item(col.Name).order * Grid.Columns.Count + col.Index, col)
+        Next
+        If IgnoreCol IsNot Nothing Then cols.Add(Integer.MaxValue, IgnoreCol)
+        For Each col As DataGridViewColumn In cols.Values
+            col.DisplayIndex = Grid.Columns.Count
+        Next
     End Sub
 
     Private Sub SetColumn(ByVal Col As DataGridViewColumn, ByVal ci As ColumnInfoList)
