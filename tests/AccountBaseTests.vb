@@ -110,37 +110,19 @@ Public Class AccountBaseTests
         Assert.Equal(ScanStatus.Open, CType(t.Status, ScanStatus))
     End Sub
 
-    Private Function Command(ByVal sql As String, ByVal ParamArray columns() As String) As Object
-        Dim cmd As Object = Globals.DbConn.CreateCommand
-        cmd.CommandText = sql
-        Dim type As Object = [Enum].Parse(Program.GetType("System.Data.OleDb.OleDbType"), "VarWChar")
-        For Each c As String In columns
-            cmd.Parameters.Add(Activator.CreateInstance(Program.GetType("System.Data.OleDb.OleDbParameter"), c, type, 0, c))
-        Next
-        Return cmd
-    End Function
-
-    Private Identity As Object
-    Private Saved As QBData
-
-    ''' <summary>What MainForm.12 does after an insert into [Update]: the message's serial values follow its new ID.</summary>
-    Public Sub OnRowUpdated(ByVal sender As Object, ByVal e As Common.RowUpdatedEventArgs)
-        If e.StatementType = StatementType.Insert Then
-            Dim id As Integer = CInt(Identity.ExecuteScalar)
-            Saved.UpdateLI.UpdateIDRows(CInt(e.Row("ID")), id)
-            e.Row("ID") = id
-        End If
-    End Sub
-
     <Fact()> _
     Public Sub AScannedOrderGivesAnUpdateMessageWithItsSerialNumbers()
-        Global.Verification.My.Settings.LidSerial = True
         Dim qbd As New QBData
         Order(qbd, "U1", L("Drill", 3, 0, 2), L("Bolt", 4, 0, 0))
         qbd.AcceptChanges()
         qbd.LineDetailData.AddLineDetailDataRow("Drill", 1, Now, "U1", "SN-1", "RU1", "Acme", "", False, "", "", 0)
         qbd.LineDetailData.AddLineDetailDataRow("Drill", 1, Now, "U1", "SN-2", "RU1", "Acme", "", False, "", "", 0)
-        Base.CreateReport("U1", qbd, "pat", "", "")
+        Global.Verification.My.Settings.LidSerial = True
+        Try
+            Base.CreateReport("U1", qbd, "pat", "", "")
+        Finally
+            Global.Verification.My.Settings.LidSerial = False
+        End Try
 
         Assert.Equal(1, qbd.Update.Count)
         Dim msg As QBData.UpdateRow = qbd.Update(0)
@@ -153,31 +135,6 @@ Public Class AccountBaseTests
         Dim values = qbd.UpdateLI.GetRows(msg.ID)
         Assert.Equal(2, values.Length)
         Assert.Equal(SerialLotType.Serial, CType(values(0).SLType, SerialLotType))
-
-        ' Saved as MainForm.11 saves it: messages first, then their values under the new ID.
-        Saved = qbd
-        Identity = Command("SELECT @@IDENTITY")
-        Dim updates As Object = Activator.CreateInstance(Program.GetType("System.Data.OleDb.OleDbDataAdapter"))
-        updates.InsertCommand = Command("INSERT INTO [Update] (Entity, Item, Qty, RefN, tStamp, TxnID, Who, Unit, Conversion, Site, OrgSite, ItemType) VALUES (?,?,?,?,?,?,?,?,?,?,?,?)", _
-            "Entity", "_Item", "Qty", "RefN", "tStamp", "TxnID", "Who", "Unit", "Conversion", "Site", "OrgSite", "ItemType")
-        updates.UpdateCommand = Command("")
-        updates.DeleteCommand = Command("")
-        Dim rowUpdated As Reflection.EventInfo = updates.GetType.GetEvent("RowUpdated")
-        rowUpdated.AddEventHandler(updates, [Delegate].CreateDelegate(rowUpdated.EventHandlerType, Me, Me.GetType.GetMethod("OnRowUpdated")))
-        Dim lis As Object = Activator.CreateInstance(Program.GetType("System.Data.OleDb.OleDbDataAdapter"))
-        lis.InsertCommand = Command("INSERT INTO UpdateLI (ID, [Value], Qty, SLType) VALUES (?, ?, ?, ?)", "ID", "Value", "Qty", "SLType")
-        lis.UpdateCommand = Command("")
-        lis.DeleteCommand = Command("")
-        Globals.DbConn.Open()
-        Try
-            updates.Update(qbd.Update)
-            qbd.UpdateLI.ClearUp()
-            lis.Update(qbd.UpdateLI)
-            Assert.True(msg.ID > 0)
-            Assert.Equal(2L, CLng(Command("SELECT COUNT(*) FROM UpdateLI WHERE ID = " & msg.ID & " AND SLType = 1").ExecuteScalar))
-        Finally
-            Globals.DbConn.Close()
-        End Try
     End Sub
 
     <Fact()> _

@@ -2,6 +2,11 @@ Imports System.Drawing
 Imports System.Windows.Forms
 
 Public Class ControlTests
+    Implements IDisposable
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        Global.Verification.My.Settings.Reset()
+    End Sub
 
     <Fact()> _
     Public Sub TabChangeHidesOldPageBeforeShowingNew()

@@ -102,30 +102,9 @@ Public Class DatabaseTests
     End Function
 
     <Fact()> _
-    Public Sub ListsOfTheAccountingSystemSaveAndReload()
-        RoundTrip(Main, "DsQbData", "DACustomFields", "DASite", "DAUom")
-    End Sub
-
-    <Fact()> _
-    Public Sub ItemsSaveAndReload()
-        RoundTrip(Main, "DsQbData", "DAItemList")
-        RoundTrip(Transfers, "qbd", "DAItemList")
-    End Sub
-
-    <Fact()> _
-    Public Sub UpdateMessagesAndTheirValuesSaveAndReload()
-        RoundTrip(Main, "DsQbData", "DAUpdates", "DAUpdateLI")
-        RoundTrip(Transfers, "qbd", "DAUpdates", "DAUpdateLI")
-    End Sub
-
-    <Fact()> _
-    Public Sub SerialAndLotNumbersSaveAndReload()
-        RoundTrip(Main, "DsQbData", "DALIDetail")
-        RoundTrip(Transfers, "qbd", "DALIDetail")
-    End Sub
-
-    <Fact()> _
-    Public Sub HandheldsAndCheckedOutOrdersSaveAndReload()
+    Public Sub TheFormsAdaptersSaveReadBackChangeAndDelete()
+        RoundTrip(Main, "DsQbData", "DACustomFields", "DASite", "DAUom", "DAItemList", "DAUpdates", "DAUpdateLI", "DALIDetail")
+        RoundTrip(Transfers, "qbd", "DAItemList", "DAUpdates", "DAUpdateLI", "DALIDetail")
         RoundTrip(Transfers, "DsDeviceData", "DADeviceList", "DACheckedOut", "DACheckedOutLines")
     End Sub
 

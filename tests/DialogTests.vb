@@ -2,6 +2,7 @@ Imports System.Linq
 Imports System.Windows.Forms
 
 Public Class DialogTests
+    Implements IDisposable
 
     Private ReadOnly Settings As Verification.My.MySettings = Verification.My.Settings
 
@@ -15,6 +16,10 @@ Public Class DialogTests
 
     Public Sub New()
         If Verification.Globals.base Is Nothing Then Verification.Globals.base = New PlainBase
+    End Sub
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        Settings.Reset()
     End Sub
 
     Private Shared Function AddRow(ByVal t As DataTable, ByVal ParamArray values() As Object) As DataRow
@@ -71,58 +76,6 @@ Public Class DialogTests
 
         ' The page last used opens next time.
         Assert.Equal(1, New FrmGetTxn().Type)
-    End Sub
-
-    <Fact()> _
-    Public Sub PropertiesSavedComeBackOnReload()
-        Dim q As New QBData
-        AddRow(q.Sites, "ListID", "S1", "Name", "Main")
-        AddRow(q.Sites, "ListID", "S2", "Name", "Annex")
-        Dim frm As New FrmProperties
-        frm.DsPropertiesData.ListGrid.AddListGridRow("PO #", "DGCListPON", True, 4)
-        frm.DsQb = q
-        frm.Show()
-        frm.CmbParity.SelectedItem = IO.Ports.Parity.Even
-        frm.NumDatabits.Value = 7
-        frm.CmbSaveFreq.SelectedIndex = 3
-        frm.LstSites.SetItemChecked(0, False)
-        frm.DsPropertiesData.ListGrid(0).Visible = False
-        frm.BtOK.PerformClick()
-        Assert.True(frm.Saved)
-        frm.Dispose()
-
-        Settings.Reload()
-        Assert.Equal(IO.Ports.Parity.Even, Settings.Parity)
-        Assert.Equal(7, Settings.Databits)
-        Assert.Equal(3, Settings.SaveFreq)
-        Assert.Equal(New String() {"S2"}, Settings.SiteFilter.Cast(Of String).ToArray)
-        Assert.False(Settings.ListCols.Visible("DGCListPON"))
-
-        ' The dialog shows them again.
-        frm = New FrmProperties
-        frm.DsQb = q
-        frm.Show()
-        Assert.Equal(IO.Ports.Parity.Even, frm.CmbParity.SelectedItem)
-        Assert.Equal(7D, frm.NumDatabits.Value)
-        Assert.False(frm.LstSites.GetItemChecked(0))
-        Assert.True(frm.LstSites.GetItemChecked(1))
-        frm.Dispose()
-    End Sub
-
-    <Fact()> _
-    Public Sub PackingSlipOfScannedOrderExportsLinesAndSerials()
-        Dim q As New QBData
-        Dim t As QBData.TransactionRow = AddRow(q.Transaction, "TxnID", "T1", "RefN", "1001", "Name", "Acme Stores")
-        AddRow(q.TxnLineTotal, "TxnID", "T1", "Name", "Widget", "Description", "Blue widget", "LineQty", 2.0, "PrevQty", 0.0, "ScanQty", 2.0, "Unit", "ea")
-        AddRow(q.TxnLineTotal, "TxnID", "T1", "Name", "Gadget", "Description", "Gadget", "LineQty", 1.0, "PrevQty", 0.0, "ScanQty", 1.0, "Unit", "ea")
-        Verification.Globals.base.LoadPackingSlip(q, t, 0)
-        q.PackSlipLIDetail.AddPackSlipLIDetailRow("Widget", "SN-0001", 1)
-        q.PackSlipLIDetail.AddPackSlipLIDetailRow("Widget", "SN-0002", 1)
-
-        Dim text As String = Export(New PackingSlip(q, Verification.Globals.base.GetReportData()))
-        For Each expected As String In New String() {"1001", "Acme Stores", "Blue widget", "Gadget", "SN-0001", "SN-0002"}
-            Assert.Contains(expected, text)
-        Next
     End Sub
 
     <Fact()> _

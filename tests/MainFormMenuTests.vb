@@ -166,8 +166,9 @@ Public Class MainFormMenuTests
     End Sub
 
     <Fact()> _
-    Public Sub RefusedUpdateKeepsItsMessages()
+    Public Sub RefusedUpdateKeepsItsMessagesAndSendsAToDo()
         Settings.TxnAccount = "Accounts Receivable"
+        Settings.ToDoOnError = True
         Dim doc As New Xml.XmlDocument
         doc.Load(Company)
         doc.DocumentElement.RemoveChild(doc.SelectSingleNode("//AccountRet"))
@@ -182,6 +183,35 @@ Public Class MainFormMenuTests
         Assert.Equal(1, Data.Update.Count)
         doc.Load(Company)
         Assert.Equal(1, doc.SelectNodes("//InvoiceRet").Count)
+        Assert.StartsWith("Could not invoice Sales Order 1002", doc.SelectSingleNode("//ToDoRet/Notes").InnerText)
+    End Sub
+
+    <Fact()> _
+    Public Sub OpenNewCompanyAsksWhetherACopyIsTheSameCompany()
+        Start()
+        GetOrders("1001", "1001")
+        Dim id As Guid = Settings.LastCompanyID
+        Dim copies As String() = {Path.Combine(Folder, "Copy1.xml"), Path.Combine(Folder, "Copy2.xml")}
+        For Each copy As String In copies
+            File.Copy(Company, copy, True)
+        Next
+        ' Yes: the same company at another place, its items kept.
+        Environment.SetEnvironmentVariable("QB_COMPANY_FILE", copies(0))
+        FormDriver.Answers.Enqueue(DialogResult.OK)
+        FormDriver.Answers.Enqueue(DialogResult.Yes)
+        Click("MuNewCompany")
+        Assert.StartsWith("Verification has detected a duplicate Company file", FormDriver.Messages.Last)
+        Assert.Equal(copies(0), Settings.LastCompany)
+        Assert.Equal(id, Settings.LastCompanyID)
+        Assert.NotEmpty(Data.ItemList)
+        ' No: a new company with an ID of its own; the items of the other are gone.
+        Environment.SetEnvironmentVariable("QB_COMPANY_FILE", copies(1))
+        FormDriver.Answers.Enqueue(DialogResult.OK)
+        FormDriver.Answers.Enqueue(DialogResult.No)
+        Click("MuNewCompany")
+        Assert.Equal(copies(1), Settings.LastCompany)
+        Assert.NotEqual(id, Settings.LastCompanyID)
+        Assert.Empty(Data.ItemList)
     End Sub
 
     <Fact()> _

@@ -203,9 +203,7 @@ Public Class MainFormScanTests
         Assert.Equal(2, Line("Hinge Brass").PrevQty)
         Dim db As Object = Verification.Globals.DbConn
         db.Open()
-        Dim saved As Object = db.CreateCommand
-        saved.CommandText = "SELECT Qty FROM LineDetailData WHERE [Value] = 'HB-2403'"
-        Assert.Equal(2.0, CDbl(saved.ExecuteScalar))
+        Assert.Equal(2.0, CDbl(Command("SELECT Qty FROM LineDetailData WHERE [Value] = ?", "HB-2403").ExecuteScalar))
         db.Close()
     End Sub
 

@@ -29,7 +29,8 @@ Public MustInherit Class MainFormTests
 
     Public Sub Dispose() Implements IDisposable.Dispose
         If Main IsNot Nothing Then Main.Dispose()
-        Global.Verification.My.Settings.Reload()
+        ' Settings the test changed, or the program saved, are put back.
+        Global.Verification.My.Settings.Reset()
     End Sub
 
     ''' <summary>A private field, control or property of the main window, as its handlers reach it.</summary>

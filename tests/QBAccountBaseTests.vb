@@ -5,11 +5,12 @@ Imports Globals = Verification.Globals
 Imports ScanStatus = Verification.Globals.Status
 
 ''' <summary>
-''' The QuickBooks plug-in as the program calls it (Open, Test, GetTxns, Close; NewCompany;
-''' RedoCompanyGUID; ReportUpdate), each test on its own copy of the sample company file, which the
-''' QuickBooks stand-in reads and writes, and on its own fresh database.
+''' The QuickBooks plug-in as the program calls it (Open, Test, GetTxns, Close; ReportUpdate), each
+''' test on its own copy of the sample company file, which the QuickBooks stand-in reads and writes,
+''' and on its own fresh database.
 ''' </summary>
 Public Class QBAccountBaseTests
+    Implements IDisposable
 
     Private ReadOnly Settings As Verification.My.MySettings = Verification.My.Settings
     Private ReadOnly Base As New QBSalesOrders
@@ -17,6 +18,10 @@ Public Class QBAccountBaseTests
 
     Private Const Main As String = "80000001-1704000101"
     Private Const Dock As String = "80000002-1704000102"
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        Settings.Reset()
+    End Sub
 
     ''' <summary>A copy of the sample company and a fresh database, both named for the test.</summary>
     Private Function Start(ByVal name As String) As String
@@ -42,14 +47,6 @@ Public Class QBAccountBaseTests
         Assert.Contains(before, text)
         IO.File.WriteAllText(file, text.Replace(before, after))
     End Sub
-
-    ''' <summary>Runs the action while answering its message boxes as the user would; gives their texts.</summary>
-    Private Shared Function Answering(ByVal answer As DialogResult, ByVal action As Action) As List(Of String)
-        FormDriver.Drive()
-        FormDriver.Answers.Enqueue(answer)
-        action()
-        Return FormDriver.Messages
-    End Function
 
     <Fact()> _
     Public Sub ItemsUnitsSitesAndCustomFieldsAreSyncedThenOnlyChangesReload()
@@ -147,44 +144,6 @@ Public Class QBAccountBaseTests
         Assert.Equal("3050", Qbd.Transaction(52).RefN)
     End Sub
 
-    <Fact()> _
-    Public Sub ACompanyKeepsItsIdAndACopiedFileIsADuplicate()
-        Dim file As String = Start("Guid")
-        Environment.SetEnvironmentVariable("QB_COMPANY_FILE", file)
-        Dim id As Guid
-        ' NewCompany first asks to open the file in QuickBooks.
-        Assert.Single(Answering(DialogResult.OK, Sub() id = Base.NewCompany(Qbd)))
-        Assert.NotEqual(Guid.Empty, id)
-        Assert.Equal(Path.GetFullPath(file), Qbd.QBFileInfo(0).QBFilePath)
-
-        ' The next session finds the same id in the file.
-        Dim again As New QBData
-        Assert.True(Base.Open(file, id))
-        Assert.Equal(id, Base.Test(again))
-        Base.Close()
-
-        ' A copy carries the same id at another path: MainForm's duplicate rule.
-        Dim copy As String = Path.Combine(Folder, "QBGuidCopy.xml")
-        IO.File.Copy(file, copy, True)
-        Environment.SetEnvironmentVariable("QB_COMPANY_FILE", copy)
-        Dim dup As New QBData
-        Dim dupId As Guid
-        Answering(DialogResult.OK, Sub() dupId = Base.NewCompany(dup))
-        Assert.Equal(id, dupId)
-        Assert.NotEqual(Qbd.QBFileInfo(0).QBFilePath, dup.QBFileInfo(0).QBFilePath)
-
-        ' Treated as a new company: the copy gets an id of its own.
-        Dim newId As Guid = Base.RedoCompanyGUID(dup.QBFileInfo(0))
-        Assert.NotEqual(id, newId)
-        Assert.Equal(newId, dup.QBFileInfo(0).QBFileID)
-        Assert.True(Base.Open(copy, newId))
-        Assert.Equal(newId, Base.Test(New QBData))
-        Base.Close()
-        Assert.True(Base.Open(file, id))
-        Assert.Equal(id, Base.Test(New QBData))
-        Base.Close()
-    End Sub
-
     ''' <summary>
     ''' The first order scanned and finished as MainForm does it (ReportAndProcessUpdates): one case
     ''' of the widget at the main warehouse, all six at the dock, the two drills with their serial
@@ -216,13 +175,8 @@ Public Class QBAccountBaseTests
         Dim file As String = Start("Invoice")
         Settings.TxnAccount = "Accounts Receivable"
         Settings.SLOnToDo = True
-        Try
-            ScanFirstOrder(file)
-            Base.ReportUpdate(Qbd)
-        Finally
-            Settings.TxnAccount = ""
-            Settings.SLOnToDo = False
-        End Try
+        ScanFirstOrder(file)
+        Base.ReportUpdate(Qbd)
 
         Assert.Empty(Qbd.Update.Select())
         Assert.Empty(Qbd.UpdateLI.Select())
@@ -240,35 +194,6 @@ Public Class QBAccountBaseTests
         Assert.Equal(6.0, Qbd.TxnLine.FindRow(txnId, "Widget Blue", Dock).PrevQty)
         Assert.Equal(ScanStatus.Filled, CType(Qbd.TxnLineTotal.FindRow(txnId, "Drill 18V").Status, ScanStatus))
         Assert.Equal(ScanStatus.Short, CType(Qbd.Transaction(0).Status, ScanStatus))
-    End Sub
-
-    <Fact()> _
-    Public Sub AnUpdateQuickBooksRefusesKeepsItsMessages()
-        Dim file As String = Start("Refused")
-        Settings.TxnAccount = "Old Receivables"
-        Settings.ToDoOnError = True
-        Dim shown As List(Of String)
-        Try
-            ScanFirstOrder(file)
-            shown = Answering(DialogResult.OK, Sub() Base.ReportUpdate(Qbd))
-        Finally
-            Settings.TxnAccount = ""
-        End Try
-
-        Assert.Single(shown)
-        Assert.StartsWith("Could not invoice Sales Order 1001, Bayside Marine:", shown(0))
-        Assert.Equal(3, Qbd.Update.Select().Length)
-        Assert.Equal(2, Qbd.UpdateLI.Select().Length)
-        Dim text As String = IO.File.ReadAllText(file)
-        Assert.Equal(1, Invoices(text))
-        Assert.Contains("<Notes>Could not invoice Sales Order 1001", text)
-
-        ' Loaded again: nothing invoiced, the scans still count as done.
-        Load(file, "1001", "1001")
-        Dim txnId As String = Qbd.Transaction(0).TxnID
-        Dim line As QBData.TxnLineRow = Qbd.TxnLine.FindRow(txnId, "Widget Blue", Main)
-        Assert.Equal(1.0, line.PrevQty)
-        Assert.Equal(1.0, line.RemQty)
     End Sub
 
     <Fact()> _
@@ -292,7 +217,6 @@ Public Class QBAccountBaseTests
             Base.ReportUpdate(Qbd)
         Finally
             Globals.base = program
-            Settings.TxnAccounts.Clear()
         End Try
         Assert.Empty(Qbd.Update.Select())
         Assert.Matches("<ARAccountRef>\s*<FullName>Receivables CAD</FullName>", IO.File.ReadAllText(file))

@@ -14,4 +14,15 @@ Public Module TestDatabase
         Return Activator.CreateInstance(Program.GetType("System.Data.OleDb.OleDbConnection"), _
             "Provider=Microsoft.Jet.OLEDB.4.0;Data Source=" & Folder & "\" & name & ".mdb")
     End Function
+
+    ''' <summary>A command on the program's connection, its ? parameters taking the values in order.</summary>
+    Public Function Command(ByVal sql As String, ByVal ParamArray values() As Object) As Object
+        Command = Verification.Globals.DbConn.CreateCommand
+        Command.CommandText = sql
+        For Each v As Object In values
+            Dim p As Object = Activator.CreateInstance(Program.GetType("System.Data.OleDb.OleDbParameter"), "?", [Enum].Parse(Program.GetType("System.Data.OleDb.OleDbType"), "VarWChar"))
+            p.Value = v
+            Command.Parameters.Add(p)
+        Next
+    End Function
 End Module

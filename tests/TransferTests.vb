@@ -32,16 +32,16 @@ Public Class TransferTests
         settings.AutoUpdate = False
         settings.AutoPack = True
         ' The items as MainForm saved them when it got the order.
-        Dim save As Object = Globals.DbConn.CreateCommand
-        save.CommandText = "INSERT INTO ItemList (Name, Type, HasSerial, HasLot) SELECT 'Bolt', 'Inventory', 1, 0 UNION SELECT 'Drill', 'Inventory', 1, 0"
         Globals.DbConn.Open()
-        save.ExecuteNonQuery()
+        For Each item As String In New String() {"Bolt", "Drill"}
+            Command("INSERT INTO ItemList (Name, Type, HasSerial, HasLot) VALUES (?, ?, ?, ?)", item, "Inventory", True, False).ExecuteNonQuery()
+        Next
         Globals.DbConn.Close()
     End Sub
 
     Public Sub Dispose() Implements IDisposable.Dispose
         If Form IsNot Nothing Then Form.Dispose()
-        Global.Verification.My.Settings.AutoPack = False
+        Global.Verification.My.Settings.Reset()
     End Sub
 
     Private Function Member(ByVal name As String) As Object
@@ -176,11 +176,9 @@ Public Class TransferTests
         "DT" & vbTab & "Drill" & vbTab & vbTab & vbTab & vbTab & "2" & vbTab & "2" & vbTab & "True" & vbTab & "False" & vbTab & "ea" & vbTab & vbTab & "1" & vbTab & "2", _
         "LI" & vbTab & "SN-1" & vbTab & "1", "LI" & vbTab & "SN-2" & vbTab & "1"}
 
-    Private Function Count(ByVal sql As String) As Integer
-        Dim cmd As Object = Globals.DbConn.CreateCommand
-        cmd.CommandText = "SELECT COUNT(*) FROM " & sql
+    Private Function Count(ByVal sql As String, ByVal ParamArray values() As Object) As Integer
         Globals.DbConn.Open()
-        Count = CInt(cmd.ExecuteScalar)
+        Count = CInt(Command("SELECT COUNT(*) FROM " & sql, values).ExecuteScalar)
         Globals.DbConn.Close()
     End Function
 
@@ -196,10 +194,10 @@ Public Class TransferTests
         Globals.base.LoadScanData(again)
         Globals.base.SetAllLineStatus(again)
         Assert.Equal(3.0, again.TxnLineTotal.FindRow("T1", "Bolt").PrevQty)
-        Assert.Equal(2, Count("LineDetailData WHERE TxnID = 'T1' AND Item = 'Drill'"))
-        Assert.Equal(2, Count("[Update] WHERE TxnID = 'T1'"))
-        Assert.Equal(2, Count("UpdateLI WHERE ID IN (SELECT ID FROM [Update] WHERE Item = 'Drill')"))
-        Assert.Equal(1, Count("ItemList WHERE Name = 'Bolt' AND HasSerial = 0"))
+        Assert.Equal(2, Count("LineDetailData WHERE TxnID = ? AND Item = ?", "T1", "Drill"))
+        Assert.Equal(2, Count("[Update] WHERE TxnID = ?", "T1"))
+        Assert.Equal(2, Count("UpdateLI WHERE ID IN (SELECT ID FROM [Update] WHERE Item = ?)", "Drill"))
+        Assert.Equal(1, Count("ItemList WHERE Name = ? AND HasSerial = ?", "Bolt", False))
         Assert.Equal(0, Count("CheckedOut"))
         Assert.Equal(0, Count("CheckedOutLines"))
     End Sub
@@ -287,7 +285,7 @@ Public Class TransferTests
             remote.BtExport.PerformClick()
             Assert.True(File.Exists(terminal & "/Imports/ST1_RT1.txt"))
             Assert.Equal("To Be Loaded", remote.LVTerminal.Items(0).SubItems(2).Text)
-            Assert.Equal(1, Count("CheckedOut WHERE DeviceID = 'Dock3'"))
+            Assert.Equal(1, Count("CheckedOut WHERE DeviceID = ?", "Dock3"))
 
             ' Not yet sent back: refused. Then the scans come back and are imported.
             File.Delete(terminal & "/Imports/ST1_RT1.txt")

@@ -26,8 +26,8 @@ Public Module Globals
     Public Major As Integer = GetType(Globals).Assembly.GetName.Version.Major
 
     ''' <summary>
-    ''' Loads the accounting plug-in by name from its assembly in the program folder, then makes the
-    ''' program's database connection. (Application.Run(New MainForm) follows once MainForm builds.)
+    ''' Loads the accounting plug-in by name from its assembly in the program folder, makes the
+    ''' program's database connection and runs the main window.
     ''' </summary>
     Public Sub Main()
         base = CType(Reflection.Assembly.LoadFrom(Path.Combine(AppPath, "QBAccountBase.dll")).CreateInstance("QBAccountBase.QBSalesOrders"), AccountBaseClass)

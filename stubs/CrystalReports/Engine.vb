@@ -13,7 +13,6 @@ Namespace CrystalDecisions.CrystalReports.Engine
         Public PaperSize As PaperSize
         Public PaperSource As PaperSource
         Public PrinterDuplex As PrinterDuplex
-        Public PrinterName As String = ""
     End Class
 
     Public Class ReportDocument

@@ -5,27 +5,18 @@ Namespace CrystalDecisions.Shared
 
     Public Enum PaperOrientation
         DefaultPaperOrientation
-        Portrait
-        Landscape
     End Enum
 
     Public Enum PaperSize
         DefaultPaperSize
-        PaperLetter
-        PaperA4
     End Enum
 
     Public Enum PaperSource
         Upper
-        Lower
-        Auto
     End Enum
 
     Public Enum PrinterDuplex
         [Default]
-        Simplex
-        Vertical
-        Horizontal
     End Enum
 
     Public Enum ExportFormatType
