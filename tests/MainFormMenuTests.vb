@@ -275,10 +275,21 @@ Public Class MainFormMenuTests
 
         Dim outbox As String = Path.Combine(Folder, "Outbox")
         Dim before As Integer = If(Directory.Exists(outbox), Directory.GetFiles(outbox).Length, 0)
+        Answer(Of Form)(Sub(f) CType(f.Controls(2), Button).PerformClick())
         Click("MuSendEmail")
-        Dim mail As String = File.ReadAllText(Directory.GetFiles(outbox).OrderBy(Function(f) File.GetLastWriteTime(f)).Last)
+        Assert.Equal(before, If(Directory.Exists(outbox), Directory.GetFiles(outbox).Length, 0))
+        Answer(Of Form)(Sub(f)
+                            f.Controls(0).Text = f.Controls(0).Text.Replace("Type Message Here", "How do I scan serial numbers?")
+                            CType(f.Controls(1), Button).PerformClick()
+                        End Sub)
+        Click("MuSendEmail")
+        Dim newest As String = Directory.GetFiles(outbox).OrderBy(Function(f) File.GetLastWriteTime(f)).Last
+        Dim mail As String = File.ReadAllText(newest)
         Assert.Equal(before + 1, Directory.GetFiles(outbox).Length)
+        Assert.Contains(newest, FormDriver.Messages.Last)
         Assert.Contains("Subject: Sales Order Verification Support Question", mail)
+        Assert.Matches("Version: [^*]+\*+\s+How do I scan serial numbers\?", mail)
+        Assert.DoesNotContain("Type Message Here", mail)
 
         Dim text As String = ""
         Answer(Of Form)(Sub(f)
