@@ -8,23 +8,16 @@ Public Class LookUpTests
 
     <Fact()> _
     Public Sub TypedValuesListTheSerialsAndLotsThatHoldThem()
-        Dim db As Object = FreshConnection("LookUpTests")
-        Dim type As Object = [Enum].Parse(Program.GetType("System.Data.OleDb.OleDbType"), "VarWChar")
-        db.Open()
+        Verification.Globals.DbConn = FreshConnection("LookUpTests")
+        Verification.Globals.DbConn.Open()
         For Each row As Object() In New Object()() { _
                 New Object() {"TX-1", "1004", "Drill 18V", "SN-D-9001", 1}, _
                 New Object() {"TX-1", "1004", "Drill 18V", "SN-D-9002", 1}, _
                 New Object() {"TX-2", "1005", "Hinge Brass", "HB-2403", 6}}
-            Dim cmd As Object = db.CreateCommand
-            cmd.CommandText = "INSERT INTO LineDetailData (TxnID, RefN, Item, [Value], Qty, TStamp, Site, SiteName) VALUES (?, ?, ?, ?, ?, ?, '', '')"
-            For Each value As Object In row.Concat({Now})
-                Dim p As Object = Activator.CreateInstance(Program.GetType("System.Data.OleDb.OleDbParameter"), "", type)
-                p.Value = value
-                cmd.Parameters.Add(p)
-            Next
-            cmd.ExecuteNonQuery()
+            Command("INSERT INTO LineDetailData (TxnID, RefN, Item, [Value], Qty, TStamp, Site, SiteName) VALUES (?, ?, ?, ?, ?, ?, ?, ?)", _
+                row.Concat({Now, "", ""}).ToArray).ExecuteNonQuery()
         Next
-        db.Close()
+        Verification.Globals.DbConn.Close()
 
         Using f As Form = LookUp.LookUpMain.SearchForm("Provider=Microsoft.Jet.OLEDB.4.0;Data Source=" & Folder & "\LookUpTests.mdb")
             f.Show()
