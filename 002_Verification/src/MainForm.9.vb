@@ -26,9 +26,9 @@ Partial Friend Class MainForm
 
     ''' <summary>
     ''' Mono's grid does not shift the other columns when one column's DisplayIndex is set: it sorts
-    ''' them all again by DisplayIndex, ties in the columns' own order, so the loops above can end in
-    ''' another order. There each column, in saved order, is moved past the last one, the skipped
-    ''' column last.
+    ''' them all again by DisplayIndex, ties in the columns' own order, so the LoadGridCols loops can
+    ''' end in another order. Under Mono each column, in saved order (equal orders in the columns' own
+    ''' order), is then moved past the last one, the skipped column last.
     ''' </summary>
     Private Sub ShowSavedOrder(ByVal Grid As DataGridView, ByVal ci As ColumnInfoList, ByVal IgnoreCol As DataGridViewColumn)
         If Type.GetType("Mono.Runtime") Is Nothing Then Exit Sub
