@@ -150,7 +150,6 @@ Public Class AccountBaseTests
 
         Base.SetShowUnknownSite(qbd, False)
         Base.SetInvSite(qbd, "S1")
-        Base.SetInvSiteName(qbd)
         Assert.Equal("Main", Base.InvSiteName)
         view.RowFilter = "TxnID = 'W1' AND _Item = 'Saw'" & Base.InvSiteFilter
         Assert.Equal(1, view.Count)
