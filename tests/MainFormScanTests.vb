@@ -186,9 +186,14 @@ Public Class MainFormScanTests
         Assert.Equal(New String() {"This Serial Number Has Already Been Scanned"}, Pending)
         CellClick("GridLIErrors", 0, 0)
         Assert.Empty(Pending)
+        Enter("TxtLIScan", "DR18-0043")
         Dim gl As DataGridView = CType(Member("GridLineItem"), DataGridView)
         gl.CurrentCell = gl.Rows(0).Cells(0)
         Click("BtLIDelete")
+        ' The value left is selected and can be deleted too.
+        Assert.True(CType(Member("BtLIDelete"), Button).Enabled)
+        Click("BtLIDelete")
+        Assert.Equal(0, gl.Rows.Count)
         Assert.Equal(0, Line("Drill 18V").ScanQty)
 
         ShowPage("TabPageDetail")

@@ -397,6 +397,8 @@ Partial Friend Class MainForm
         GridSelectedMessages.DataSource = DVReportSelected
         ' Mono's grids raise no RowsAdded for the rows their data sources add: the views tell.
         AddHandler DVReportSelected.ListChanged, AddressOf GridSelectedMessagesChanged
+        ' Nor SelectionChanged when a Delete leaves another of its rows selected.
+        AddHandler DVLineItem.ListChanged, AddressOf GridLineItem_SelectionChanged
         LoadOnceSettings()
         LoadTxn(Nothing)
         ' The port object is created here, after LoadTxn, and must exist before ScannerOn is used
