@@ -50,8 +50,20 @@ Public Class MainFormMenuTests
     <Fact()> _
     Public Sub ListFiltersAndSiteChoice()
         Settings.SitesOn = True
+        Settings.ShowFilterShipDate = True
         Start()
         GetOrders(Nothing, Nothing, #1/1/2000#, #12/31/2099#)
+        ' The ship date, on a machine that writes dates day first.
+        Dim culture As Globalization.CultureInfo = Threading.Thread.CurrentThread.CurrentCulture
+        Threading.Thread.CurrentThread.CurrentCulture = New Globalization.CultureInfo("en-GB")
+        Try
+            CType(Member("DPShip"), DateTimePicker).Value = #3/8/2024#
+            CType(Member("ChShowShipDate"), CheckBox).Checked = True
+            Assert.Equal(New String() {"1001"}, Listed)
+            CType(Member("ChShowShipDate"), CheckBox).Checked = False
+        Finally
+            Threading.Thread.CurrentThread.CurrentCulture = culture
+        End Try
         Dim cmb As ComboBox = CType(Member("CmbSite"), ComboBox)
         cmb.SelectedItem = "Dock Store"
         Assert.Equal("80000002-1704000102", Settings.LastSite)
@@ -94,6 +106,19 @@ Public Class MainFormMenuTests
         Assert.Equal("Bayside Marine", doc.SelectSingleNode("//InvoiceRet[InvoiceLineRet/ItemRef/FullName='Gift Wrap']/CustomerRef/FullName").InnerText)
         GetOrders("1001", "1001")
         Assert.Equal(1.0, Line("1001", "Gift Wrap").PrevQty)
+        ' Another station sent the message meanwhile: the save fails and lets the database go.
+        DeleteMessagesElsewhere()
+        ShowPage("TabPageReport")
+        Click("BtReportSelectAll")
+        Assert.ThrowsAny(Of Exception)(Sub() Click("BtReportSend"))
+        DeleteMessagesElsewhere()
+    End Sub
+
+    ''' <summary>Empties the saved update messages, as another station does when it sends or deletes them.</summary>
+    Private Sub DeleteMessagesElsewhere()
+        Globals.DbConn.Open()
+        Command("DELETE FROM [Update]").ExecuteNonQuery()
+        Globals.DbConn.Close()
     End Sub
 
     <Fact()> _
@@ -110,6 +135,13 @@ Public Class MainFormMenuTests
         ' The scan is taken back: the order is to do again.
         GetOrders("1002", "1002")
         Assert.Equal(0.0, Line("1002", "Tool Kit").PrevQty)
+        ' A message another station took meanwhile: the save fails and lets the database go.
+        ScanDone("1002", "012345678950")
+        DeleteMessagesElsewhere()
+        ShowPage("TabPageReport")
+        Click("BtReportSelectAll")
+        Assert.ThrowsAny(Of Exception)(Sub() Click("BtReportDelete"))
+        DeleteMessagesElsewhere()
     End Sub
 
     ''' <summary>Clicks a report of the File menu's Print or Preview list and answers its dialog.</summary>

@@ -73,6 +73,9 @@ Public Class MainFormScanTests
         Enter("TxtScanCode", "012345678912")
         Assert.Equal(2, Line("Drill 18V").ScanQty)
         Assert.Equal(1D, CType(Member("NUDDetail"), NumericUpDown).Value)
+        ' A number past the box's limit is taken at the limit.
+        Enter("TxtScanCode", "Qty=#1000000#")
+        Assert.Equal(999999D, CType(Member("NUDDetail"), NumericUpDown).Value)
     End Sub
 
     <Fact()> _
@@ -176,6 +179,7 @@ Public Class MainFormScanTests
     Public Sub SerialAndLotNumbersAreScannedOnTheLineItemsTab()
         Global.Verification.My.Settings.LidSerial = True
         Global.Verification.My.Settings.LidAuto = True
+        Global.Verification.My.Settings.QtyBarcode = True
         OpenOrder("1004")
         Enter("TxtScanCode", "Drill 18V")
         Assert.Same(Member("TabPageLineItems"), CType(Member("Tabs"), TabControl).SelectedTab)
@@ -197,16 +201,27 @@ Public Class MainFormScanTests
         Assert.Equal(0, Line("Drill 18V").ScanQty)
 
         ShowPage("TabPageDetail")
+        Global.Verification.My.Settings.LidLot = True
         Enter("TxtScanCode", "Hinge Brass")
         CType(Member("RBLILot"), RadioButton).Checked = True
+        Enter("TxtLIScan", "Qty=#1000000#")
+        Assert.Equal(999999D, CType(Member("NUDLIQty"), NumericUpDown).Value)
         CType(Member("NUDLIQty"), NumericUpDown).Value = 2
         Enter("TxtLIScan", "HB-2403")
         Assert.Equal("Qty: 2", CType(Member("LblLITotal"), Label).Text)
         Assert.Equal(2, Line("Hinge Brass").ScanQty)
         ShowPage("TabPageDetail")
+        ' The lot saved meanwhile by another station: Done fails and lets the database go.
+        Dim db As Object = Verification.Globals.DbConn
+        db.Open()
+        Command("INSERT INTO LineDetailData (TxnID, Item, [Value], Site, SiteName) VALUES (?, ?, ?, '', '')", Member("txn"), "Hinge Brass", "HB-2403").ExecuteNonQuery()
+        db.Close()
+        Assert.ThrowsAny(Of Exception)(Sub() Click("BtDone"))
+        db.Open()
+        Command("DELETE FROM LineDetailData").ExecuteNonQuery()
+        db.Close()
         Click("BtDone")
         Assert.Equal(2, Line("Hinge Brass").PrevQty)
-        Dim db As Object = Verification.Globals.DbConn
         db.Open()
         Assert.Equal(2.0, CDbl(Command("SELECT Qty FROM LineDetailData WHERE [Value] = ?", "HB-2403").ExecuteScalar))
         db.Close()

@@ -62,6 +62,7 @@ Public Class QBAccountBaseTests
         Assert.Equal(12.0, Qbd.UOM.FindByListIDUnitName("Each/Case", "Case").Ratio)
         Assert.Equal(250.0, Qbd.UOM.FindByListIDUnitName("Foot/Spool", "Spool").Ratio)
         Assert.Equal("Dock Store", Qbd.Sites.SiteName(Dock))
+        Assert.Equal(1, Qbd.DiscountItems.Select("Name = 'Volume Discount'").Length)
         ' The item custom fields in their columns (Route belongs to customers).
         Assert.Equal(New String() {"Manufacturer Part #", "Barcode", "Location", "Color"}, _
                      (From r As QBData.CustomFieldsRow In Qbd.CustomFields.Select("", "Index") Select r.Name).ToArray())
@@ -194,6 +195,24 @@ Public Class QBAccountBaseTests
         Assert.Equal(6.0, Qbd.TxnLine.FindRow(txnId, "Widget Blue", Dock).PrevQty)
         Assert.Equal(ScanStatus.Filled, CType(Qbd.TxnLineTotal.FindRow(txnId, "Drill 18V").Status, ScanStatus))
         Assert.Equal(ScanStatus.Short, CType(Qbd.Transaction(0).Status, ScanStatus))
+    End Sub
+
+    ''' <summary>File > Open New Company answered No: a new tag, which the company must be open to take.</summary>
+    <Fact()> _
+    Public Sub ANewTagIsNotWrittenWhileTheCompanyCannotBeOpened()
+        Dim file As String = Start("Redo")
+        Load(file, "1001", "1001")
+        Dim open As String = Environment.GetEnvironmentVariable("QB_COMPANY_FILE")
+        IO.File.Delete(file)
+        Environment.SetEnvironmentVariable("QB_COMPANY_FILE", file)
+        Try
+            FormDriver.Drive()
+            FormDriver.Answers.Enqueue(DialogResult.No)
+            Assert.Equal(Guid.Empty, Base.RedoCompanyGUID(Qbd.QBFileInfo(0)))
+        Finally
+            Environment.SetEnvironmentVariable("QB_COMPANY_FILE", open)
+        End Try
+        Assert.StartsWith("Current QuickBooks file:", FormDriver.Messages.Single)
     End Sub
 
     <Fact()> _

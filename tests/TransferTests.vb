@@ -80,6 +80,8 @@ Public Class TransferTests
         Assert.Equal("Mobile Sales Order Verification not Installed", Member("LblProgram").Text)
         Click("BtName")
         Assert.Equal("Connected to Dock 3", Member("LblStatus").Text)
+        ' A work folder gone before the form closes is no error.
+        Directory.Delete(Globals.AppPath & "/Exports", True)
         Form.Close()
 
         ' Next time the handheld is known by its name.
@@ -152,6 +154,39 @@ Public Class TransferTests
         Form.Close()
         OpenAndConnect()
         Assert.Equal("RT1", CType(Member("LVTxnsOut"), ListView).Items(0).SubItems(1).Text)
+    End Sub
+
+    <Fact()> _
+    Public Sub AnOrderWithNothingLeftToPickIsNotExported()
+        For Each line As QBData.TxnLineRow In Qbd.TxnLine
+            line.PrevQty = line.LineQty
+            line.RemQty = 0
+        Next
+        Globals.base.SetAllLineStatus(Qbd)
+        Qbd.AcceptChanges()
+        ExportOrder()
+        Assert.Equal("Cannot Transfer Transaction With No Unfilled Lines", FormDriver.Messages(0))
+        Assert.False(File.Exists(Program & "/Imports/ST1_RT1.txt"))
+        Assert.Equal(ScanStatus.Filled, CType(Qbd.Transaction(0).Status, ScanStatus))
+    End Sub
+
+    <Fact()> _
+    Public Sub TheShipDateFilterListsTheOrdersOfTheDayWrittenDayFirst()
+        Qbd.Transaction(0).DDate = #3/8/2024#
+        Qbd.AcceptChanges()
+        Global.Verification.My.Settings.ShowFilterShipDate = True
+        Installed()
+        FormDriver.Drive()
+        OpenAndConnect()
+        Dim culture As Globalization.CultureInfo = Threading.Thread.CurrentThread.CurrentCulture
+        Threading.Thread.CurrentThread.CurrentCulture = New Globalization.CultureInfo("en-GB")
+        Try
+            Member("DPShip").Value = #3/8/2024#
+            Member("ChShipDateFilter").Checked = True
+            Assert.Equal(1, CType(Member("LVTxns"), ListView).Items.Count)
+        Finally
+            Threading.Thread.CurrentThread.CurrentCulture = culture
+        End Try
     End Sub
 
     ''' <summary>
@@ -240,6 +275,13 @@ Public Class TransferTests
         Assert.True(File.Exists(Program & "/Exports/ST1_RT1.txt"))
         Assert.Equal("RT1", list.Items(0).SubItems(1).Text)
         Assert.Equal(ScanStatus.CheckedOut, CType(Qbd.Transaction(0).Status, ScanStatus))
+        ' A serial number another station saved meanwhile: the save fails and lets the database go.
+        Globals.DbConn.Open()
+        Command("INSERT INTO LineDetailData (TxnID, Item, [Value], Site, SiteName) VALUES (?, ?, ?, '', '')", "T1", "Drill", "SN-1").ExecuteNonQuery()
+        Globals.DbConn.Close()
+        ScanAndImport(Scans)
+        Assert.StartsWith("Import Failed Could Not Be Recorded Correctly", FormDriver.Messages(3))
+        Assert.Equal(1, Count("LineDetailData"))
     End Sub
 
     ''' <summary>MainForm offers the remote scan terminal while a terminal's folder is in Remote.</summary>

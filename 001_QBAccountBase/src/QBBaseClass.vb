@@ -339,6 +339,7 @@ Public Class QBBaseClass
         Else
             QBD.ItemList.FlagItems("Group")
         End If
+        GetDiscItems(QBD, tstart, ReloadItems)
         Me.Text = "Deleting Old Items"
         QBD.ItemList.DeleteFlaged()
 
@@ -2177,6 +2178,7 @@ Public Class QBBaseClass
                 MsgBox("The version of QuickBooks is too old to support verification" + vbCr + vbLf _
                        + "Latest connection supported by QuickBooks is " + QBD.QBFileInfo(0).XmlMajor.ToString _
                        + "." + QBD.QBFileInfo(0).XmlMinor.ToString)
+                Close()
                 Return Nothing
             End If
             ReloadItems = True
@@ -2364,7 +2366,7 @@ Public Class QBBaseClass
     ''' </summary>
     Public Overrides Function RedoCompanyGUID(ByVal fileinfo As QBData.QBFileInfoRow) As Guid
         Dim myid As Guid = Guid.NewGuid()
-        Open(fileinfo.QBFilePath, fileinfo.QBFileID)
+        If Not Open(fileinfo.QBFilePath, fileinfo.QBFileID) Then Return Guid.Empty
         SetGUID(fileinfo.Country, myid)
         fileinfo.QBFileID = RetrieveGUID(fileinfo.Country)
         myid = fileinfo.QBFileID

@@ -359,6 +359,9 @@ Partial Friend Class FrmTransfers
         ActionTimer.Enabled = False
         DisplayTimer.Enabled = False
         objRapi.Close()
+        ' A work folder that is missing, or still held by a file in it, is left as it is, and
+        ' the setting below is undone all the same.
+        On Error Resume Next
         IO.Directory.Delete(AppPath & "\Temp", True)
         IO.Directory.Delete(AppPath & "\Imports", True)
         IO.Directory.Delete(AppPath & "\Exports", True)

@@ -20,9 +20,12 @@ Partial Friend Class FrmTransfers
 		With DsDeviceData
 			If .HasChanges Then
 				DbConn.Open()
-				DACheckedOut.Update(.CheckedOut)
-				DACheckedOutLines.Update(.CheckedOutLines)
-				DbConn.Close()
+				Try
+					DACheckedOut.Update(.CheckedOut)
+					DACheckedOutLines.Update(.CheckedOutLines)
+				Finally
+					DbConn.Close()
+				End Try
 			End If
 			.AcceptChanges()
 		End With
@@ -33,9 +36,12 @@ Partial Friend Class FrmTransfers
 		With DsDeviceData
 			If .HasChanges Then
 				DbConn.Open()
-				DACheckedOut.Update(.CheckedOut)
-				DACheckedOutLines.Update(.CheckedOutLines)
-				DbConn.Close()
+				Try
+					DACheckedOut.Update(.CheckedOut)
+					DACheckedOutLines.Update(.CheckedOutLines)
+				Finally
+					DbConn.Close()
+				End Try
 			End If
 			.AcceptChanges()
 		End With
@@ -58,8 +64,11 @@ Partial Friend Class FrmTransfers
                 With DsDeviceData
                     If .HasChanges Then
                         DbConn.Open()
-                        DADeviceList.Update(.DeviceList)
-                        DbConn.Close()
+                        Try
+                            DADeviceList.Update(.DeviceList)
+                        Finally
+                            DbConn.Close()
+                        End Try
                     End If
                     .AcceptChanges()
                 End With
@@ -270,12 +279,13 @@ Partial Friend Class FrmTransfers
 				f.Append(" AND ")
 				f.Append(TxnFilter)
 			End If
-            ' Covers a single day, from midnight of the picked date up to midnight of the next.
+            ' Covers a single day, from midnight of the picked date up to midnight of the next. The
+            ' filter reads its date literals in the invariant culture.
             If ShipDateOn AndAlso ChShipDateFilter.Checked Then
                 f.Append(" AND DDate >= #")
-                f.Append(DPShip.Value.Date.ToString())
+                f.Append(DPShip.Value.Date.ToString(Globalization.CultureInfo.InvariantCulture))
                 f.Append("# AND DDate < #")
-                f.Append(DPShip.Value.Date.AddDays(1).ToString())
+                f.Append(DPShip.Value.Date.AddDays(1).ToString(Globalization.CultureInfo.InvariantCulture))
                 f.Append("#")
             End If
             ' Reassigning an unchanged filter would still reset the view and raise ListChanged,
@@ -315,17 +325,19 @@ Partial Friend Class FrmTransfers
 		Dim build = New Text.StringBuilder()
 		Try
 			build.Append(TxnFileText(qbd, lvi, ScnPat, Empty))
-			' The message does not stop the send. A header-only file is still written and
-			' transferred.
+			' An order with no open lines is neither written nor transferred.
 			If (Empty) Then
 				MsgBox("Cannot Transfer Transaction With No Unfilled Lines", MsgBoxStyle.Critical, "Error")
+				Exit Sub
 			End If
 			Dim out As New IO.StreamWriter(filename, False)
 			out.Write(build.ToString)
 			out.Close()
 
 		Catch ex As Exception
-            ' Any failure while building or writing ends without sending or checking out.
+            ' Any failure while building or writing is shown and ends without sending or checking
+            ' out.
+            MsgBox("Export " & ex.Message, MsgBoxStyle.Critical Or MsgBoxStyle.OkOnly, "Error")
             Exit Sub
         End Try
 		Dim dest As String

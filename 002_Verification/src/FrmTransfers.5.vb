@@ -106,13 +106,13 @@ Partial Friend Class FrmTransfers
                                 PBar.Maximum = FileLen(AppPath & "\Imports\" & File)
                                 ' After a failed import, the local copy is sent back to Exports.
                                 ' File now holds the copy result: empty counts as success, and
-                                ' anything else replaces the action text.
+                                ' anything else is added to the action text.
                                 File = objRapi.CopyPCFileToCE(AppPath & "\Imports\" & File, MobilePath & "\Exports\" & File, True, True)
                                 PBar.Value = PBar.Maximum
                                 If File = "" Then
-                                    TxtAction.Text = " Done"
+                                    TxtAction.Text += " Done"
                                 Else
-                                    TxtAction.Text = File
+                                    TxtAction.Text += File
                                 End If
 
                             End Try
@@ -188,26 +188,29 @@ Partial Friend Class FrmTransfers
         If qbd.Update.GetChanges Is Nothing AndAlso qbd.UpdateLI.GetChanges Is Nothing AndAlso qbd.LineDetailData.GetChanges Is Nothing AndAlso qbd.ItemList.GetChanges Is Nothing Then
         Else
             DbConn.Open()
+            Try
 
-            If qbd.ItemList.GetChanges IsNot Nothing Then
-                qbd.ItemList.UpdateTxnItems()
-                DAItemList.Update(qbd.ItemList)
-            End If
-            'if we updated a report on the handheld update the database
-            If qbd.Update.GetChanges IsNot Nothing Then
-                ' Must run before DAUpdateLI.Update, so this handler has rewritten the child IDs
-                ' first.
-                DAUpdates.Update(qbd.Update)
-                'clear up the ids
-                qbd.UpdateLI.ClearUp()
-            End If
-
-
-            If qbd.UpdateLI.GetChanges IsNot Nothing Then DAUpdateLI.Update(qbd.UpdateLI)
-            If qbd.LineDetailData.GetChanges IsNot Nothing Then DALIDetail.Update(qbd.LineDetailData)
+                If qbd.ItemList.GetChanges IsNot Nothing Then
+                    qbd.ItemList.UpdateTxnItems()
+                    DAItemList.Update(qbd.ItemList)
+                End If
+                'if we updated a report on the handheld update the database
+                If qbd.Update.GetChanges IsNot Nothing Then
+                    ' Must run before DAUpdateLI.Update, so this handler has rewritten the child IDs
+                    ' first.
+                    DAUpdates.Update(qbd.Update)
+                    'clear up the ids
+                    qbd.UpdateLI.ClearUp()
+                End If
 
 
-            DbConn.Close()
+                If qbd.UpdateLI.GetChanges IsNot Nothing Then DAUpdateLI.Update(qbd.UpdateLI)
+                If qbd.LineDetailData.GetChanges IsNot Nothing Then DALIDetail.Update(qbd.LineDetailData)
+
+
+            Finally
+                DbConn.Close()
+            End Try
 
         End If
 

@@ -58,11 +58,14 @@ Partial Class MainForm
 
             If DsQbData.HasChanges() Then
                 Globals.DbConn.Open()
-                DASite.Update(DsQbData.Sites)
-                DACustomFields.Update(DsQbData.CustomFields)
-                DAItemList.Update(DsQbData.ItemList)
-                DAUom.Update(DsQbData.UOM)
-                Globals.DbConn.Close()
+                Try
+                    DASite.Update(DsQbData.Sites)
+                    DACustomFields.Update(DsQbData.CustomFields)
+                    DAItemList.Update(DsQbData.ItemList)
+                    DAUom.Update(DsQbData.UOM)
+                Finally
+                    Globals.DbConn.Close()
+                End Try
 
                 ' Changes are accepted only after the adapters save them, so the next fetch does
                 ' not send the same rows again.
@@ -415,7 +418,7 @@ Partial Class MainForm
         Scan.EndsWith(m_QtyEnd) AndAlso _
         IsNumeric(Scan.Substring(m_QtyBegin.Length, Scan.Length - m_QtyBegin.Length - m_QtyEnd.Length)) Then
             TxtScanCode.Text = CStr(CDbl(Scan.Substring(m_QtyBegin.Length, Scan.Length - m_QtyBegin.Length - m_QtyEnd.Length)))
-            NUDDetail.Value = CDec(TxtScanCode.Text)
+            NUDDetail.Value = Math.Min(Math.Max(CDec(TxtScanCode.Text), NUDDetail.Minimum), NUDDetail.Maximum)
             TxtScanCode.SelectAll()
             Return True
         Else

@@ -457,8 +457,9 @@ Partial Friend Class MainForm
                 ' The scan box is rewritten with the parsed number, for example "012" becomes
                 ' "12".
                 TxtLIScan.Text = CStr(CDbl(Scan.Substring(m_QtyBegin.Length, Scan.Length - m_QtyBegin.Length - m_QtyEnd.Length)))
-                ' NumericUpDown throws if the value is outside its Minimum/Maximum range.
-                NUDLIQty.Value = CDec(TxtLIScan.Text)
+                ' A number outside the box's range is taken at its nearest limit, as the box takes
+                ' typed text.
+                NUDLIQty.Value = Math.Min(Math.Max(CDec(TxtLIScan.Text), NUDLIQty.Minimum), NUDLIQty.Maximum)
                 Return True
             End If
             Return False
@@ -710,19 +711,22 @@ Partial Friend Class MainForm
 
             ' The connection is opened once so that all the adapters share it.
             DbConn.Open()
-            If DsQbData.ItemList.GetChanges Is Nothing = False Then DAItemList.Update(DsQbData.ItemList)
-            If DsQbData.UOM.GetChanges Is Nothing = False Then DAUom.Update(DsQbData.UOM)
-            If DsQbData.LineDetailData.GetChanges Is Nothing = False Then DALIDetail.Update(DsQbData.LineDetailData)
-            If DsQbData.Update.GetChanges Is Nothing = False Then
-                DAUpdates.Update(DsQbData.Update)
-                ' UpdateLI is cleaned up after the updates are written and before its own changes
-                ' are written.
-                DsQbData.UpdateLI.ClearUp()
-            End If
+            Try
+                If DsQbData.ItemList.GetChanges Is Nothing = False Then DAItemList.Update(DsQbData.ItemList)
+                If DsQbData.UOM.GetChanges Is Nothing = False Then DAUom.Update(DsQbData.UOM)
+                If DsQbData.LineDetailData.GetChanges Is Nothing = False Then DALIDetail.Update(DsQbData.LineDetailData)
+                If DsQbData.Update.GetChanges Is Nothing = False Then
+                    DAUpdates.Update(DsQbData.Update)
+                    ' UpdateLI is cleaned up after the updates are written and before its own changes
+                    ' are written.
+                    DsQbData.UpdateLI.ClearUp()
+                End If
 
-            If DsQbData.UpdateLI.GetChanges Is Nothing = False Then DAUpdateLI.Update(DsQbData.UpdateLI)
+                If DsQbData.UpdateLI.GetChanges Is Nothing = False Then DAUpdateLI.Update(DsQbData.UpdateLI)
 
-            DbConn.Close()
+            Finally
+                DbConn.Close()
+            End Try
         End If
         ' AcceptChanges comes after the adapter writes, because the adapters only write rows that
         ' are still marked as changed.

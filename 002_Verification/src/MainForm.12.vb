@@ -165,6 +165,7 @@ Partial Friend Class MainForm
                 .Selected = False
             End With
         Next
+        ChReportSelectCurrent.Checked = False
     End Sub
 
     Private Sub BtReportSend_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BtReportSend.Click
@@ -178,12 +179,15 @@ Partial Friend Class MainForm
                 ' The connection is opened once around all the adapter calls so that they, and the
                 ' ID lookup in RowUpdated, run on the same open connection.
                 Globals.DbConn.Open()
-                ' Update rows are saved before UpdateLI so that RowUpdated has already remapped
-                ' the children's parent IDs.
-                DAUpdates.Update(DsQbData.Update)
-                DsQbData.UpdateLI.ClearUp()
-                DAUpdateLI.Update(DsQbData.UpdateLI)
-                Globals.DbConn.Close()
+                Try
+                    ' Update rows are saved before UpdateLI so that RowUpdated has already remapped
+                    ' the children's parent IDs.
+                    DAUpdates.Update(DsQbData.Update)
+                    DsQbData.UpdateLI.ClearUp()
+                    DAUpdateLI.Update(DsQbData.UpdateLI)
+                Finally
+                    Globals.DbConn.Close()
+                End Try
             End If
             ' Accepting marks every row unchanged, so the next save does not send the same rows
             ' again.
@@ -214,11 +218,14 @@ Partial Friend Class MainForm
             If DsQbData.Update.GetChanges Is Nothing Then
             Else
                 Globals.DbConn.Open()
-                DAUpdates.Update(DsQbData.Update)
-                DsQbData.UpdateLI.ClearUp()
-                DAUpdateLI.Update(DsQbData.UpdateLI)
-                DALIDetail.Update(DsQbData.LineDetailData)
-                Globals.DbConn.Close()
+                Try
+                    DAUpdates.Update(DsQbData.Update)
+                    DsQbData.UpdateLI.ClearUp()
+                    DAUpdateLI.Update(DsQbData.UpdateLI)
+                    DALIDetail.Update(DsQbData.LineDetailData)
+                Finally
+                    Globals.DbConn.Close()
+                End Try
             End If
             DsQbData.AcceptChanges()
         End If

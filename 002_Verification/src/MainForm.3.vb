@@ -194,12 +194,12 @@ Partial Friend Class MainForm
             filter.Append(ToBePrintedFilterDir)
         End If
         ' Matches any time on the chosen day: from midnight of that day up to, but not including,
-        ' midnight of the next.
+        ' midnight of the next. The filter reads its date literals in the invariant culture.
         If ShowShipOn AndAlso ChShowShipDate.Checked Then
             filter.Append(" AND DDate >= #")
-            filter.Append(DPShip.Value.Date.ToString())
+            filter.Append(DPShip.Value.Date.ToString(Globalization.CultureInfo.InvariantCulture))
             filter.Append("# AND DDate < #")
-            filter.Append(DPShip.Value.Date.AddDays(1.0).ToString())
+            filter.Append(DPShip.Value.Date.AddDays(1.0).ToString(Globalization.CultureInfo.InvariantCulture))
             filter.Append("#")
         End If
         Try

@@ -416,11 +416,11 @@ Partial Class MainForm
           End If
         End If
       Next
-      ' When no shown site matches, the first combo entry is selected and the first site row's
-      ' ListID is saved as LastSite.
+      ' When no shown site matches, the first combo entry is selected and its site's ListID is
+      ' saved as LastSite.
       If mydefault < 0 AndAlso CmbSite.Items.Count > 0 Then
         mydefault = 0
-        mydefaultid = SiteRows(0).ListID
+        mydefaultid = DsQbData.Sites.SiteId(CStr(CmbSite.Items(0)))
         My.Settings.LastSite = mydefaultid
       End If
     Else

@@ -241,39 +241,42 @@ Partial Friend Class MainForm
         Base.GetSites(DsQbData)
 
         DbConn.Open()
-        Dim cmd As OleDbCommand = DbConn.CreateCommand
+        Try
+            Dim cmd As OleDbCommand = DbConn.CreateCommand
 
-        cmd.CommandText = "DELETE FROM CheckedOut"
-        cmd.ExecuteNonQuery()
+            cmd.CommandText = "DELETE FROM CheckedOut"
+            cmd.ExecuteNonQuery()
 
-        cmd.CommandText = "DELETE FROM CheckedOutLines"
-        cmd.ExecuteNonQuery()
+            cmd.CommandText = "DELETE FROM CheckedOutLines"
+            cmd.ExecuteNonQuery()
 
-        cmd.CommandText = "DELETE FROM CustomFields"
-        cmd.ExecuteNonQuery()
+            cmd.CommandText = "DELETE FROM CustomFields"
+            cmd.ExecuteNonQuery()
 
-        cmd.CommandText = "DELETE FROM ItemList"
-        cmd.ExecuteNonQuery()
+            cmd.CommandText = "DELETE FROM ItemList"
+            cmd.ExecuteNonQuery()
 
-        cmd.CommandText = "DELETE FROM ScanData"
-        cmd.ExecuteNonQuery()
+            cmd.CommandText = "DELETE FROM ScanData"
+            cmd.ExecuteNonQuery()
 
-        cmd.CommandText = "DELETE FROM Sites"
-        cmd.ExecuteNonQuery()
+            cmd.CommandText = "DELETE FROM Sites"
+            cmd.ExecuteNonQuery()
 
-        cmd.CommandText = "DELETE FROM UOM"
-        cmd.ExecuteNonQuery()
+            cmd.CommandText = "DELETE FROM UOM"
+            cmd.ExecuteNonQuery()
 
-        ' Update is bracketed because it is a reserved word in SQL.
-        cmd.CommandText = "DELETE FROM [Update]"
-        cmd.ExecuteNonQuery()
+            ' Update is bracketed because it is a reserved word in SQL.
+            cmd.CommandText = "DELETE FROM [Update]"
+            cmd.ExecuteNonQuery()
 
-        cmd.CommandText = "DELETE FROM UpdateLI"
-        cmd.ExecuteNonQuery()
-        ' DASite.Update runs after DELETE FROM Sites, so the site rows GetSites left pending are
-        ' written into the emptied table. Swapping the order would delete them again.
-        DASite.Update(DsQbData)
-        DbConn.Close()
+            cmd.CommandText = "DELETE FROM UpdateLI"
+            cmd.ExecuteNonQuery()
+            ' DASite.Update runs after DELETE FROM Sites, so the site rows GetSites left pending are
+            ' written into the emptied table. Swapping the order would delete them again.
+            DASite.Update(DsQbData)
+        Finally
+            DbConn.Close()
+        End Try
         DsQbData.AcceptChanges()
     End Sub
 
@@ -506,6 +509,7 @@ Partial Friend Class MainForm
                     Application.Exit()
                 End If
             End If
+            .Dispose()
         End With
     End Sub
 
@@ -666,7 +670,7 @@ Partial Friend Class MainForm
     End Sub
 
     Private Sub GridList_RowsRemoved(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewRowsRemovedEventArgs) Handles GridList.RowsRemoved
-        If e.RowCount > 0 Then
+        If GridList.RowCount > 0 Then
             Return
         End If
         SetMenuMode()
