@@ -21,7 +21,7 @@ Public Class QBSalesOrders
             Return "Sales Order"
         End Get
     End Property
-    ''' <summary>Starts with "S": the handheld file pattern relies on it (FrmTransfers.3).</summary>
+    ''' <summary>Starts with "S": the handheld file pattern of FrmTransfers and FrmRemote relies on it.</summary>
     Public Overrides ReadOnly Property TxnShort() As String
         Get
             Return "SO"

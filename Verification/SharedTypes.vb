@@ -1,5 +1,5 @@
 ''' <summary>
-''' Kind of a scan error (ScanErrors.Type). LIOver is 5: MainForm.11 looks the error up by that number.
+''' Kind of a scan error (ScanErrors.Type). LIOver is 5: MainForm looks the error up by that number.
 ''' </summary>
 Public Enum ScanErrorCode
     ScanNotFound = 0
@@ -39,7 +39,7 @@ End Enum
 
 ''' <summary>
 ''' The inventory site a handheld scan was taken at. HasSite is True when the scan names no site:
-''' then the scan is spread over every line of the item (FrmTransfers AddSiteLineScan), otherwise it
+''' then the scan is spread over every line of the item (TransferFiles AddSiteLineScan), otherwise it
 ''' goes to the line of that site.
 ''' </summary>
 Public Class SiteInfo

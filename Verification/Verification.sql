@@ -1,5 +1,5 @@
 -- The program's local database, empty, every table at its current shape (what UpdateDBTables in
--- MainForm.8 upgrades older databases to). Key names as Access gives them: PrimaryKey, or the
+-- MainForm upgrades older databases to). Key names as Access gives them: PrimaryKey, or the
 -- names UpdateDBTables uses. Jet's BYTE is written TINYINT, the name SQLite's driver reads as Byte.
 -- The build makes bin/Verification.mdb from this file when it is absent.
 

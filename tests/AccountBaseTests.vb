@@ -99,7 +99,7 @@ Public Class AccountBaseTests
         Base.SaveScanData("S1", qbd.TxnLine, qbd)
         Assert.Equal(ScanStatus.Filled, CType(t.Status, ScanStatus))
 
-        ' A deleted update message takes its quantity back (MainForm.12).
+        ' A deleted update message takes its quantity back (BtReportDelete_Click).
         Base.AddScanDataLine(qbd, "S1", "Bolt", -5, 1, "")
         Assert.Equal(ScanStatus.Open, CType(t.Status, ScanStatus))
         qbd = New QBData

@@ -34,7 +34,7 @@ Public Class QBAccountBaseTests
         Return file
     End Function
 
-    ''' <summary>The company connected at start-up (MainForm_Load), then orders fetched (MainForm.10).</summary>
+    ''' <summary>The company connected at start-up (MainForm_Load), then orders fetched (BtGetTxns_Click).</summary>
     Private Sub Load(ByVal file As String, ByVal fromRefN As String, ByVal toRefN As String)
         Assert.True(Base.Open(file, Guid.Empty))
         Base.Test(Qbd)
