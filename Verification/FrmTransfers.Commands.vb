@@ -57,7 +57,7 @@ Partial Friend Class FrmTransfers
 		End If
 	End Sub
 
-    Private Sub MuRename_Click(ByVal sender As Object, ByVal e As EventArgs) Handles BtName.Click
+    Private Sub BtName_Click(ByVal sender As Object, ByVal e As EventArgs) Handles BtName.Click
         Dim F As New frmNewName(DeviceID, DsDeviceData, False)
         If F.ShowDialog(Me) = Windows.Forms.DialogResult.OK Then
             Try
@@ -81,7 +81,7 @@ Partial Friend Class FrmTransfers
         F = Nothing
     End Sub
 
-    Private Sub MuInstall_Click(ByVal sender As Object, ByVal e As EventArgs) Handles BtInstall.Click
+    Private Sub BtInstall_Click(ByVal sender As Object, ByVal e As EventArgs) Handles BtInstall.Click
         Dim rows() As DeviceData.DeviceInstallsRow
         ActionTimer_Tick(sender, e)
         DisplayTimer.Enabled = False
@@ -127,7 +127,7 @@ Partial Friend Class FrmTransfers
 				cabArg = "/silent /delete 2"
 			End If
 
-			' The exception is not caught in MuInstall_Click, so a missing cab stops the remaining
+			' The exception is not caught in BtInstall_Click, so a missing cab stops the remaining
 			' installs and the reconnect.
 			If cabs.Length = 0 Then
 				MsgBox("Error: " & disp & " Install File Not Found")
@@ -187,12 +187,12 @@ Partial Friend Class FrmTransfers
         End If
     End Sub
 
-	Private Sub MuRefresh_Click(ByVal sender As Object, ByVal e As EventArgs) Handles BtRefresh.Click
+	Private Sub BtRefresh_Click(ByVal sender As Object, ByVal e As EventArgs) Handles BtRefresh.Click
 		If DisplayTimer.Enabled Then
 			DisplayTimer_Tick(sender, e)
 		End If
 	End Sub
-	Private Sub MuRun_Click(ByVal sender As Object, ByVal e As EventArgs) Handles BtRun.Click
+	Private Sub BtRun_Click(ByVal sender As Object, ByVal e As EventArgs) Handles BtRun.Click
 		objRapi.Shell(MobileName, MobileName)
 		TestIsLoaded()
 	End Sub
@@ -223,14 +223,14 @@ Partial Friend Class FrmTransfers
 	''' <summary>
 	''' Only toggles Checked. The CheckedChanged handler rebuilds the filter.
 	''' </summary>
-	Private Sub MuFilter_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles BtClosed.Click, BtFilled.Click, BtOpen.Click, BtOver.Click, BtShort.Click
+	Private Sub BtFilter_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles BtClosed.Click, BtFilled.Click, BtOpen.Click, BtOver.Click, BtShort.Click
         If Not sender Is Nothing Then
             With CType(sender, ToolStripButton)
                 .Checked = Not .Checked
             End With
         End If
 	End Sub
-	Private Sub MuFilter_CheckChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles BtClosed.CheckedChanged, BtFilled.CheckedChanged, BtOpen.CheckedChanged, BtOver.CheckedChanged, BtShort.CheckedChanged, DPShip.ValueChanged, ChShipDateFilter.CheckedChanged
+	Private Sub BtFilter_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles BtClosed.CheckedChanged, BtFilled.CheckedChanged, BtOpen.CheckedChanged, BtOver.CheckedChanged, BtShort.CheckedChanged, DPShip.ValueChanged, ChShipDateFilter.CheckedChanged
         ' Only the buttons swap icons. The date picker and checkbox fall through to the filter
         ' rebuild.
         If Not sender Is Nothing AndAlso (TypeOf sender Is ToolStripButton) Then

@@ -40,7 +40,7 @@ Partial Friend Class FrmTransfers
             ' PanSetHeight reads IsLoaded, so it must run after the field is assigned.
             PanSetHeight()
             If value Then
-                MuFilter_CheckChanged(Nothing, Nothing)
+                BtFilter_CheckedChanged(Nothing, Nothing)
                 DrawTxns()
                 DrawHHTxns()
                 DisplayTimer.Enabled = True

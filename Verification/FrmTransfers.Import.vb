@@ -274,7 +274,7 @@ Partial Friend Class FrmTransfers
 #Region "Control Events"
 
 
-    Private Sub LVTxnsOut_Resized(ByVal sender As Object, ByVal e As System.EventArgs) Handles LVTxns.Resize, LVTxnsOut.Resize
+    Private Sub LVTxns_Resize(ByVal sender As Object, ByVal e As System.EventArgs) Handles LVTxns.Resize, LVTxnsOut.Resize
         Dim lv As ListView
         Dim newsize As Integer
 

@@ -178,7 +178,7 @@ Partial Friend Class MainForm
         Me.BtDone = New System.Windows.Forms.Button
         Me.BtCancel = New System.Windows.Forms.Button
         Me.Label2 = New System.Windows.Forms.Label
-        Me.ChDetailShowOnlyCleared = New System.Windows.Forms.CheckBox
+        Me.ChDetailHideCleared = New System.Windows.Forms.CheckBox
         Me.PanAddRem = New System.Windows.Forms.Panel
         Me.RBDetailRemove = New System.Windows.Forms.RadioButton
         Me.RbDetailAdd = New System.Windows.Forms.RadioButton
@@ -198,7 +198,7 @@ Partial Friend Class MainForm
         Me.LblLIScanValue = New System.Windows.Forms.Label
         Me.TxtLIScan = New System.Windows.Forms.TextBox
         Me.Label3 = New System.Windows.Forms.Label
-        Me.ChLIShowOnlyCleared = New System.Windows.Forms.CheckBox
+        Me.ChLIHideCleared = New System.Windows.Forms.CheckBox
         Me.GridLineItem = New System.Windows.Forms.DataGridView
         Me.DGCLIValue = New System.Windows.Forms.DataGridViewTextBoxColumn
         Me.DGCLIQty = New System.Windows.Forms.DataGridViewTextBoxColumn
@@ -1586,7 +1586,7 @@ Partial Friend Class MainForm
         Me.TableLayoutPanel2.Controls.Add(Me.BtDone, 5, 0)
         Me.TableLayoutPanel2.Controls.Add(Me.BtCancel, 4, 0)
         Me.TableLayoutPanel2.Controls.Add(Me.Label2, 0, 3)
-        Me.TableLayoutPanel2.Controls.Add(Me.ChDetailShowOnlyCleared, 1, 3)
+        Me.TableLayoutPanel2.Controls.Add(Me.ChDetailHideCleared, 1, 3)
         Me.TableLayoutPanel2.Controls.Add(Me.PanAddRem, 0, 0)
         Me.TableLayoutPanel2.Controls.Add(Me.LblDetailSiteLbl, 0, 1)
         Me.TableLayoutPanel2.Controls.Add(Me.LblDetailSite, 1, 1)
@@ -1947,20 +1947,20 @@ Partial Friend Class MainForm
         Me.Label2.TextAlign = System.Drawing.ContentAlignment.MiddleLeft
         Me.ToolTip.SetToolTip(Me.Label2, "Check to Only Show Errors That Have Not Been Cleared")
         '
-        'ChDetailShowOnlyCleared
+        'ChDetailHideCleared
         '
-        Me.TableLayoutPanel2.SetColumnSpan(Me.ChDetailShowOnlyCleared, 5)
-        Me.ChDetailShowOnlyCleared.Dock = System.Windows.Forms.DockStyle.Fill
-        Me.HelpProvider.SetHelpNavigator(Me.ChDetailShowOnlyCleared, System.Windows.Forms.HelpNavigator.Topic)
-        Me.HelpProvider.SetHelpString(Me.ChDetailShowOnlyCleared, "Check to Only Show Errors That Have Not Been Cleared")
-        Me.ChDetailShowOnlyCleared.Location = New System.Drawing.Point(46, 115)
-        Me.ChDetailShowOnlyCleared.Margin = New System.Windows.Forms.Padding(0)
-        Me.ChDetailShowOnlyCleared.Name = "ChDetailShowOnlyCleared"
-        Me.HelpProvider.SetShowHelp(Me.ChDetailShowOnlyCleared, True)
-        Me.ChDetailShowOnlyCleared.Size = New System.Drawing.Size(575, 16)
-        Me.ChDetailShowOnlyCleared.TabIndex = 14
-        Me.ChDetailShowOnlyCleared.Text = "Only Show Errors That Have Not Been Cleared"
-        Me.ToolTip.SetToolTip(Me.ChDetailShowOnlyCleared, "Check to Only Show Errors That Have Not Been Cleared")
+        Me.TableLayoutPanel2.SetColumnSpan(Me.ChDetailHideCleared, 5)
+        Me.ChDetailHideCleared.Dock = System.Windows.Forms.DockStyle.Fill
+        Me.HelpProvider.SetHelpNavigator(Me.ChDetailHideCleared, System.Windows.Forms.HelpNavigator.Topic)
+        Me.HelpProvider.SetHelpString(Me.ChDetailHideCleared, "Check to Only Show Errors That Have Not Been Cleared")
+        Me.ChDetailHideCleared.Location = New System.Drawing.Point(46, 115)
+        Me.ChDetailHideCleared.Margin = New System.Windows.Forms.Padding(0)
+        Me.ChDetailHideCleared.Name = "ChDetailHideCleared"
+        Me.HelpProvider.SetShowHelp(Me.ChDetailHideCleared, True)
+        Me.ChDetailHideCleared.Size = New System.Drawing.Size(575, 16)
+        Me.ChDetailHideCleared.TabIndex = 14
+        Me.ChDetailHideCleared.Text = "Only Show Errors That Have Not Been Cleared"
+        Me.ToolTip.SetToolTip(Me.ChDetailHideCleared, "Check to Only Show Errors That Have Not Been Cleared")
         '
         'PanAddRem
         '
@@ -2055,7 +2055,7 @@ Partial Friend Class MainForm
         Me.TableLayoutPanel3.Controls.Add(Me.LblLIScanValue, 3, 2)
         Me.TableLayoutPanel3.Controls.Add(Me.TxtLIScan, 3, 3)
         Me.TableLayoutPanel3.Controls.Add(Me.Label3, 0, 6)
-        Me.TableLayoutPanel3.Controls.Add(Me.ChLIShowOnlyCleared, 1, 6)
+        Me.TableLayoutPanel3.Controls.Add(Me.ChLIHideCleared, 1, 6)
         Me.TableLayoutPanel3.Controls.Add(Me.GridLineItem, 0, 1)
         Me.TableLayoutPanel3.Controls.Add(Me.FlowLayoutPanel1, 3, 5)
         Me.TableLayoutPanel3.Controls.Add(Me.RowView, 3, 4)
@@ -2237,20 +2237,20 @@ Partial Friend Class MainForm
         Me.Label3.TextAlign = System.Drawing.ContentAlignment.MiddleLeft
         Me.ToolTip.SetToolTip(Me.Label3, "Check to Only Show Errors That Have Not Been Cleared")
         '
-        'ChLIShowOnlyCleared
+        'ChLIHideCleared
         '
-        Me.TableLayoutPanel3.SetColumnSpan(Me.ChLIShowOnlyCleared, 2)
-        Me.ChLIShowOnlyCleared.Dock = System.Windows.Forms.DockStyle.Fill
-        Me.HelpProvider.SetHelpNavigator(Me.ChLIShowOnlyCleared, System.Windows.Forms.HelpNavigator.Topic)
-        Me.HelpProvider.SetHelpString(Me.ChLIShowOnlyCleared, "Check to Only Show Errors That Have Not Been Cleared")
-        Me.ChLIShowOnlyCleared.Location = New System.Drawing.Point(46, 115)
-        Me.ChLIShowOnlyCleared.Margin = New System.Windows.Forms.Padding(0)
-        Me.ChLIShowOnlyCleared.Name = "ChLIShowOnlyCleared"
-        Me.HelpProvider.SetShowHelp(Me.ChLIShowOnlyCleared, True)
-        Me.ChLIShowOnlyCleared.Size = New System.Drawing.Size(335, 16)
-        Me.ChLIShowOnlyCleared.TabIndex = 26
-        Me.ChLIShowOnlyCleared.Text = "Only Show Errors That Have Not Been Cleared"
-        Me.ToolTip.SetToolTip(Me.ChLIShowOnlyCleared, "Check to Only Show Errors That Have Not Been Cleared")
+        Me.TableLayoutPanel3.SetColumnSpan(Me.ChLIHideCleared, 2)
+        Me.ChLIHideCleared.Dock = System.Windows.Forms.DockStyle.Fill
+        Me.HelpProvider.SetHelpNavigator(Me.ChLIHideCleared, System.Windows.Forms.HelpNavigator.Topic)
+        Me.HelpProvider.SetHelpString(Me.ChLIHideCleared, "Check to Only Show Errors That Have Not Been Cleared")
+        Me.ChLIHideCleared.Location = New System.Drawing.Point(46, 115)
+        Me.ChLIHideCleared.Margin = New System.Windows.Forms.Padding(0)
+        Me.ChLIHideCleared.Name = "ChLIHideCleared"
+        Me.HelpProvider.SetShowHelp(Me.ChLIHideCleared, True)
+        Me.ChLIHideCleared.Size = New System.Drawing.Size(335, 16)
+        Me.ChLIHideCleared.TabIndex = 26
+        Me.ChLIHideCleared.Text = "Only Show Errors That Have Not Been Cleared"
+        Me.ToolTip.SetToolTip(Me.ChLIHideCleared, "Check to Only Show Errors That Have Not Been Cleared")
         '
         'GridLineItem
         '

@@ -149,7 +149,7 @@ Partial Friend Class MainForm
 
     End Sub
 
-    Private Sub ChDetailShowOnlyCleared_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles ChDetailShowOnlyCleared.CheckedChanged
+    Private Sub ChDetailHideCleared_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles ChDetailHideCleared.CheckedChanged
         If sender.checked Then
             ' Value Is Null limits the list to item-level errors, those without a serial or lot
             ' value.
@@ -245,7 +245,7 @@ Partial Friend Class MainForm
             s.Append("'")
 
             ' When checked, only pending errors are listed.
-            If ChLIShowOnlyCleared.Checked Then
+            If ChLIHideCleared.Checked Then
                 s.Append(" AND Status = ")
                 s.Append(CStr(ScanErrorStatus.Pending))
             End If
@@ -269,7 +269,7 @@ Partial Friend Class MainForm
             RBLINone.Checked = True
         End If
     End Sub
-    Private Sub UpdateLIQty_VisibleChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles NUDLIQty.VisibleChanged
+    Private Sub NUDLIQty_VisibleChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles NUDLIQty.VisibleChanged
         Label4.Visible = DirectCast(sender, Control).Visible
     End Sub
     Private Sub TabPageLineItems_PageHide(ByVal sender As Object, ByVal e As System.EventArgs) Handles TabPageLineItems.PageHide
@@ -490,7 +490,7 @@ Partial Friend Class MainForm
             Case Else
         End Select
     End Sub
-    Private Sub ChLIShowOnlyCleared_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles ChLIShowOnlyCleared.CheckedChanged
+    Private Sub ChLIHideCleared_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles ChLIHideCleared.CheckedChanged
         SetLIErrorFilter()
         If TxtScanCode.Visible Then TxtScanCode.Focus()
     End Sub

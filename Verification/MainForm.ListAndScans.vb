@@ -256,7 +256,7 @@ Partial Class MainForm
         SetDetailFilter()
 
         Try
-            ChDetailShowOnlyCleared_CheckedChanged(ChDetailShowOnlyCleared, New EventArgs)
+            ChDetailHideCleared_CheckedChanged(ChDetailHideCleared, New EventArgs)
         Catch ex As Exception
         End Try
     End Sub

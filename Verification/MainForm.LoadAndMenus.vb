@@ -224,9 +224,8 @@ Partial Friend Class MainForm
         End If
     End Sub
 
-    Private Sub MainForm_Activated(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Shown
-        ' This handles Shown, and the static flag limits maximizing and logon to the first
-        ' showing.
+    Private Sub MainForm_Shown(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Shown
+        ' The static flag limits maximizing and logon to the first showing.
         Static first As Boolean = True
         If first Then
             first = False
@@ -301,8 +300,8 @@ Partial Friend Class MainForm
         My.Settings.ShowOver = ChShowOver.Checked
         My.Settings.ShowShort = ChShowShort.Checked
         My.Settings.ShowShipDate = ChShowShipDate.Checked
-        My.Settings.HideClearedErrors = ChDetailShowOnlyCleared.Checked
-        My.Settings.HideSLClearErrors = ChLIShowOnlyCleared.Checked
+        My.Settings.HideClearedErrors = ChDetailHideCleared.Checked
+        My.Settings.HideSLClearErrors = ChLIHideCleared.Checked
         My.Settings.RepShowCurrent = Me.ChReportShowCurrent.Checked
         My.Settings.RepSelectCurrent = Me.ChReportSelectCurrent.Checked
 

@@ -21,11 +21,11 @@ Partial Friend Class MainForm
     ''' </summary>
     Private WithEvents MuLogOff As System.Windows.Forms.ToolStripMenuItem
     Private WithEvents PanScanCode As System.Windows.Forms.Panel
-    Private WithEvents ChDetailShowOnlyCleared As System.Windows.Forms.CheckBox
+    Private WithEvents ChDetailHideCleared As System.Windows.Forms.CheckBox
     Private WithEvents LblLIItemName As System.Windows.Forms.Label
     Private WithEvents LblLIScanValue As System.Windows.Forms.Label
     Private WithEvents PanDetailQty As System.Windows.Forms.Panel
-    Private WithEvents ChLIShowOnlyCleared As System.Windows.Forms.CheckBox
+    Private WithEvents ChLIHideCleared As System.Windows.Forms.CheckBox
     Private WithEvents MuReportHeader As System.Windows.Forms.ToolStripMenuItem
     Private WithEvents MuPrint As System.Windows.Forms.ToolStripMenuItem
     Private WithEvents MuPrev As System.Windows.Forms.ToolStripMenuItem

@@ -111,8 +111,8 @@ Partial Friend Class MainForm
         ChShowOver.Checked = My.Settings.ShowOver
         ChShowShort.Checked = My.Settings.ShowShort
         loading = False
-        ChDetailShowOnlyCleared.Checked = My.Settings.HideClearedErrors
-        ChLIShowOnlyCleared.Checked = My.Settings.HideSLClearErrors
+        ChDetailHideCleared.Checked = My.Settings.HideClearedErrors
+        ChLIHideCleared.Checked = My.Settings.HideSLClearErrors
 
         ChReportShowCurrent.Checked = My.Settings.RepShowCurrent
         ' Both report boxes are set from the same RepShowCurrent setting.
