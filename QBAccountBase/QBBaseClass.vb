@@ -364,7 +364,7 @@ Public Class QBBaseClass
         Dim qbitem As QBData.ItemListRow
         Dim itms() As QBData.ItemListRow
         Dim uom As String
-        Dim CloseLoop As Boolean = False
+        Dim MorePages As Boolean = False
         Me.Text = "Getting Inventory Items"
 
         Dim QBMgr As IMsgSetRequest = Sess.CreateMsgSetRequest(QBD.QBFileInfo(0).Country, QBD.QBFileInfo(0).XmlMajor, QBD.QBFileInfo(0).XmlMinor)
@@ -404,7 +404,7 @@ Public Class QBBaseClass
                     MsgBox("Error Getting Inventory Items:" + vbCrLf + QBMsgSetRs.ResponseList.GetAt(0).StatusMessage, MsgBoxStyle.Critical, ProgramName)
                     Me.TopMost = True
                 End If
-                CloseLoop = False
+                MorePages = False
             Else
                 qbinvret = QBMsgSetRs.ResponseList.GetAt(0).Detail
                 For i As Integer = 0 To qbinvret.Count - 1
@@ -510,12 +510,12 @@ Public Class QBBaseClass
 
                     CCQ = Nothing
                     QBMsgSetRs = Sess.DoRequests(QBMgr)
-                    CloseLoop = True
+                    MorePages = True
                 Else
-                    CloseLoop = False
+                    MorePages = False
                 End If
             End If
-        Loop While CloseLoop = True
+        Loop While MorePages = True
 
         'Close out the iterator to avoid leaked iterators (CPU hog)
         If QBD.QBFileInfo(0).XmlMajor > 4 AndAlso QBMsgSetRs.ResponseList.GetAt(0).iteratorID.Length > 0 Then
@@ -542,7 +542,7 @@ Public Class QBBaseClass
         Dim qbitem As QBData.ItemListRow
         Dim itms() As QBData.ItemListRow
         Dim uom As String
-        Dim CloseLoop = False
+        Dim MorePages = False
         Me.Text = "Getting NonInventory Items"
 
         Dim QBMgr As IMsgSetRequest = Sess.CreateMsgSetRequest(QBD.QBFileInfo(0).Country, QBD.QBFileInfo(0).XmlMajor, QBD.QBFileInfo(0).XmlMinor)
@@ -572,7 +572,7 @@ Public Class QBBaseClass
                     MsgBox("Error Getting NonInventory Items:" + vbCrLf + QBMsgSetRs.ResponseList.GetAt(0).StatusMessage, MsgBoxStyle.Critical, ProgramName)
                     Me.TopMost = True
                 End If
-                CloseLoop = False
+                MorePages = False
             Else
                 qbinvret = QBMsgSetRs.ResponseList.GetAt(0).Detail
                 For i As Integer = 0 To qbinvret.Count - 1
@@ -659,12 +659,12 @@ Public Class QBBaseClass
 
                     CCQ = Nothing
                     QBMsgSetRs = Sess.DoRequests(QBMgr)
-                    CloseLoop = True
+                    MorePages = True
                 Else
-                    CloseLoop = False
+                    MorePages = False
                 End If
             End If
-        Loop While CloseLoop = True
+        Loop While MorePages = True
 
         'Close out the iterator to avoid leaked iterators (CPU hog)
         If QBD.QBFileInfo(0).XmlMajor > 4 AndAlso QBMsgSetRs.ResponseList.GetAt(0).iteratorID.Length > 0 Then
@@ -687,7 +687,7 @@ Public Class QBBaseClass
         Dim qbitem As QBData.ItemListRow
         Dim itms() As QBData.ItemListRow
         Dim uom As String
-        Dim CloseLoop = False
+        Dim MorePages = False
         Me.Text = "Getting Service Items"
 
         Dim QBMgr As IMsgSetRequest = Sess.CreateMsgSetRequest(QBD.QBFileInfo(0).Country, QBD.QBFileInfo(0).XmlMajor, QBD.QBFileInfo(0).XmlMinor)
@@ -716,7 +716,7 @@ Public Class QBBaseClass
                     MsgBox("Error Getting Service Items:" + vbCrLf + QBMsgSetRs.ResponseList.GetAt(0).StatusMessage, MsgBoxStyle.Critical, ProgramName)
                     Me.TopMost = True
                 End If
-                CloseLoop = False
+                MorePages = False
             Else
                 qbinvret = QBMsgSetRs.ResponseList.GetAt(0).Detail
                 For i As Integer = 0 To qbinvret.Count - 1
@@ -787,12 +787,12 @@ Public Class QBBaseClass
 
                     CCQ = Nothing
                     QBMsgSetRs = Sess.DoRequests(QBMgr)
-                    CloseLoop = True
+                    MorePages = True
                 Else
-                    CloseLoop = False
+                    MorePages = False
                 End If
             End If
-        Loop While CloseLoop = True
+        Loop While MorePages = True
 
         'Close out the iterator to avoid leaked iterators (CPU hog)
         If QBD.QBFileInfo(0).XmlMajor > 4 AndAlso QBMsgSetRs.ResponseList.GetAt(0).iteratorID.Length > 0 Then
@@ -816,7 +816,7 @@ Public Class QBBaseClass
         Dim lname As String
         Dim qbitem As QBData.ItemListRow
         Dim itms() As QBData.ItemListRow
-        Dim CloseLoop = False
+        Dim MorePages = False
         Me.Text = "Getting Other Charge Items"
 
         Dim QBMgr As IMsgSetRequest = Sess.CreateMsgSetRequest(QBD.QBFileInfo(0).Country, QBD.QBFileInfo(0).XmlMajor, QBD.QBFileInfo(0).XmlMinor)
@@ -845,7 +845,7 @@ Public Class QBBaseClass
                     MsgBox("Error Getting Other Charge Items:" + vbCrLf + QBMsgSetRs.ResponseList.GetAt(0).StatusMessage, MsgBoxStyle.Critical, ProgramName)
                     Me.TopMost = True
                 End If
-                CloseLoop = False
+                MorePages = False
             Else
                 qbinvret = QBMsgSetRs.ResponseList.GetAt(0).Detail
                 For i As Integer = 0 To qbinvret.Count - 1
@@ -911,12 +911,12 @@ Public Class QBBaseClass
 
                     CCQ = Nothing
                     QBMsgSetRs = Sess.DoRequests(QBMgr)
-                    CloseLoop = True
+                    MorePages = True
                 Else
-                    CloseLoop = False
+                    MorePages = False
                 End If
             End If
-        Loop While CloseLoop = True
+        Loop While MorePages = True
 
         'Close out the iterator to avoid leaked iterators (CPU hog)
         If QBD.QBFileInfo(0).XmlMajor > 4 AndAlso QBMsgSetRs.ResponseList.GetAt(0).iteratorID.Length > 0 Then
@@ -940,7 +940,7 @@ Public Class QBBaseClass
         Dim qbitem As QBData.ItemListRow
         Dim itms() As QBData.ItemListRow
         Dim uom As String
-        Dim CloseLoop As Boolean = False
+        Dim MorePages As Boolean = False
         Me.Text = "Getting Assembly Items"
 
         Dim QBMgr As IMsgSetRequest = Sess.CreateMsgSetRequest(QBD.QBFileInfo(0).Country, QBD.QBFileInfo(0).XmlMajor, QBD.QBFileInfo(0).XmlMinor)
@@ -969,7 +969,7 @@ Public Class QBBaseClass
                     MsgBox("Error Getting Assembly Items:" + vbCrLf + QBMsgSetRs.ResponseList.GetAt(0).StatusMessage, MsgBoxStyle.Critical, ProgramName)
                     Me.TopMost = True
                 End If
-                CloseLoop = False
+                MorePages = False
             Else
                 qbinvret = QBMsgSetRs.ResponseList.GetAt(0).Detail
                 For i As Integer = 0 To qbinvret.Count - 1
@@ -1040,12 +1040,12 @@ Public Class QBBaseClass
 
                     CCQ = Nothing
                     QBMsgSetRs = Sess.DoRequests(QBMgr)
-                    CloseLoop = True
+                    MorePages = True
                 Else
-                    CloseLoop = False
+                    MorePages = False
                 End If
             End If
-        Loop While CloseLoop = True
+        Loop While MorePages = True
 
         'Close out the iterator to avoid leaked iterators (CPU hog)
         If QBD.QBFileInfo(0).XmlMajor > 4 AndAlso QBMsgSetRs.ResponseList.GetAt(0).iteratorID.Length > 0 Then
@@ -1068,7 +1068,7 @@ Public Class QBBaseClass
         Dim lname As String
         Dim qbitem As QBData.ItemListRow
         Dim itms() As QBData.ItemListRow
-        Dim CloseLoop As Boolean = False
+        Dim MorePages As Boolean = False
         Me.Text = "Getting Fixed Asset Items"
 
         Dim QBMgr As IMsgSetRequest = Sess.CreateMsgSetRequest(QBD.QBFileInfo(0).Country, QBD.QBFileInfo(0).XmlMajor, QBD.QBFileInfo(0).XmlMinor)
@@ -1096,7 +1096,7 @@ Public Class QBBaseClass
                     MsgBox("Error Getting Fixed Asset Items:" + vbCrLf + QBMsgSetRs.ResponseList.GetAt(0).StatusMessage, MsgBoxStyle.Critical, ProgramName)
                     Me.TopMost = True
                 End If
-                CloseLoop = False
+                MorePages = False
             Else
                 qbinvret = QBMsgSetRs.ResponseList.GetAt(0).Detail
                 For i As Integer = 0 To qbinvret.Count - 1
@@ -1161,12 +1161,12 @@ Public Class QBBaseClass
 
                     CCQ = Nothing
                     QBMsgSetRs = Sess.DoRequests(QBMgr)
-                    CloseLoop = True
+                    MorePages = True
                 Else
-                    CloseLoop = False
+                    MorePages = False
                 End If
             End If
-        Loop While CloseLoop = True
+        Loop While MorePages = True
 
         'Close out the iterator to avoid leaked iterators (CPU hog)
         If QBD.QBFileInfo(0).XmlMajor > 4 AndAlso QBMsgSetRs.ResponseList.GetAt(0).iteratorID.Length > 0 Then
@@ -1190,7 +1190,7 @@ Public Class QBBaseClass
         Dim qbitem As QBData.ItemListRow
         Dim itms() As QBData.ItemListRow
         Dim uom As String
-        Dim CloseLoop As Boolean = False
+        Dim MorePages As Boolean = False
         Me.Text = "Getting Group Items"
 
         Dim QBMgr As IMsgSetRequest = Sess.CreateMsgSetRequest(QBD.QBFileInfo(0).Country, QBD.QBFileInfo(0).XmlMajor, QBD.QBFileInfo(0).XmlMinor)
@@ -1220,7 +1220,7 @@ Public Class QBBaseClass
                     MsgBox("Error Getting Group Items:" + vbCrLf + QBMsgSetRs.ResponseList.GetAt(0).StatusMessage, MsgBoxStyle.Critical, ProgramName)
                     Me.TopMost = True
                 End If
-                CloseLoop = False
+                MorePages = False
             Else
                 qbinvret = QBMsgSetRs.ResponseList.GetAt(0).Detail
                 For i As Integer = 0 To qbinvret.Count - 1
@@ -1294,12 +1294,12 @@ Public Class QBBaseClass
 
                     CCQ = Nothing
                     QBMsgSetRs = Sess.DoRequests(QBMgr)
-                    CloseLoop = True
+                    MorePages = True
                 Else
-                    CloseLoop = False
+                    MorePages = False
                 End If
             End If
-        Loop While CloseLoop = True
+        Loop While MorePages = True
 
         'Close out the iterator to avoid leaked iterators (CPU hog)
         If QBD.QBFileInfo(0).XmlMajor > 4 AndAlso QBMsgSetRs.ResponseList.GetAt(0).iteratorID.Length > 0 Then
@@ -1321,7 +1321,7 @@ Public Class QBBaseClass
         Dim lname As String
         Dim qbitem As QBData.DiscountItemsRow
         Dim itms() As QBData.DiscountItemsRow
-        Dim CloseLoop As Boolean = False
+        Dim MorePages As Boolean = False
         Me.Text = "Getting Discount Items"
 
         Dim QBMgr As IMsgSetRequest = Sess.CreateMsgSetRequest(QBD.QBFileInfo(0).Country, QBD.QBFileInfo(0).XmlMajor, QBD.QBFileInfo(0).XmlMinor)
@@ -1349,7 +1349,7 @@ Public Class QBBaseClass
                     MsgBox("Error Getting Discount Items:" + vbCrLf + QBMsgSetRs.ResponseList.GetAt(0).StatusMessage, MsgBoxStyle.Critical, ProgramName)
                     Me.TopMost = True
                 End If
-                CloseLoop = False
+                MorePages = False
             Else
                 qbinvret = QBMsgSetRs.ResponseList.GetAt(0).Detail
                 For i As Integer = 0 To qbinvret.Count - 1
@@ -1390,12 +1390,12 @@ Public Class QBBaseClass
                     End If
                     CCQ = Nothing
                     QBMsgSetRs = Sess.DoRequests(QBMgr)
-                    CloseLoop = True
+                    MorePages = True
                 Else
-                    CloseLoop = False
+                    MorePages = False
                 End If
             End If
-        Loop While CloseLoop = True
+        Loop While MorePages = True
 
         'Close out the iterator to avoid leaked iterators (CPU hog)
         If QBD.QBFileInfo(0).XmlMajor > 4 AndAlso QBMsgSetRs.ResponseList.GetAt(0).iteratorID.Length > 0 Then
@@ -1435,7 +1435,7 @@ Public Class QBBaseClass
                 Me.TopMost = True
             End If
         Else
-            Dim ItemRetList As IDataExtDefRetList = QBMsgSetRs.ResponseList.GetAt(0).Detail
+            Dim DefRetList As IDataExtDefRetList = QBMsgSetRs.ResponseList.GetAt(0).Detail
             Dim cnt As Integer = 0
             Dim q As Integer = 0
             Dim drows() As QBData.CustomFieldsRow
@@ -1445,7 +1445,6 @@ Public Class QBBaseClass
             ' because the cached item columns no longer hold the same field.
             If HasMFGRPART Then
                 'Add the mfgr part # field always
-                drows = QBD.CustomFields.Select("Index = " + cnt.ToString)
                 drows = QBD.CustomFields.Select("Index = " + cnt.ToString)
                 If drows.GetLength(0) > 0 Then
                     If drows(0).Name <> MPN_NAME Then
@@ -1460,26 +1459,26 @@ Public Class QBBaseClass
             End If
 
 
-            For i As Integer = 0 To ItemRetList.Count - 1
-                Dim RItem As IDataExtDefRet = ItemRetList.GetAt(i)
+            For i As Integer = 0 To DefRetList.Count - 1
+                Dim DefRet As IDataExtDefRet = DefRetList.GetAt(i)
                 ' Only definitions with OwnerID 0 get an index. This matches the OwnerID "0"
                 ' filter on the item queries, so the values returned there find their CustomFields
                 ' row by name.
-                If Not RItem.OwnerID Is Nothing AndAlso RItem.OwnerID.GetValue = 0 Then
+                If Not DefRet.OwnerID Is Nothing AndAlso DefRet.OwnerID.GetValue = 0 Then
                     'Add a custom field
                     drows = QBD.CustomFields.Select("Index = " + cnt.ToString)
                     If drows.GetLength(0) > 0 Then
-                        If drows(0).Name <> RItem.DataExtName.GetValue Then
-                            drows(0).Name = RItem.DataExtName.GetValue
+                        If drows(0).Name <> DefRet.DataExtName.GetValue Then
+                            drows(0).Name = DefRet.DataExtName.GetValue
                             ReloadItems = True
                         End If
                     Else
-                        QBD.CustomFields.AddCustomFieldsRow(CShort(cnt), RItem.DataExtName.GetValue)
+                        QBD.CustomFields.AddCustomFieldsRow(CShort(cnt), DefRet.DataExtName.GetValue)
                         ReloadItems = True
                     End If
                     cnt += 1
                 End If
-                RItem = Nothing
+                DefRet = Nothing
             Next
             'Clean up any remaining custom fields in the CF table that don't apply
             drows = QBD.CustomFields.Select("Index >= " + cnt.ToString)
@@ -1502,11 +1501,11 @@ Public Class QBBaseClass
     ''' </summary>
     Protected Function OpenQB(ByVal file As String, ByVal id As Guid, Optional ByVal mode As ENOpenMode = ENOpenMode.omDontCare, Optional ByVal QMode As Boolean = False) As Boolean
         Dim rval As Boolean
-        Dim RetId As Boolean = False
+        Dim Retry As Boolean = False
         Lock()
         System.Windows.Forms.Cursor.Current = Cursors.WaitCursor
         Do
-            RetId = False
+            Retry = False
             Me.Show()
             Me.Text = "Connecting To QuickBooks..."
             ' Any earlier connection or session is ended before a new session manager is created.
@@ -1547,48 +1546,48 @@ Public Class QBBaseClass
                             ' comparison alone can tag the open file.
                             If Not id.Equals(CompanyGuid("US")) Then
                                 Me.Hide()
-                                RetId = MsgBox("QuickBooks is currently open to a different file than selected." + vbCrLf + "Either open the " + _
+                                Retry = MsgBox("QuickBooks is currently open to a different file than selected." + vbCrLf + "Either open the " + _
                                                "correct file in QuickBooks or Select the Set New Company File option on the File menu. " + vbCrLf + vbCrLf + _
                                                "Would you like to try connecting again?", MsgBoxStyle.Critical + MsgBoxStyle.YesNo, "Unable to connect to QuickBooks") = MsgBoxResult.Yes
                                 bSessionBegun = True
                                 Me.Close()
-                                If Not RetId Then Return False
+                                If Not Retry Then Return False
                             End If
                         Catch ex2 As Exception
                             TopMost = True
                             Throw ex
                         End Try
                         ' This is reached both when the identifiers match and after a Yes above.
-                        ' The outer handler decides on the retry; with QMode set, RetId keeps the
+                        ' The outer handler decides on the retry; with QMode set, Retry keeps the
                         ' answer given above.
                         Throw ex
                     Else
-                        RetId = MsgBox("Unable to connect to new QuickBooks Company file." + vbCrLf + vbCrLf + _
+                        Retry = MsgBox("Unable to connect to new QuickBooks Company file." + vbCrLf + vbCrLf + _
                                         "Make sure that the desired Company file is open in QuickBooks," + vbCrLf + _
                                         "and if this is your first time connecting to the Company file," + vbCrLf + _
                                         "please make sure you are logged in to the Company file" + vbCrLf + _
                                         "as the Admin user, in Single User Mode." + vbCrLf + vbCrLf + _
                                         "Would you like to try connecting to QuickBooks again?", MsgBoxStyle.Critical + MsgBoxStyle.YesNo, _
                                         "Unable to connect to QuickBooks") = MsgBoxResult.Yes
-                        If Not RetId Then
+                        If Not Retry Then
                             Return False
                         End If
                     End If
                 End Try
                 Me.Hide()
-                ' RetId is False after a successful BeginSession, so True here means the user
+                ' Retry is False after a successful BeginSession, so True here means the user
                 ' asked to retry.
-                If Not RetId Then
+                If Not Retry Then
                     rval = True
                     Exit Do
                 End If
             Catch ex As Exception
-                ' QMode suppresses the prompts and the log entry. RetId then keeps its value from
+                ' QMode suppresses the prompts and the log entry. Retry then keeps its value from
                 ' this pass, which is False unless the mismatch prompt set it.
                 If Not QMode Then
                     Me.Hide()
                     If file = "" Then
-                        RetId = MsgBox("Unable to connect to new QuickBooks Company file." + vbCrLf + vbCrLf + _
+                        Retry = MsgBox("Unable to connect to new QuickBooks Company file." + vbCrLf + vbCrLf + _
                                    "Make sure that the desired Company file is open in QuickBooks," + vbCrLf + _
                                    "and if this is your first time connecting to the Company file," + vbCrLf + _
                                    "please make sure you are logged in to the Company file" + vbCrLf + _
@@ -1596,7 +1595,7 @@ Public Class QBBaseClass
                                    "Would you like to try connecting to QuickBooks again?", MsgBoxStyle.Critical + MsgBoxStyle.YesNo, _
                                    "Unable to connect to QuickBooks") = MsgBoxResult.Yes
                     Else
-                        RetId = MsgBox("Current QuickBooks file:" + vbCrLf + vbTab + _
+                        Retry = MsgBox("Current QuickBooks file:" + vbCrLf + vbTab + _
                                 file + vbCrLf + "must be set to auto-logon." + vbCrLf + vbCrLf + _
                                 "Would you like to try connecting to QuickBooks again?", MsgBoxStyle.Critical + MsgBoxStyle.YesNo, _
                                 "Unable to connect to QuickBooks") = MsgBoxResult.Yes
@@ -1605,12 +1604,12 @@ Public Class QBBaseClass
                     Globals.LogError(ex, False)
                 End If
                 Me.Close()
-                If Not RetId Then
+                If Not Retry Then
                     rval = False
                     Exit Do
                 End If
             End Try
-        Loop While RetId
+        Loop While Retry
         Return rval
     End Function
     Public Overrides Sub Close()
@@ -1637,13 +1636,12 @@ Public Class QBBaseClass
 
     Public Overrides Function Test(ByRef file As QBData.QBFileInfoRow) As Guid
         Dim rguid As Guid
-        Dim nullid As New Guid
-        Dim stringID As String = "0"
+        Dim MaxVersion As String = "0"
 
         Me.Show()
         Me.Text = "Testing QuickBooks"
         ' Without a begun session nothing is read and Guid.Empty is returned.
-        If bSessionBegun = False Then Return nullid
+        If bSessionBegun = False Then Return Guid.Empty
 
         With file
             ' Each entry is either a plain version such as "10.0" or a country prefix plus version
@@ -1658,11 +1656,11 @@ Public Class QBBaseClass
                 Else
                     .Country = "US"
                 End If
-                If CDbl(v) > CDbl(stringID) Then
-                    stringID = v
+                If CDbl(v) > CDbl(MaxVersion) Then
+                    MaxVersion = v
                 End If
             Next
-            Dim versionarray() As String = Split(stringID, ".")
+            Dim versionarray() As String = Split(MaxVersion, ".")
             .XmlMajor = CInt(versionarray(0))
             ' Requests are built from these numbers, so US files are capped at 11.0 and other
             ' countries at 3.0. For example, a US list topping out at "13.0" yields 11.0, and
@@ -1775,11 +1773,11 @@ Public Class QBBaseClass
             MsgBox("Could Not Get Preferences", MsgBoxStyle.Critical, ProgramName)
             Me.TopMost = True
         Else
-            Dim TxnRet As IPreferencesRet = QBMsgSetRs.ResponseList.GetAt(0).Detail
-            If TxnRet.MultiLocationInventoryPreferences IsNot Nothing AndAlso _
-                TxnRet.MultiLocationInventoryPreferences.IsMultiLocationInventoryEnabled IsNot Nothing Then
+            Dim PrefsRet As IPreferencesRet = QBMsgSetRs.ResponseList.GetAt(0).Detail
+            If PrefsRet.MultiLocationInventoryPreferences IsNot Nothing AndAlso _
+                PrefsRet.MultiLocationInventoryPreferences.IsMultiLocationInventoryEnabled IsNot Nothing Then
 
-                m_sites = TxnRet.MultiLocationInventoryPreferences.IsMultiLocationInventoryEnabled.GetValue
+                m_sites = PrefsRet.MultiLocationInventoryPreferences.IsMultiLocationInventoryEnabled.GetValue
             End If
         End If
     End Sub
@@ -1807,11 +1805,11 @@ Public Class QBBaseClass
             MsgBox("Could Not Get Preferences", MsgBoxStyle.Critical, ProgramName)
             Me.TopMost = True
         Else
-            Dim TxnRet As IPreferencesRet = QBMsgSetRs.ResponseList.GetAt(0).Detail
-            If TxnRet.ItemsAndInventoryPreferences IsNot Nothing AndAlso _
-                TxnRet.ItemsAndInventoryPreferences.IsTrackingSerialOrLotNumber IsNot Nothing Then
+            Dim PrefsRet As IPreferencesRet = QBMsgSetRs.ResponseList.GetAt(0).Detail
+            If PrefsRet.ItemsAndInventoryPreferences IsNot Nothing AndAlso _
+                PrefsRet.ItemsAndInventoryPreferences.IsTrackingSerialOrLotNumber IsNot Nothing Then
 
-                m_seriallotmode = TxnRet.ItemsAndInventoryPreferences.IsTrackingSerialOrLotNumber.GetValue
+                m_seriallotmode = PrefsRet.ItemsAndInventoryPreferences.IsTrackingSerialOrLotNumber.GetValue
             End If
         End If
     End Sub
@@ -1851,11 +1849,11 @@ Public Class QBBaseClass
             MsgBox("Could Not Get Preferences", MsgBoxStyle.Critical, ProgramName)
             Me.TopMost = True
         Else
-            Dim TxnRet As IPreferencesRet = QBMsgSetRs.ResponseList.GetAt(0).Detail
-            If TxnRet.MultiCurrencyPreferences IsNot Nothing AndAlso _
-                TxnRet.MultiCurrencyPreferences.IsMultiCurrencyOn IsNot Nothing Then
+            Dim PrefsRet As IPreferencesRet = QBMsgSetRs.ResponseList.GetAt(0).Detail
+            If PrefsRet.MultiCurrencyPreferences IsNot Nothing AndAlso _
+                PrefsRet.MultiCurrencyPreferences.IsMultiCurrencyOn IsNot Nothing Then
 
-                m_multicurrency = TxnRet.MultiCurrencyPreferences.IsMultiCurrencyOn.GetValue
+                m_multicurrency = PrefsRet.MultiCurrencyPreferences.IsMultiCurrencyOn.GetValue
             End If
         End If
     End Sub
@@ -1957,7 +1955,7 @@ Public Class QBBaseClass
     ''' postal code, so "Springfield", "IL" and "62701" give "Springfield, IL 62701".
     ''' </summary>
     Public Overrides Sub GetCompanyInfo(ByRef fileinfo As QBData.QBFileInfoRow, ByRef rd As ReportData)
-        Dim qbretlist As ICompanyRet
+        Dim CompanyRet As ICompanyRet
 
         Me.Show()
         Me.Text = "Getting Company Info"
@@ -1981,14 +1979,14 @@ Public Class QBBaseClass
             MsgBox("Could Not Get Company Info", MsgBoxStyle.Critical, "Company Info")
             Me.TopMost = True
         Else
-            qbretlist = QBMsgSetRs.ResponseList.GetAt(0).Detail
+            CompanyRet = QBMsgSetRs.ResponseList.GetAt(0).Detail
             With DirectCast(rd.ReportHeader.Rows(0), ReportData.ReportHeaderRow)
-                If qbretlist.CompanyName Is Nothing Then
+                If CompanyRet.CompanyName Is Nothing Then
                     .Company = ""
                 Else
-                    .Company = qbretlist.CompanyName.GetValue
+                    .Company = CompanyRet.CompanyName.GetValue
                 End If
-                If qbretlist.Address Is Nothing Then
+                If CompanyRet.Address Is Nothing Then
                     .AddrLabel = ""
                     .Addr1 = ""
                     .Addr2 = ""
@@ -1996,83 +1994,83 @@ Public Class QBBaseClass
                     .Addr4 = ""
                 Else
                     .AddrLabel = "Address:"
-                    If qbretlist.Address.Addr1 Is Nothing Then
+                    If CompanyRet.Address.Addr1 Is Nothing Then
                         .Addr1 = ""
                     Else
-                        .Addr1 = qbretlist.Address.Addr1.GetValue
+                        .Addr1 = CompanyRet.Address.Addr1.GetValue
                     End If
-                    If qbretlist.Address.Addr2 Is Nothing Then
+                    If CompanyRet.Address.Addr2 Is Nothing Then
                         .Addr2 = ""
                     Else
-                        .Addr2 = qbretlist.Address.Addr2.GetValue
+                        .Addr2 = CompanyRet.Address.Addr2.GetValue
                     End If
-                    If qbretlist.Address.Addr3 Is Nothing Then
+                    If CompanyRet.Address.Addr3 Is Nothing Then
                         .Addr3 = ""
                     Else
-                        .Addr3 = qbretlist.Address.Addr3.GetValue
+                        .Addr3 = CompanyRet.Address.Addr3.GetValue
                     End If
-                    If (qbretlist.Address.City Is Nothing) Then
+                    If (CompanyRet.Address.City Is Nothing) Then
                         .Addr4 = ""
                     Else
-                        .Addr4 = qbretlist.Address.City.GetValue
+                        .Addr4 = CompanyRet.Address.City.GetValue
                     End If
                     If fileinfo.Country = "US" Then
-                        If Not qbretlist.Address.State Is Nothing Then
+                        If Not CompanyRet.Address.State Is Nothing Then
                             If .Addr4 <> "" Then
                                 .Addr4 += ", "
                             End If
-                            .Addr4 += qbretlist.Address.State.GetValue
+                            .Addr4 += CompanyRet.Address.State.GetValue
                         End If
                     ElseIf fileinfo.Country = "CA" Then
-                        If CObj(qbretlist.Address).Province IsNot Nothing Then
+                        If CObj(CompanyRet.Address).Province IsNot Nothing Then
                             If .Addr4 <> "" Then
                                 .Addr4 += ", "
                             End If
-                            .Addr4 &= CObj(qbretlist.Address).Province.GetValue
+                            .Addr4 &= CObj(CompanyRet.Address).Province.GetValue
                         End If
                     ElseIf fileinfo.Country = "UK" Then
-                        If CObj(qbretlist.Address).County IsNot Nothing Then
+                        If CObj(CompanyRet.Address).County IsNot Nothing Then
                             If .Addr4 <> "" Then
                                 .Addr4 += ", "
                             End If
-                            .Addr4 &= CObj(qbretlist.Address).County.GetValue
+                            .Addr4 &= CObj(CompanyRet.Address).County.GetValue
                         End If
                     End If
-                    If qbretlist.Address.PostalCode Is Nothing Then
+                    If CompanyRet.Address.PostalCode Is Nothing Then
                     Else
                         If .Addr4 <> "" Then
                             .Addr4 += " "
                         End If
-                        .Addr4 += qbretlist.Address.PostalCode.GetValue
+                        .Addr4 += CompanyRet.Address.PostalCode.GetValue
                     End If
                 End If
-                If qbretlist.Phone Is Nothing Then
+                If CompanyRet.Phone Is Nothing Then
                     .Label1 = ""
                     .Field1 = ""
                 Else
                     .Label1 = "Phone:"
-                    .Field1 = qbretlist.Phone.GetValue
+                    .Field1 = CompanyRet.Phone.GetValue
                 End If
-                If qbretlist.Fax Is Nothing Then
+                If CompanyRet.Fax Is Nothing Then
                     .Label2 = ""
                     .Field2 = ""
                 Else
                     .Label2 = "Fax:"
-                    .Field2 = qbretlist.Fax.GetValue
+                    .Field2 = CompanyRet.Fax.GetValue
                 End If
-                If qbretlist.Email Is Nothing Then
+                If CompanyRet.Email Is Nothing Then
                     .Label3 = ""
                     .Field3 = ""
                 Else
                     .Label3 = "Email:"
-                    .Field3 = qbretlist.Email.GetValue
+                    .Field3 = CompanyRet.Email.GetValue
                 End If
-                If qbretlist.CompanyWebSite Is Nothing Then
+                If CompanyRet.CompanyWebSite Is Nothing Then
                     .Label4 = ""
                     .Field4 = ""
                 Else
                     .Label4 = "WebPage:"
-                    .Field4 = qbretlist.CompanyWebSite.GetValue
+                    .Field4 = CompanyRet.CompanyWebSite.GetValue
                 End If
                 .Label5 = ""
                 .Field5 = ""
@@ -2194,7 +2192,7 @@ Public Class QBBaseClass
     ''' "C:\Data\A.B.QBW" gives "A".
     ''' </summary>
     Public Overrides Function CompanyFileName(ByVal path As String) As String
-        Dim parts() As String = CType(path, String).Split("\"c)
+        Dim parts() As String = path.Split("\"c)
         Return parts(parts.Length - 1).Split("."c)(0)
     End Function
     ''' <summary>
@@ -2355,8 +2353,7 @@ Public Class QBBaseClass
         dva.ORListTxnWithMacro.OtherDataExtType.SetValue(ENOtherDataExtType.odetCompany)
         dva = Nothing
 
-        Dim QBMsgSetRs As IMsgSetResponse = Sess.DoRequests(QBMgr)
-        Return
+        Sess.DoRequests(QBMgr)
     End Sub
 
 
