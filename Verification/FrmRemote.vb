@@ -13,7 +13,7 @@ Friend Class FrmRemote
 
     Private qbd As QBData
     Private m_user As String
-    Private m_filter As String = "Status < 5"
+    Private m_filter As String = "Status < " & ScanStatus.CheckedOut
     Private Pattern As String
     Private ScnPat As String
     Private DsDeviceData As New DeviceData

@@ -249,32 +249,32 @@ Partial Friend Class FrmTransfers
 			' 4 AND Status <> 1 AND Status < 5".
 			If (Not BtOpen.Checked) Then
 				f.Append("Status <> ")
-				f.Append(0)
+				f.Append(ScanStatus.Open)
 				f.Append(" AND ")
 			End If
 			If Not BtShort.Checked Then
 				f.Append("Status <> ")
-				f.Append(3)
+				f.Append(ScanStatus.Short)
 				f.Append(" AND ")
 			End If
 			If Not BtFilled.Checked Then
 				f.Append("Status <> ")
-				f.Append(2)
+				f.Append(ScanStatus.Filled)
 				f.Append(" AND ")
 			End If
 			If (Not BtOver.Checked) Then
 				f.Append("Status <> ")
-				f.Append(4)
+				f.Append(ScanStatus.Over)
 				f.Append(" AND ")
 			End If
 			If (Not BtClosed.Checked) Then
 				f.Append("Status <> ")
-				f.Append(1)
+				f.Append(ScanStatus.Closed)
 				f.Append(" AND ")
 			End If
 			' Always closes the AND chain and hides every status of 5 or more.
 			f.Append("Status < ")
-			f.Append(5)
+			f.Append(ScanStatus.CheckedOut)
 			If TxnFilter <> "" Then
 				f.Append(" AND ")
 				f.Append(TxnFilter)

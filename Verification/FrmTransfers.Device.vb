@@ -396,7 +396,7 @@ Partial Friend Class FrmTransfers
     End Sub
 
     Private Sub DisplayDevice()
-        TxtAction.Text &= Chr(13) & Chr(10) & "Getting Device Info . "
+        TxtAction.Text &= vbCrLf & "Getting Device Info . "
         PBar.Maximum = objRapi.GetDeviceIDProgressLen()
         DeviceID = objRapi.GetDeviceID(True, True)
         PBar.Value = PBar.Maximum

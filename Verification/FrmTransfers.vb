@@ -203,7 +203,7 @@ Partial Friend Class FrmTransfers
         base.SetShowAllSites(qbd, False)
         DVTxns.Table = qbd.Transaction
         ' The view shows only transactions with Status below 5, ordered by Status and then RefN.
-        DVTxns.RowFilter = "Status < 5"
+        DVTxns.RowFilter = "Status < " & ScanStatus.CheckedOut
         DVTxns.Sort = "Status, RefN"
         ' Pattern is the first letter of TxnShort plus "*.txt", so "Order" gives "O*.txt". An
         ' empty TxnShort makes Substring throw here.

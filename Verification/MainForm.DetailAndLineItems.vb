@@ -395,9 +395,9 @@ Partial Friend Class MainForm
 
         Dim err As ScanErrorsRow = Nothing
         Try
-            ' Looks up the existing type 5 error for this item, so at most one is kept. Select
+            ' Looks up the existing LIOver error for this item, so at most one is kept. Select
             ' returns an empty array when none exists, and the exception leaves err as Nothing.
-            err = DsQbData.ScanErrors.Select("TxnID = '" & txn & "' AND ItemName = '" & ItemRow.Name.Replace("'", "''") & "' AND Type = " & 5)(0)
+            err = DsQbData.ScanErrors.Select("TxnID = '" & txn & "' AND ItemName = '" & ItemRow.Name.Replace("'", "''") & "' AND Type = " & ScanErrorCode.LIOver)(0)
         Catch ex As Exception
 
         End Try
@@ -593,7 +593,7 @@ Partial Friend Class MainForm
 
         Dim err As ScanErrorsRow = Nothing
         Try
-            err = DsQbData.ScanErrors.Select("TxnID = '" & txn & "' AND ItemName = '" & ItemRow.Name.Replace("'", "''") & "' AND Type = " & 5)(0)
+            err = DsQbData.ScanErrors.Select("TxnID = '" & txn & "' AND ItemName = '" & ItemRow.Name.Replace("'", "''") & "' AND Type = " & ScanErrorCode.LIOver)(0)
         Catch ex As Exception
 
         End Try

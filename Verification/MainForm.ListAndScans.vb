@@ -438,8 +438,8 @@ Partial Class MainForm
         End If
 
         Dim TScanQty As Double = row.ScanQty
-        ' PrevQty counts toward the limit unless m_UpdateType is 3.
-        If m_UpdateType <> 3 Then TScanQty += row.PrevQty
+        ' PrevQty counts toward the limit unless m_UpdateType is Abs.
+        If m_UpdateType <> UpdateType.Abs Then TScanQty += row.PrevQty
 
         If RBDetailRemove.Checked Then NQty = -NQty
 
@@ -489,7 +489,7 @@ Partial Class MainForm
             Globals.PCBeep()
             Globals.PCBeep()
         End If
-        DsQbData.ScanErrors.AddScanErrorsRow(txn, item, CByte(0), desc, CByte(type), value)
+        DsQbData.ScanErrors.AddScanErrorsRow(txn, item, CByte(ScanErrorStatus.Pending), desc, CByte(type), value)
         ' Changes that are not yet saved lock scanning, and every logged error adds such a change.
         ScanLock = DsQbData.HasChanges
     End Sub
@@ -519,7 +519,7 @@ Partial Class MainForm
 
         If Beeps Then Beep()
 
-        If row.Status = 4 Then
+        If row.Status = ScanStatus.Over Then
             If ErrorOverRow Is Nothing Then AddErrorMessage(row.Name, "Line Is Over", ScanErrorCode.Over)
         ElseIf ErrorOverRow IsNot Nothing Then
             ErrorOverRow.Delete()

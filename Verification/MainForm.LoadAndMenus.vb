@@ -418,7 +418,7 @@ Partial Friend Class MainForm
         With New FrmProperties
             Dim ShowOptions As Boolean = True
 
-            Tabs.SelectedIndex = 0
+            Tabs.SelectedIndex = TabOrd.List
             If m_Permitions IsNot Nothing Then
                 ShowOptions = False
                 ' Each tab's enabled flag comes from the permission at the same index. Tabs past
@@ -573,7 +573,7 @@ Partial Friend Class MainForm
 #Region " Transfers Menu "
 
     Private Sub MuTransfers_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles MuTransfers.Click
-        Tabs.SelectedIndex = 0
+        Tabs.SelectedIndex = TabOrd.List
         Dim f As FrmTransfers
         f = New FrmTransfers(DsQbData, ChShowOpen.Checked, ChShowShort.Checked, _
                              ChShowOver.Checked, ChShowFilled.Checked, ChShowClosed.Checked, _
@@ -628,7 +628,7 @@ Partial Friend Class MainForm
 #Region " File System Watcher "
 
     Private Sub MuRemoteScanTerminal_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles MuRemoteScanTerminal.Click
-        Tabs.SelectedIndex = 0
+        Tabs.SelectedIndex = TabOrd.List
         Dim f As FrmRemote
         f = New FrmRemote(DsQbData, ChShowOpen.Checked, ChShowShort.Checked, _
                           ChShowOver.Checked, ChShowFilled.Checked, ChShowClosed.Checked, _

@@ -1,5 +1,5 @@
 ''' <summary>
-''' Kind of a scan error (ScanErrors.Type). LIOver is 5: MainForm looks the error up by that number.
+''' Kind of a scan error (ScanErrors.Type).
 ''' </summary>
 Public Enum ScanErrorCode
     ScanNotFound = 0

@@ -120,14 +120,14 @@ Friend Module TransferFiles
 
 			' Status 5 is excluded by the "Status < 5" term of the list filter, so checked-out
 			' orders drop out of LVTxns.
-			row.Status = 5
+			row.Status = ScanStatus.CheckedOut
 			qbd.AcceptChanges()
 		End If
 
 		Dim rowl As QBData.TxnLineRow
 		' Unlike SendTxn, this does not require RemQty > 0. Lines with nothing remaining are
 		' stored here even though they were not sent.
-		For Each row2 As DataRow In qbd.TxnLine.Select("TxnID = '" & TxnID & "' And IsClosed = 0 And Status <> 6")
+		For Each row2 As DataRow In qbd.TxnLine.Select("TxnID = '" & TxnID & "' And IsClosed = 0 And Status <> " & ScanStatus.NonScanable)
 			rowl = row2
 			If Not rowl.IsNameNull Then
 				Dim desc As String
@@ -162,7 +162,7 @@ Friend Module TransferFiles
 		If Not row Is Nothing Then
 			' Status 0 is the code the Open filter button shows. Checking in undoes the 5 set in
 			' CheckOutTxn, which the row filter always hides.
-			row.Status = 0
+			row.Status = ScanStatus.Open
 			base.SetTxnStatus(row, qbd)
 			qbd.AcceptChanges()
 		End If
@@ -206,7 +206,7 @@ Friend Module TransferFiles
 			build.Append(vbNewLine)
 			Dim rowl As QBData.TxnLineRow
 
-			For Each row2 As DataRow In qbd.TxnLine.Select("TxnID = '" & lvi.SubItems(0).Text & "' And IsClosed = 0 And RemQty > 0 And Status <> " & 6)
+			For Each row2 As DataRow In qbd.TxnLine.Select("TxnID = '" & lvi.SubItems(0).Text & "' And IsClosed = 0 And RemQty > 0 And Status <> " & ScanStatus.NonScanable)
 				rowl = row2
 				' Cleared before the site check, so an order whose lines are all site-filtered
 				' still counts as not empty.
