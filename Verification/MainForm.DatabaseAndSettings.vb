@@ -449,8 +449,8 @@ Partial Class MainForm
 
 
     Try
-      RegKey = CType(Microsoft.Win32.Registry.LocalMachine, Microsoft.Win32.RegistryKey)
-      RegKey = CType(RegKey.OpenSubKey("SOFTWARE\Microsoft\Windows CE Services", False), Microsoft.Win32.RegistryKey)
+      RegKey = Microsoft.Win32.Registry.LocalMachine
+      RegKey = RegKey.OpenSubKey("SOFTWARE\Microsoft\Windows CE Services", False)
       Return IO.File.Exists(RegKey.GetValue("InstalledDir") & "\wcescomm.exe")
     Catch ex As Exception
       Return False
@@ -472,8 +472,8 @@ Partial Class MainForm
 
     Try
       'HKEY_LOCAL_MACHINE\SOFTWARE\Microsoft\Windows CE Services\InstalledDir
-      RegKey = CType(Microsoft.Win32.Registry.LocalMachine, Microsoft.Win32.RegistryKey)
-      RegKey = CType(RegKey.OpenSubKey("SOFTWARE\Microsoft\Windows CE Services", False), Microsoft.Win32.RegistryKey)
+      RegKey = Microsoft.Win32.Registry.LocalMachine
+      RegKey = RegKey.OpenSubKey("SOFTWARE\Microsoft\Windows CE Services", False)
       Return IO.File.Exists(RegKey.GetValue("InstalledDir") & "\wmdc.exe")
     Catch ex As Exception
       Return False

@@ -98,15 +98,11 @@ Partial Friend Class MainForm
     End Sub
     Private Sub ComScannerDetail_DataReceived(ByVal sender As Object, ByVal e As System.IO.Ports.SerialDataReceivedEventArgs) Handles ComScannerDetail.DataReceived
         If e.EventType = SerialData.Chars Then
-            Dim s As String
-            Dim port As SerialPort = DirectCast(sender, SerialPort)
-            s = port.ReadExisting
+            Dim s As String = DirectCast(sender, SerialPort).ReadExisting
             ' DataReceived runs on a serial port worker thread. Invoke moves the work to the UI
             ' thread so that portout and the controls are touched only there.
             If Me.InvokeRequired Then
-                Dim d As New CIdel(AddressOf ComScannerDetailIn)
-                Dim args() As Object = New Object() {s}
-                Me.Invoke(d, args)
+                Me.Invoke(New CIdel(AddressOf ComScannerDetailIn), New Object() {s})
             Else
                 Call ComScannerDetailIn(s)
             End If
@@ -552,7 +548,7 @@ Partial Friend Class MainForm
         End If
     End Sub
     Private Sub BtLIDelete_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BtLIDelete.Click
-        Dim row As DataRow = DirectCast(CType(GridLineItem.CurrentRow.DataBoundItem, DataRowView).Row, DataRow)
+        Dim row As DataRow = CType(GridLineItem.CurrentRow.DataBoundItem, DataRowView).Row
         Dim val As String = CStr(row.Item("Value"))
         Dim qty As Double
         ' For a row already saved, only the change since loading is reversed. Example: original 4,

@@ -527,7 +527,7 @@ Partial Class MainForm
     End Sub
 
     Private Sub AddSiteLineScan(ByVal row As QBData.TxnLineTotalRow, ByVal qty As Double)
-        qty *= CDbl(row.Conversion)
+        qty *= row.Conversion
 
         If String.IsNullOrEmpty([base].InvSite()) Then
             Dim rows() As QBData.TxnLineRow = DsQbData.TxnLine.FindRows(row.TxnID(), row.Name())
@@ -540,7 +540,7 @@ Partial Class MainForm
                 ' first line that can hold all that is left. Example with Conversion 1, remaining
                 ' 3 and 5, a scan of 4: the first line gets 3, then the last line gets 1.
                 For i = 0 To rows.Length - 2
-                    rqty = (rows(i).RemQty() - rows(i).ScanQty()) * CDbl(rows(i).Conversion())
+                    rqty = (rows(i).RemQty() - rows(i).ScanQty()) * rows(i).Conversion()
                     If rqty = 0 Then Continue For
                     If rows(i).LineQty() >= 0 AndAlso rqty >= qty Then Exit For
                     ' Negative lines count toward zero, so the fit test is reversed: a line stops

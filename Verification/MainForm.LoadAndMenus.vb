@@ -611,12 +611,10 @@ Partial Friend Class MainForm
         If Me.IsMdiChild Then
             Base.SendFrameMsg("lookup")
         Else
-            Dim lut As String, lua As String
-            lut = Globals.LookUpLink
-            lua = "-q"
+            Dim lut As String = Globals.LookUpLink
             If System.IO.File.Exists(lut) AndAlso lut.ToLower.EndsWith(".exe") Then
                 Try
-                    m_searchp = Process.Start(lut, lua)
+                    m_searchp = Process.Start(lut, "-q")
                 Catch ex As Exception
 
                 End Try

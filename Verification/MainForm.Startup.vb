@@ -169,8 +169,8 @@ Partial Friend Class MainForm
             DACustomFields.Fill(DsQbData)
             DAItemList.Fill(DsQbData)
             DAUpdates.Fill(DsQbData)
-            Dim s As Integer = DAUpdateLI.Fill(DsQbData)
-            s = DALIDetail.Fill(DsQbData)
+            DAUpdateLI.Fill(DsQbData)
+            DALIDetail.Fill(DsQbData)
 
             DAUom.Fill(DsQbData)
             DASite.Fill(DsQbData)
@@ -193,7 +193,7 @@ Partial Friend Class MainForm
         base.SetUpPrintMenus(MuPrint, AddressOf MuPrint_Click)
         base.SetUpPrintMenus(MuPrev, AddressOf MuPrev_Click)
         ' Transfers shows when either RAPI or Windows Mobile Device Center is found.
-        MuTransfers.Visible = If(IsRapiInstalled(), True, If(IsWindowsMobileDeviceCenterInstalled(), True, False))
+        MuTransfers.Visible = IsRapiInstalled() OrElse IsWindowsMobileDeviceCenterInstalled()
     End Sub
 
 

@@ -3,8 +3,7 @@ Imports System.IO
 ''' <summary>
 ''' The file exchange with a scanner, shared by the handheld transfers (FrmTransfers) and the
 ''' remote scan terminals (FrmRemote): the transaction file sent out, the checked-out records kept
-''' while it is out, and the reading of the scan file that comes back. Moved here from
-''' FrmTransfers; base is Globals.base.
+''' while it is out, and the reading of the scan file that comes back. base is Globals.base.
 ''' </summary>
 Friend Module TransferFiles
 
@@ -169,8 +168,7 @@ Friend Module TransferFiles
 		rowco.Delete()
 		base.CheckInTxn(TxnID)
 		Dim row2 As DeviceData.CheckedOutLinesRow
-		Dim rows As DataRow() = DsDeviceData.CheckedOutLines.Select("TxnID = '" & TxnID & "'")
-		For Each row2 In rows
+		For Each row2 In DsDeviceData.CheckedOutLines.Select("TxnID = '" & TxnID & "'")
 			row2.Delete()
 		Next
 	End Sub
@@ -416,9 +414,7 @@ Friend Module TransferFiles
 
         ' LF is dropped and the text is split on CR, so both CRLF and CR line ends work. A file
         ' with only LF line ends becomes a single header line and records nothing.
-        Dim Txt As String = tr.ReadToEnd.Replace(Chr(10), "")
-
-        Line = Txt.Split(Chr(13))
+        Line = tr.ReadToEnd.Replace(Chr(10), "").Split(Chr(13))
 
         itemname = String.Empty
         SI = New SiteInfo
@@ -433,11 +429,9 @@ Friend Module TransferFiles
         ' Start at 1, since we are skipping 'header'
         For lineNo As Integer = 1 To Line.Length - 1
             ' Trailing blank lines give an empty first field and match no case.
-            Dim t As String = Line(lineNo)
-
             ' Fields are tab separated. A DT line has the item in field 1, the qty in 6, the
             ' serial and lot flags in 7 and 8, the site in 10 and the unit conversion in 11.
-            Dim values() As String = t.Split(Chr(9))
+            Dim values() As String = Line(lineNo).Split(Chr(9))
             ' header contains 'Type,origphysical,newphysical,username
 
             Select Case values(0).ToUpper
