@@ -1,16 +1,8 @@
 Partial Friend Class FrmTransfers
     Inherits System.Windows.Forms.Form
 
-    ''' <summary>
-    ''' Fields declared WithEvents can be bound to handlers through Handles clauses. Removing
-    ''' WithEvents or renaming a field breaks those bindings at compile time.
-    ''' </summary>
     Private WithEvents BtClose As System.Windows.Forms.Button
     Private WithEvents Connect As System.Windows.Forms.Button
-    ''' <summary>
-    ''' OLE DB commands use positional "?" placeholders, so each command's parameters must be added
-    ''' in the same order the placeholders appear in its SQL text.
-    ''' </summary>
     Private WithEvents DACheckedOut As System.Data.OleDb.OleDbDataAdapter
     Private WithEvents DVHH As System.Data.DataView
     Private WithEvents DACheckedOutLines As System.Data.OleDb.OleDbDataAdapter
@@ -23,10 +15,6 @@ Partial Friend Class FrmTransfers
     Private WithEvents OleDbInsertCommand4 As System.Data.OleDb.OleDbCommand
     Private WithEvents OleDbSelectCommand4 As System.Data.OleDb.OleDbCommand
     Private WithEvents OleDbUpdateCommand4 As System.Data.OleDb.OleDbCommand
-    ''' <summary>
-    ''' Both are Windows Forms timers, so Tick runs on the UI thread. Handlers can touch controls
-    ''' directly, but a slow Tick handler freezes the form.
-    ''' </summary>
     Private WithEvents DisplayTimer As System.Windows.Forms.Timer
     Private WithEvents ActionTimer As System.Windows.Forms.Timer
 

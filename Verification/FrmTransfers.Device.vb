@@ -292,8 +292,7 @@ Partial Friend Class FrmTransfers
 
     Private Sub objRapi_File_Step(ByVal at As Integer) Handles objRapi.File_Step
         If Me.InvokeRequired Then
-            ' Rapi events may be raised off the UI thread. Invoke runs the handler on the form's
-            ' thread and waits for it to finish.
+            ' Rapi events may be raised off the UI thread.
             Me.Invoke(New FileStep(AddressOf sync_File_Step), at)
         Else
             sync_File_Step(at)
@@ -617,7 +616,6 @@ Partial Friend Class FrmTransfers
             ' Reset every row first. Any row still "Unknown" at the end was found neither in
             ' Imports nor in LStat.txt.
             LVTxnsOut.Items(i).SubItems(2).Text = "Unknown"
-            ' Sleep(0) gives the rest of the time slice to other ready threads.
             Threading.Thread.Sleep(0)
         Next
         For Each line In objRapi.GetFiles(MobilePath & "\Imports", Pattern)

@@ -196,8 +196,8 @@ Partial Friend Class FrmTransfers
                 End If
                 'if we updated a report on the handheld update the database
                 If qbd.Update.GetChanges IsNot Nothing Then
-                    ' Must run before DAUpdateLI.Update, so this handler has rewritten the child IDs
-                    ' first.
+                    ' Must run before DAUpdateLI.Update, so DAUpdates_RowUpdated has rewritten the child
+                    ' IDs first.
                     DAUpdates.Update(qbd.Update)
                     'clear up the ids
                     qbd.UpdateLI.ClearUp()

@@ -139,8 +139,6 @@ Partial Friend Class FrmTransfers
         ChShipDateFilter.Checked = showshipdate
         DPShip.Value = shipdate
 
-        ' objRapi is created before Action runs, so it already exists when Action executes. Action
-        ' is invoked through the form's thread when the caller is on another thread.
         objRapi = New IxrorelRapiLib.Rapi
         If Me.InvokeRequired Then
             Invoke(New adel(AddressOf Action))
@@ -230,8 +228,7 @@ Partial Friend Class FrmTransfers
 
         End If
 
-        ' This runs after ChShipDateFilter was set from the showshipdate argument, so the saved
-        ' setting is applied last.
+        ' The saved setting decides whether the ship date filter shows.
         ShipDateOn = My.Settings.ShowFilterShipDate
 
         base.SetupHelp(HelpProvider, Me)

@@ -7,18 +7,9 @@ Imports CrystalDecisions.CrystalReports.Engine
 Partial Friend Class MainForm
     Inherits System.Windows.Forms.Form
 
-        ''' <summary>
-        ''' Because this field is declared WithEvents, any Handles clause on base follows whichever
-        ''' AccountBaseClass instance is currently assigned. Assigning Nothing unhooks those
-        ''' handlers, and assigning a new instance rehooks them without AddHandler.
-        ''' </summary>
         Private WithEvents base As AccountBaseClass
     Private WithEvents ChReportShowCurrent As System.Windows.Forms.CheckBox
     Private WithEvents Label9 As System.Windows.Forms.Label
-    ''' <summary>
-    ''' The data adapters and commands are WithEvents fields too, so the same rule holds: replacing
-    ''' the instance moves any Handles-bound events to the new object.
-    ''' </summary>
     Private WithEvents DAUpdateLI As System.Data.OleDb.OleDbDataAdapter
     Private WithEvents OleDbCommand1 As System.Data.OleDb.OleDbCommand
     Private WithEvents OleDbCommand2 As System.Data.OleDb.OleDbCommand

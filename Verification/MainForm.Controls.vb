@@ -10,11 +10,6 @@ Partial Class MainForm
 
 #Region " Locally Declared Variables - Primarily Controls "
 
-    ''' <summary>
-    ''' WithEvents means assigning a new QBData here detaches Handles-clause handlers from the old
-    ''' instance and attaches them to the new one. Dropping WithEvents from any field here makes
-    ''' Handles clauses naming it fail to compile.
-    ''' </summary>
     Private WithEvents DsQbData As QBData
     Private WithEvents DVList As DataView
 
@@ -30,10 +25,6 @@ Partial Class MainForm
     Private WithEvents DVScanChanges As DataView
     Private WithEvents DVScanErrors As DataView
 
-    ''' <summary>
-    ''' A Windows Forms timer raises Tick on the UI thread, so its handlers can update these
-    ''' controls without marshalling.
-    ''' </summary>
     Private WithEvents DetailScanTimer As System.Windows.Forms.Timer
 
     Private WithEvents DVLineItem As DataView

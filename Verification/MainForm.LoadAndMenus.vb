@@ -99,7 +99,6 @@ Partial Friend Class MainForm
     End Sub
 
     Private Sub LblFromDate_TextChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles LblFromDate.TextChanged
-        ' Refresh repaints at once instead of waiting for the next paint message.
         LblFromDateLab.Visible = (Me.LblFromDate.Text <> "")
         LblFromDateLab.Refresh()
         LblFromDate.Refresh()
@@ -193,7 +192,6 @@ Partial Friend Class MainForm
     Private Sub LogOn()
         If Base.HasUsers AndAlso My.Settings.LoginOn Then
             If User = "" Then
-                ' DoEvents lets pending messages run before the modal login dialog opens.
                 Application.DoEvents()
                 Me.MuLogOff_Click(Me, New System.EventArgs)
                 Try
@@ -305,7 +303,7 @@ Partial Friend Class MainForm
         My.Settings.RepShowCurrent = Me.ChReportShowCurrent.Checked
         My.Settings.RepSelectCurrent = Me.ChReportSelectCurrent.Checked
 
-        ' A lookup process started from the help menu is killed if it is still running, before
+        ' A lookup process started from the View menu is killed if it is still running, before
         ' settings are saved.
         If Me.m_searchp IsNot Nothing AndAlso m_searchp.HasExited = False Then
             m_searchp.Kill()

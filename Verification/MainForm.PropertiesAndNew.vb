@@ -30,7 +30,6 @@ Partial Friend Class MainForm
                         ' Clears any partial input left from an earlier session before the port
                         ' starts receiving again.
                         portout = ""
-                        ' IIf returns Object, so the result must be cast back to Handshake.
                         ComPort.Handshake = CType(IIf(My.Settings.Flow, Handshake.XOnXOff, Handshake.None), Handshake)
                         ComPort.PortName = My.Settings.Port
                         ComPort.BaudRate = My.Settings.Baud

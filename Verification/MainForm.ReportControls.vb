@@ -14,11 +14,6 @@ Imports System.Threading.Thread
 Partial Friend Class MainForm
     Inherits System.Windows.Forms.Form
 
-    ''' <summary>
-    ''' Handles clauses in this form bind to these WithEvents fields by name. Assigning a new
-    ''' object to a field detaches the handlers from the old one and attaches them to the new
-    ''' one, so renaming or reassigning a field changes which handlers run.
-    ''' </summary>
     Private WithEvents MuLogOff As System.Windows.Forms.ToolStripMenuItem
     Private WithEvents PanScanCode As System.Windows.Forms.Panel
     Private WithEvents ChDetailHideCleared As System.Windows.Forms.CheckBox
@@ -48,10 +43,6 @@ Partial Friend Class MainForm
     Private WithEvents OleDbSelectCommand3 As System.Data.OleDb.OleDbCommand
     Private WithEvents OleDbUpdateCommand3 As System.Data.OleDb.OleDbCommand
     Private WithEvents OleDbDeleteCommand3 As System.Data.OleDb.OleDbCommand
-    ''' <summary>
-    ''' FileSystemWatcher raises its events on a worker thread unless SynchronizingObject is
-    ''' set. If it is not set, handlers that touch controls must marshal to the UI thread.
-    ''' </summary>
     Private WithEvents FSWRemote As System.IO.FileSystemWatcher
     Private WithEvents MuRemoteScanTerminal As System.Windows.Forms.ToolStripMenuItem
 End Class

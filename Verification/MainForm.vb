@@ -15,26 +15,14 @@ Imports System.IO.Ports
 Partial Friend Class MainForm
     Inherits System.Windows.Forms.Form
 
-    ''' <summary>
-    ''' Fields are not explicitly initialised, so the String fields start as Nothing, the Boolean
-    ''' fields start as False and the Short fields start as 0 until something assigns them.
-    ''' </summary>
     Private m_Title As String
     Private m_File As String
     Private m_User As String
     Private txn As String
     Private m_ShowNS As Boolean
     Private m_ShowColors As Boolean
-    ''' <summary>
-    ''' Short holds -32768 to 32767, and with Option Strict On an Integer must be converted
-    ''' explicitly before it is stored here.
-    ''' </summary>
     Private m_Filter As Short
     Private m_Beeps As Boolean
-    ''' <summary>
-    ''' Array fields start as Nothing until they are dimensioned or assigned. Reading an element
-    ''' before that throws NullReferenceException rather than returning False.
-    ''' </summary>
     Private m_Permitions() As Boolean
     Private m_ScanLock As Boolean
     Private loading As Boolean
@@ -43,10 +31,6 @@ Partial Friend Class MainForm
     Private m_SendAck As Boolean
 
     Private m_QtyBarcode As Boolean
-    ''' <summary>
-    ''' The Short fields m_UpdateType and m_ShipDateSrc have the same range and conversion rule as
-    ''' m_Filter.
-    ''' </summary>
     Private m_UpdateType As Short
     Private m_ShipDateSrc As Short
     Private m_QtyBegin As String
@@ -63,10 +47,6 @@ Partial Friend Class MainForm
 
 #Region " Windows Form Designer generated code "
 
-    ''' <summary>
-    ''' DataGridView events such as CellValueChanged and SelectionChanged also fire while the grid
-    ''' is being bound or refilled in code, not only on user edits.
-    ''' </summary>
     Friend WithEvents GridList As System.Windows.Forms.DataGridView
     Friend WithEvents GridDetail As System.Windows.Forms.DataGridView
     Friend WithEvents GridErrors As System.Windows.Forms.DataGridView
@@ -169,15 +149,7 @@ Partial Friend Class MainForm
     Friend WithEvents DGCListTotalAmount As System.Windows.Forms.DataGridViewTextBoxColumn
     Friend WithEvents DGCListStatus As Verification.DataGridViewStatusTextColumn
     Friend WithEvents DGCListOther As System.Windows.Forms.DataGridViewTextBoxColumn
-    ''' <summary>
-    ''' A Process object keeps an operating-system handle open until it is disposed or closed, even
-    ''' after the process has exited.
-    ''' </summary>
     Private m_searchp As Process
-    ''' <summary>
-    ''' These arrays also start as Nothing, so the label and button arrays must be assigned before
-    ''' any loop reads their Length or elements.
-    ''' </summary>
     Private Addr1() As Label
     Private Addr2() As Label
     Private UpdateBt() As Button
@@ -203,15 +175,7 @@ Partial Friend Class MainForm
 
     Private m_showshipon As Boolean
     Private byDate As Boolean
-    ''' <summary>
-    ''' This typed row stays referenced after its row is deleted from the table. Reading a column of
-    ''' a deleted row throws DeletedRowInaccessibleException, so check RowState before use.
-    ''' </summary>
     Private m_ItemRow As QBData.TxnLineTotalRow
-    ''' <summary>
-    ''' Double quantities are binary floating point, so fractional values such as 0.1 are not exact.
-    ''' Comparing two sums for equality can fail when they differ only in the last bits.
-    ''' </summary>
     Private m_curLIQty As Double
     Private m_changedLIQty As Double
     Private m_scannersuspended As Boolean
