@@ -346,7 +346,7 @@ Public Class MainFormMenuTests
         Dim p As Process = CType(Member("m_searchp"), Process)
         Assert.Equal("-q", p.StartInfo.Arguments)
         Main.Close()
-        Assert.True(p.HasExited)
+        Assert.True(p.WaitForExit(5000))
     End Sub
 
     <Fact()> _
