@@ -1,6 +1,5 @@
 Imports Globals = Verification.Globals
 Imports ScanStatus = Verification.Globals.Status
-Imports System.IO
 
 ''' <summary>
 ''' The program's own rules in AccountBaseClass, called as MainForm and FrmTransfers call them, on a
@@ -115,8 +114,8 @@ Public Class AccountBaseTests
         Dim qbd As New QBData
         Order(qbd, "U1", L("Drill", 3, 0, 2), L("Bolt", 4, 0, 0))
         qbd.AcceptChanges()
-        qbd.LineDetailData.AddLineDetailDataRow("Drill", 1, Now, "U1", "SN-1", "RU1", "Acme", "", False, "", "", 0)
-        qbd.LineDetailData.AddLineDetailDataRow("Drill", 1, Now, "U1", "SN-2", "RU1", "Acme", "", False, "", "", 0)
+        qbd.LineDetailData.AddLineDetailDataRow("Drill", 1, Now, "U1", "SN-1", "RU1", "Acme", "", False, "", "", False)
+        qbd.LineDetailData.AddLineDetailDataRow("Drill", 1, Now, "U1", "SN-2", "RU1", "Acme", "", False, "", "", False)
         Global.Verification.My.Settings.LidSerial = True
         Try
             Base.CreateReport("U1", qbd, "pat", "", "")
@@ -143,7 +142,7 @@ Public Class AccountBaseTests
         qbd.Sites.AddSitesRow("S1", "Main", False)
         Order(qbd, "W1", L("Saw", 4, 0, 0, False, "S1"), L("Saw", 6, 0, 0, False, "S2"), L("Saw", 1, 0, 0, False, ""))
         For Each site As String In New String() {"S1", "S2", ""}
-            qbd.LineDetailData.AddLineDetailDataRow("Saw", 1, Now, "W1", "V" & site, "", "", "", False, site, "", 0)
+            qbd.LineDetailData.AddLineDetailDataRow("Saw", 1, Now, "W1", "V" & site, "", "", "", False, site, "", False)
         Next
         Dim view As New DataView(qbd.LineDetailData)
         Dim total = qbd.TxnLineTotal(0)

@@ -81,7 +81,7 @@ Public Class ControlTests
             Next
 
             status.ShowNonScan = False
-            Assert.Equal("", grid.Rows(CInt(Verification.Globals.Status.NonScanable)).Cells(0).FormattedValue)
+            Assert.Equal("", grid.Rows(Verification.Globals.Status.NonScanable).Cells(0).FormattedValue)
         End Using
     End Sub
 

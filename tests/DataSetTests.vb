@@ -55,7 +55,7 @@ Public Class DataSetTests
         Assert.Equal("S1", qbd.Sites.SiteId("Main"))
         Assert.Equal("", qbd.Sites.SiteId("Nowhere"))
 
-        Dim detail As QBData.LineDetailDataRow = qbd.LineDetailData.AddLineDetailDataRow("Bolt", 1, Now, "T1", "SN1", "", "", "", False, "S1", "Main", 0)
+        Dim detail As QBData.LineDetailDataRow = qbd.LineDetailData.AddLineDetailDataRow("Bolt", 1, Now, "T1", "SN1", "", "", "", False, "S1", "Main", False)
         Dim message As QBData.UpdateRow = qbd.Update.NewUpdateRow()
         message.Site = "S1"
         qbd.Update.AddUpdateRow(message)
@@ -83,9 +83,9 @@ Public Class DataSetTests
         Dim message As QBData.UpdateRow = qbd.Update.NewUpdateRow()
         qbd.Update.AddUpdateRow(message)
         Dim tempId As Integer = message.ID
-        qbd.UpdateLI.AddUpdateLIRow(tempId, "SN1", 1, 1)
-        qbd.UpdateLI.AddUpdateLIRow(tempId, "SN2", 1, 1)
-        qbd.UpdateLI.AddUpdateLIRow(57, "LOT9", 4, 2)
+        qbd.UpdateLI.AddUpdateLIRow(tempId, "SN1", 1, SerialLotType.Serial)
+        qbd.UpdateLI.AddUpdateLIRow(tempId, "SN2", 1, SerialLotType.Serial)
+        qbd.UpdateLI.AddUpdateLIRow(57, "LOT9", 4, SerialLotType.Lot)
 
         ' As DAUpdates_RowUpdated does after the insert: children first, then the message.
         qbd.UpdateLI.UpdateIDRows(tempId, 57)
@@ -93,7 +93,7 @@ Public Class DataSetTests
         Assert.Empty(qbd.UpdateLI.GetRows(tempId))
         Assert.Equal(3, qbd.UpdateLI.GetRows(57).Length)
 
-        qbd.UpdateLI.AddUpdateLIRow(99, "SN3", 1, 1)
+        qbd.UpdateLI.AddUpdateLIRow(99, "SN3", 1, SerialLotType.Serial)
         qbd.UpdateLI.ClearUp()
         Assert.Empty(qbd.UpdateLI.GetRows(99))
         Assert.Equal(3, qbd.UpdateLI.GetRows(57).Length)
@@ -130,9 +130,9 @@ Public Class DataSetTests
     <Fact()> _
     Public Sub SumChangedQtyCountsOnlyChangesSinceAcceptChanges()
         Dim qbd As New QBData
-        Dim lot1 As QBData.LineDetailDataRow = qbd.LineDetailData.AddLineDetailDataRow("Bolt", 2, Now, "T1", "L1", "", "", "", False, "", "", 0)
-        Dim lot2 As QBData.LineDetailDataRow = qbd.LineDetailData.AddLineDetailDataRow("Bolt", 3, Now, "T1", "L2", "", "", "", False, "", "", 0)
-        qbd.LineDetailData.AddLineDetailDataRow("Nut", 7, Now, "T1", "L1", "", "", "", False, "", "", 0)
+        Dim lot1 As QBData.LineDetailDataRow = qbd.LineDetailData.AddLineDetailDataRow("Bolt", 2, Now, "T1", "L1", "", "", "", False, "", "", False)
+        Dim lot2 As QBData.LineDetailDataRow = qbd.LineDetailData.AddLineDetailDataRow("Bolt", 3, Now, "T1", "L2", "", "", "", False, "", "", False)
+        qbd.LineDetailData.AddLineDetailDataRow("Nut", 7, Now, "T1", "L1", "", "", "", False, "", "", False)
         Assert.Equal(5.0, qbd.LineDetailData.SumChangedQty("T1", "Bolt"))
 
         qbd.AcceptChanges()
@@ -152,7 +152,7 @@ Public Class DataSetTests
         Dim seen As New List(Of Double)
         AddHandler qbd.LIQtyChanged, Sub(sender As Object, e As EventArgs) seen.Add(qbd.LineDetailData.SumQty("T1", "Bolt"))
 
-        Dim row As QBData.LineDetailDataRow = qbd.LineDetailData.AddLineDetailDataRow("Bolt", 1, Now, "T1", "SN1", "", "", "", False, "", "", 0)
+        Dim row As QBData.LineDetailDataRow = qbd.LineDetailData.AddLineDetailDataRow("Bolt", 1, Now, "T1", "SN1", "", "", "", False, "", "", False)
         row.Qty += 2
         row.Delete()
         Assert.Equal(New Double() {1, 3, 0}, seen.ToArray())

@@ -3,8 +3,8 @@ Imports Globals = Verification.Globals
 ''' <summary>
 ''' The adapters of MainForm and FrmTransfers, as their InitializeComponent builds them (the SQL of
 ''' the designer code and the forms' resources), on the empty database made from Verification.sql:
-''' a row saved through an adapter into the form's own DataSet comes back, changed in every column
-''' the adapter's UPDATE sets comes back changed, and deleted is gone.
+''' a row of the form's own DataSet saved through an adapter comes back; changed in every column
+''' the adapter's UPDATE sets, it comes back changed; deleted, it is gone.
 ''' </summary>
 Public Class DatabaseTests
     Implements IDisposable

@@ -1,4 +1,3 @@
-Imports System.Linq
 Imports System.Windows.Forms
 
 Public Class DialogTests
@@ -84,12 +83,12 @@ Public Class DialogTests
         For Each id As String In New String() {"T1", "T2", "T3"}
             AddRow(q.Transaction, "TxnID", id, "RefN", "10" & id)
         Next
-        AddRow(q.TxnLine, "TxnID", "T1", "Name", "Widget", "IsClosed", False, "RemQty", 3.0, "Status", 0)
-        AddRow(q.TxnLine, "TxnID", "T1", "Name", "Bolt", "IsClosed", True, "RemQty", 5.0, "Status", 0)
-        AddRow(q.TxnLine, "TxnID", "T2", "Name", "Gadget", "IsClosed", False, "RemQty", 1.0, "Status", 3)
-        AddRow(q.TxnLine, "TxnID", "T2", "Name", "Freight", "IsClosed", False, "RemQty", 1.0, "Status", 6)
-        AddRow(q.TxnLine, "TxnID", "T2", "Name", "Nut", "IsClosed", False, "RemQty", 0.0, "Status", 2)
-        AddRow(q.TxnLine, "TxnID", "T3", "Name", "Thing", "IsClosed", False, "RemQty", 2.0, "Status", 0)
+        AddRow(q.TxnLine, "TxnID", "T1", "Name", "Widget", "IsClosed", False, "RemQty", 3.0, "Status", Verification.Globals.Status.Open)
+        AddRow(q.TxnLine, "TxnID", "T1", "Name", "Bolt", "IsClosed", True, "RemQty", 5.0, "Status", Verification.Globals.Status.Open)
+        AddRow(q.TxnLine, "TxnID", "T2", "Name", "Gadget", "IsClosed", False, "RemQty", 1.0, "Status", Verification.Globals.Status.Short)
+        AddRow(q.TxnLine, "TxnID", "T2", "Name", "Freight", "IsClosed", False, "RemQty", 1.0, "Status", Verification.Globals.Status.NonScanable)
+        AddRow(q.TxnLine, "TxnID", "T2", "Name", "Nut", "IsClosed", False, "RemQty", 0.0, "Status", Verification.Globals.Status.Filled)
+        AddRow(q.TxnLine, "TxnID", "T3", "Name", "Thing", "IsClosed", False, "RemQty", 2.0, "Status", Verification.Globals.Status.Open)
         q.Selector2.AddSelector2Row("T1")
         q.Selector2.AddSelector2Row("T2")
 

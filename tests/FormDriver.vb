@@ -2,8 +2,8 @@ Imports System.Windows.Forms
 
 ''' <summary>
 ''' Answers the message boxes and dialogs that a job opens, as its user would, so that a test of a
-''' form runs unattended. Message boxes take the next answer queued, else their first button; other
-''' modal dialogs go to the test's handler.
+''' form runs unattended. Message boxes take the next answer queued, else Yes, OK or Abort (Cancel for
+''' Retry/Cancel); other modal dialogs go to the test's handler.
 ''' </summary>
 Public Module FormDriver
 

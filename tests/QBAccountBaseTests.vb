@@ -229,7 +229,7 @@ Public Class QBAccountBaseTests
             Dim frm As New FrmProperties
             frm.DsQb = Qbd
             frm.Show()
-            CType(frm.FlowUpdates.Controls("Canadian Dollar"), TextBox).Text = "Receivables CAD"
+            frm.FlowUpdates.Controls("Canadian Dollar").Text = "Receivables CAD"
             Assert.NotNull(frm.FlowUpdates.Controls("US Dollar"))
             frm.BtOK.PerformClick()
             frm.Dispose()

@@ -12,7 +12,7 @@ Public Class TransferTests
     Implements IDisposable
 
     Private ReadOnly Device As String = Path.Combine(Folder, "Handheld")
-    Private ReadOnly Program As String = Device & "/Program Files/Mobile Sales Order Verification"
+    Private ReadOnly MobilePath As String = Device & "/Program Files/Mobile Sales Order Verification"
     Private ReadOnly Qbd As New QBData
     Private Form As FrmTransfers
 
@@ -49,8 +49,7 @@ Public Class TransferTests
     End Function
 
     Private Sub Click(ByVal name As String)
-        Dim c As Object = Member(name)
-        c.PerformClick()
+        Member(name).PerformClick()
         FormDriver.Settle()
     End Sub
 
@@ -64,8 +63,8 @@ Public Class TransferTests
 
     ''' <summary>The program as an install leaves it on the handheld, with .NET CF.</summary>
     Private Sub Installed()
-        Directory.CreateDirectory(Program)
-        File.WriteAllText(Program & "/Mobile Sales Order Verification.exe", "")
+        Directory.CreateDirectory(MobilePath)
+        File.WriteAllText(MobilePath & "/Mobile Sales Order Verification.exe", "")
         File.WriteAllText(Device & "/Windows/GAC_mscorlib_v2_0_0_0_cneutral_1.dll", "")
     End Sub
 
@@ -142,11 +141,11 @@ Public Class TransferTests
     <Fact()> _
     Public Sub ExportsAnOrderToTheHandheld()
         ExportOrder()
-        Dim lines As String() = File.ReadAllLines(Program & "/Imports/ST1_RT1.txt")
+        Dim lines As String() = File.ReadAllLines(MobilePath & "/Imports/ST1_RT1.txt")
         Assert.Equal(3, lines.Length)
         Assert.StartsWith("HD" & vbTab & "T1" & vbTab & "RT1" & vbTab & "Acme" & vbTab, lines(0))
         Assert.Contains("DT" & vbTab & "Bolt" & vbTab & vbTab & vbTab & vbTab & "5" & vbTab & "0" & vbTab & "True" & vbTab & "False" & vbTab & "ea" & vbTab & vbTab & "1" & vbTab & "5", lines)
-        Assert.True(File.Exists(Program & "/Imports/SITES.txt"))
+        Assert.True(File.Exists(MobilePath & "/Imports/SITES.txt"))
         ' Checked out: gone from the list here, out on the handheld, kept in the database.
         Assert.Equal(0, CType(Member("LVTxns"), ListView).Items.Count)
         Assert.Equal("To Be Loaded", CType(Member("LVTxnsOut"), ListView).Items(0).SubItems(2).Text)
@@ -166,7 +165,7 @@ Public Class TransferTests
         Qbd.AcceptChanges()
         ExportOrder()
         Assert.Equal("Cannot Transfer Transaction With No Unfilled Lines", FormDriver.Messages(0))
-        Assert.False(File.Exists(Program & "/Imports/ST1_RT1.txt"))
+        Assert.False(File.Exists(MobilePath & "/Imports/ST1_RT1.txt"))
         Assert.Equal(ScanStatus.Filled, CType(Qbd.Transaction(0).Status, ScanStatus))
     End Sub
 
@@ -195,9 +194,9 @@ Public Class TransferTests
     ''' refreshes and imports it.
     ''' </summary>
     Private Sub ScanAndImport(ByVal ParamArray lines() As String)
-        File.Delete(Program & "/Imports/ST1_RT1.txt")
-        File.WriteAllText(Program & "/Exports/ST1_RT1.txt", "HD" & vbTab & "T1" & vbTab & "RT1" & vbCrLf & String.Join(vbCrLf, lines) & vbCrLf)
-        File.WriteAllText(Program & "/Exports/LStat.txt", "T1" & vbTab & "Scanned")
+        File.Delete(MobilePath & "/Imports/ST1_RT1.txt")
+        File.WriteAllText(MobilePath & "/Exports/ST1_RT1.txt", "HD" & vbTab & "T1" & vbTab & "RT1" & vbCrLf & String.Join(vbCrLf, lines) & vbCrLf)
+        File.WriteAllText(MobilePath & "/Exports/LStat.txt", "T1" & vbTab & "Scanned")
         Click("BtRefresh")
         Dim list As ListView = Member("LVTxnsOut")
         Assert.Equal("Scanned", list.Items(0).SubItems(2).Text)
@@ -240,7 +239,7 @@ Public Class TransferTests
     <Fact()> _
     Public Sub ImportsTheScansTheHandheldWrote()
         ExportOrder()
-        Directory.CreateDirectory(Program & "/Exports")
+        Directory.CreateDirectory(MobilePath & "/Exports")
         Dim shown As New List(Of String)
         FormDriver.Drive(Sub(f)
                              shown.Add(f.GetType.Name)
@@ -248,7 +247,7 @@ Public Class TransferTests
                          End Sub)
         ScanAndImport(Scans)
         Assert.Equal(New String() {"FrmPrint"}, shown.ToArray)
-        Assert.False(File.Exists(Program & "/Exports/ST1_RT1.txt"))
+        Assert.False(File.Exists(MobilePath & "/Exports/ST1_RT1.txt"))
         Assert.Equal(0, CType(Member("LVTxnsOut"), ListView).Items.Count)
         AssertRecorded()
     End Sub
@@ -258,21 +257,21 @@ Public Class TransferTests
         ExportOrder()
         Dim list As ListView = Member("LVTxnsOut")
         ' Taken by the handheld but not yet sent back: refused.
-        File.Delete(Program & "/Imports/ST1_RT1.txt")
+        File.Delete(MobilePath & "/Imports/ST1_RT1.txt")
         Click("BtRefresh")
         list.Items(0).Selected = True
         Click("Import")
         Assert.Equal("Import Failed Please Select Send Transaction on the HandHeld", FormDriver.Messages(0))
         ' A file in Imports for no order out: the user removes it.
-        File.WriteAllText(Program & "/Imports/SX9_R9.txt", "")
+        File.WriteAllText(MobilePath & "/Imports/SX9_R9.txt", "")
         Click("BtRefresh")
         Assert.StartsWith("The Following Inport File Appears Invaild", FormDriver.Messages(1))
-        Assert.False(File.Exists(Program & "/Imports/SX9_R9.txt"))
+        Assert.False(File.Exists(MobilePath & "/Imports/SX9_R9.txt"))
         ' Scans of an item the order does not have: not recorded, the file goes back to the handheld.
-        Directory.CreateDirectory(Program & "/Exports")
+        Directory.CreateDirectory(MobilePath & "/Exports")
         ScanAndImport("DT" & vbTab & "Saw" & vbTab & vbTab & vbTab & vbTab & "1" & vbTab & "1")
         Assert.StartsWith("Import Failed Could Not Be Recorded Correctly", FormDriver.Messages(2))
-        Assert.True(File.Exists(Program & "/Exports/ST1_RT1.txt"))
+        Assert.True(File.Exists(MobilePath & "/Exports/ST1_RT1.txt"))
         Assert.Equal("RT1", list.Items(0).SubItems(1).Text)
         Assert.Equal(ScanStatus.CheckedOut, CType(Qbd.Transaction(0).Status, ScanStatus))
         ' A serial number another station saved meanwhile: the save fails and lets the database go.
