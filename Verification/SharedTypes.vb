@@ -38,7 +38,7 @@ Public Enum SerialLotType
 End Enum
 
 ''' <summary>
-''' The inventory site a handheld scan was taken at. HasSite is True when the scan names no site:
+''' The inventory site a handheld scan was taken at. NoSite is True when the scan names no site:
 ''' then the scan is spread over every line of the item (TransferFiles AddSiteLineScan), otherwise it
 ''' goes to the line of that site.
 ''' </summary>
@@ -46,7 +46,7 @@ Public Class SiteInfo
     Public Site As String = String.Empty
     Public Name As String = String.Empty
 
-    Public ReadOnly Property HasSite() As Boolean
+    Public ReadOnly Property NoSite() As Boolean
         Get
             Return String.IsNullOrEmpty(Site)
         End Get

@@ -602,7 +602,7 @@ Friend Module TransferFiles
         ' which adds 24 to a line with Conversion 1.
         qty = qty * conv
 
-        If site.HasSite Then
+        If site.NoSite Then
             'get the list of items with the same tid and item
 
             Dim tlr() As QBData.TxnLineRow
