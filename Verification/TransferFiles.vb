@@ -291,7 +291,7 @@ Friend Module TransferFiles
         Return False
     End Function
 
-    Friend Function RecordScans(ByVal qbd As QBData, ByVal DsDeviceData As DeviceData, ByVal m_user As String, ByVal txn As String, ByVal file As String, ByVal CreateReport As Boolean) As QBData.TxnLineDataTable
+    Friend Function RecordScans(ByVal qbd As QBData, ByVal DsDeviceData As DeviceData, ByVal user As String, ByVal txn As String, ByVal file As String, ByVal CreateReport As Boolean) As QBData.TxnLineDataTable
 
         Dim reportid As Integer
         base.ClearPackSlip(qbd)
@@ -309,7 +309,7 @@ Friend Module TransferFiles
         Dim entref As String
         Dim clss As String
         Dim SI As SiteInfo
-        Dim Srce As String
+        Dim unit As String
         Dim shipdt As Integer
 
         Dim coln As DeviceData.CheckedOutLinesRow
@@ -495,7 +495,7 @@ Friend Module TransferFiles
                     If coln Is Nothing Then coln = DsDeviceData.CheckedOutLines.FindByTxnIDSite_Item(txn, String.Empty, itemname)
                     With coln
                         qbd.PackSlipLines.Add(itemname, .LineQty, .PrevQty, .Description, itemqty, .Unit)
-                        Srce = .Unit
+                        unit = .Unit
                     End With
 
                     If newline Then
@@ -529,7 +529,7 @@ Friend Module TransferFiles
 
                     If CreateReport Then
                         base.GetTxnEntRef(qbd, DsDeviceData.CheckedOut.FindByTxnID(txn), txn, entref, clss)
-                        reportid = base.AddReportLine(qbd, entref, itemname, itemqty, clss, txn, m_user, Srce, uofm, SI, site, qbd.ItemList.ItemType(itemname))
+                        reportid = base.AddReportLine(qbd, entref, itemname, itemqty, clss, txn, user, unit, uofm, SI, site, qbd.ItemList.ItemType(itemname))
                     End If
 
                 Case "LI"
