@@ -62,6 +62,9 @@ Partial Friend Class MainForm
         loading = True
         With Tabs
             .SuspendLayout()
+            ' Under Mono, removing the page that holds the focus enters the tab control, which then
+            ' reads the selected page of the emptied collection: the focus leaves the pages first.
+            If Type.GetType("Mono.Runtime") IsNot Nothing Then .Focus()
             .TabPages.Clear()
             With .Controls
                 .Add(TabPageList)

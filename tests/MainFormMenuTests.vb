@@ -267,6 +267,8 @@ Public Class MainFormMenuTests
     <Fact()> _
     Public Sub PropertiesSavedAndColumnLayoutFollows()
         Start()
+        ' With the focus on the list, as after a click on an order.
+        GetOrders("1001", "1004")
         Dim order As String() = Nothing
         Answer(Of FrmProperties)(Sub(f)
                                      ' The user turns the list's column order round.
@@ -280,6 +282,7 @@ Public Class MainFormMenuTests
                                      f.ChUpdateOn.Checked = False
                                      f.BtOK.PerformClick()
                                  End Sub)
+        CType(Member("GridList"), DataGridView).Focus()
         Click("MuProperties")
         Assert.False(CType(Member("DGCListPON"), DataGridViewColumn).Visible)
         Assert.False(CType(Member("DGCDetailType"), DataGridViewColumn).Visible)
