@@ -289,9 +289,14 @@ Partial Class MainForm
 
         My.Settings.LastSite = site
         Me.Cursor = Cursors.WaitCursor
+        Dim col As DataGridViewColumn = If(GridList.CurrentCell Is Nothing, Nothing, GridList.CurrentCell.OwningColumn)
         ' Keeps GridList selection events from reloading the order while the site is applied.
         disableredraw = True
         [base].SetInvSite(DsQbData, site)
+        ' The statuses it accepts take the orders out of DVList and back, which moves the current
+        ' row: the loaded order is made current again while the list still shows it.
+        Dim cell As DataGridViewCell = FindGridCell(GridList, col, DsQbData.Transaction.FindByTxnID(txn))
+        If cell IsNot Nothing Then GridList.CurrentCell = cell
         disableredraw = False
         Me.Cursor = Cursors.Default
 

@@ -65,6 +65,11 @@ Public Class MainFormMenuTests
             Threading.Thread.CurrentThread.CurrentCulture = culture
         End Try
         Dim cmb As ComboBox = CType(Member("CmbSite"), ComboBox)
+        ' The order picked before the site is chosen stays the current and the loaded one.
+        SelectOrder("1004")
+        cmb.SelectedItem = "Main Warehouse"
+        Assert.Equal("1004", CType(Member("GridList"), DataGridView).CurrentRow.Cells("DGCListRefN").Value)
+        Assert.Equal("1004", CType(Member("LblRefNum"), Label).Text)
         cmb.SelectedItem = "Dock Store"
         Assert.Equal("80000002-1704000102", Settings.LastSite)
         Assert.Equal("Dock Store", CType(Member("LblDetailSite"), Label).Text)
